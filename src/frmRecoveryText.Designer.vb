@@ -1,0 +1,52 @@
+Partial Class frmRecoveryText
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents mnuConAirPtMan As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuConPropOwn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuConMan As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuContact As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuToReachBridge As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuCourt As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPost As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuIntersection As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuToReach As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuGoogleRtFromkml As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTurnByTurn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuRecentLoc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOnRight As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOnLeft As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAhead As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuToTheStation As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuInsRefObj As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAccessCover As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuScrewCap As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUnderWater As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNoteUnstamp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNoLogo As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNote As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNoDig As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUnableToLoc As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAreaRegraded As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNoEvidence As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuBrkPst As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuPriedOff As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuStructRem As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuStructReplaced As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuRoadWidened As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNewConstructed As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNotRec As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuInsert As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuStandard As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuCustom As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMakeCustom As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuMkOwnTemp As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuTemplate As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuAutoFormat As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuLearn As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuNumTowns As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuIncCoSeat As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUseMark As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuUseStation As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuOptions As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnuClose As System.Windows.Forms.ToolStripMenuItem
+End Class
