@@ -439,7 +439,7 @@ ErrorHandler:
             If InStr(strRecTxt, vbNewLine) > 0 Then
                 strRecTxt = Replace$(strRecTxt, vbNewLine, "|")
             Else
-                strRecTxt = Replace$(strRecTxt, Chr$(10), "|")
+                strRecTxt = Replace$(strRecTxt, vbLf, "|")
             End If
             strRecTxt = Replace$(strRecTxt, "| ", "|")
             strRecTxt = Replace$(strRecTxt, "</TD>", vbTab)

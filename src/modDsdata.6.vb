@@ -93,7 +93,7 @@ Partial Module modDsdata
         End If 'NumRecords > 2 Then 
     End Sub
 
-    Public Sub HHFromBoxScore(ByRef strHH As String, ByRef ErrMsg As String)
+    Public Sub HHFromBoxScoreAll(ByRef strHH As String, ByRef ErrMsg As String)
 
         Dim arrLines() As String
         Dim Bearing As Double, Accuracy As Double
@@ -148,9 +148,9 @@ Partial Module modDsdata
                         ' The bearing is whole degrees and minutes with zero seconds. Order "123"
                         ' and LorT "45" give "123 45 00".
                         Bearing = DMSToRad(Order + " " + LorT + " " + LorC)
-                        GeoFwd2(Lat1, Lon1, Lat2, Lon2, Bearing, Accuracy, Distance)
+                        GeoFwd2(Lat1, -Lon1, Lat2, Lon2, Bearing, Accuracy, Distance)
                         RadToDMS(Lat2, SpcsN, 4, 2, False, False)
-                        RadToDMS(Lon2, SpcsE, 4, 2, False, True)
+                        RadToDMS(-Lon2, SpcsE, 4, 2, False, True)
                         ' HAM and DHz are the single characters beside the position values. They
                         ' are put in front of the projected latitude and longitude.
                         strHH += SolCentStr + "|" + SolRes + "|" + HAM + SpcsN + "|" + _

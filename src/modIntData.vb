@@ -51,32 +51,13 @@ Module modIntData
             ErrMsg = (strPhotoDirectory & " Directory not found!")
             Exit Sub
         End If
-        Try
-            arrFile = System.IO.Directory.GetFiles(strPhotoDirectory, "*.jpg")
-        Catch ex As Exception
-            ErrMsg = Err.Description                    'Get error msg for directory not found.
-            Exit Sub
-        End Try
-
-        modFU.RemPathFromFileArray(arrFile, ErrMsg)               'Remove path from each filename
+        Dim intNumFiles As Integer
+        modFU.GetFileList(strPhotoDirectory, "jpg", arrFile, intNumFiles, False, ErrMsg)   'File names without path
         If ErrMsg <> "" Then Exit Sub
 
-        ' Each file name maps to one PID. Duplicates and blanks are removed next so that every PID
-        ' is queried only once.
-        For i = LBound(arrFile) To UBound(arrFile)
-            ReDim Preserve arrExistPhotos(i)
-            arrExistPhotos(i) = modCalcs.FindPid(arrFile(i))        'Get PID from filename
-        Next
-        ' Also reached when the folder has no .jpg at all: the loop does not run and the
-        ' one-element array stays empty. Only the first file's PID is tested here.
-        If arrExistPhotos(0) = "" Then
-            ErrMsg = "No photos found in this directory!" & vbCrLf & strPhotoDirectory
-            Exit Sub
-        End If
-        If modCalcs.RemDupsAndBlanksInArray(arrExistPhotos) = False Then
-            ErrMsg = "Unable to sort PID array!"
-            Exit Sub
-        End If
+        ' Each distinct PID in the file names, so that every PID is queried only once.
+        GetPIDsFromPhotoNames(strPhotoDirectory, arrExistPhotos, ErrMsg)
+        If ErrMsg <> "" Then Exit Sub
 
         ' ErrMsg is set before a step that may throw and cleared after it, so an exception that
         ' leaves this routine carries a message naming the step. The same pattern is used around
