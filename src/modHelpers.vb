@@ -102,7 +102,8 @@ Module modHelpers
         Dim c As Char = e.KeyChar
         Dim strAllowed As String = ""
         If c = ChrW(13) Then
-            Dim frm As Form = Form.ActiveForm
+            ' Without a window manager (a test display) no form is active: take the focused one.
+            Dim frm As Form = If(Form.ActiveForm, Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(x) x.ContainsFocus))
             If frm IsNot Nothing AndAlso frm.ActiveControl IsNot Nothing Then frm.SelectNextControl(frm.ActiveControl, True, True, True, True)
             e.Handled = True
             Exit Sub
