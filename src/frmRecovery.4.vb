@@ -377,7 +377,7 @@ ErrorHandler:
 
 
         Dim Mfile As Integer
-        Dim strData, strCX, strSurfType As String
+        Dim strData, strCX, strSurfType, strCat As String
 
         strCX = ""
         strData = ""
@@ -394,16 +394,8 @@ ErrorHandler:
         FileOpen(Mfile, SupportFilePath & "Monument.dat", OpenMode.Input)
         Do While Not EOF(Mfile)
             strData = LineInput(Mfile)
-            Select Case Asc(Microsoft.VisualBasic.Left(strData, 1))        ' Monument Category Code
-                Case 48 To 57
-                    If strCX = "L" Then cboSurfType.Items.Add(strData)
-                Case 65 To 67, 69, 71, 72, 74 To 90
-                    If strCX = "O" Then cboSurfType.Items.Add(strData)
-                Case 68
-                    If strCX = "D" Then cboSurfType.Items.Add(strData)
-                Case 70, 73
-                    If strCX = "R" Then cboSurfType.Items.Add(strData)
-            End Select
+            GetMonCatCode(strData, strCat)        ' Monument Category Code
+            If strCat <> "" And strCat = strCX Then cboSurfType.Items.Add(strData)
         Loop
         FileClose(Mfile)
         ' Category L hides and clears every surface-mark field and widens the type list to 200.

@@ -266,20 +266,8 @@ Partial Friend Class frmRecovery
 				End Select
 			End If
 			If cboSurfType.Text <> "" Then
-				FNum = FreeFile
-				FileOpen(FNum, SupportFilePath & "Smonuset.dat", OpenMode.Input)
-				FoundOne = True
-				Do Until EOF(FNum)
-					Lin = LineInput(FNum)
-					' Smonuset.dat holds the type in columns 1–2 and the setting in columns 4–5.
-					' The setting is normalised first, so "7" becomes "07" and a blank setting
-					' becomes "00".
-					If Trim(VB.Left(Lin, 2)) = Me.cboSurfType.Text And Trim(Mid(Lin, 4, 2)) = Format(Val(cboSurfSet.Text), "00") Then
-						FoundOne = False
-						Exit Do
-					End If
-				Loop 
-				FileClose(FNum)
+				' True means the type/setting pair is not in Smonuset.dat.
+				FoundOne = Not IsValidSetting(Me.cboSurfType.Text, cboSurfSet.Text)
 				' Any type with a positive numeric value (for example "12") passes regardless of
 				' the lookup. For those types the setting phrase and setting code must be blank.
 				If Val(Me.cboSurfType.Text) > 0 Then
