@@ -109,8 +109,15 @@ Module modLookups
     ''' Parent; Nothing when there is none or Country.dat is missing.
     ''' </summary>
     Friend Function FindRegion(RType As String, Parent As String, Code As String, Name As String) As String()
-        If Not My.Computer.FileSystem.FileExists(SupportFilePath & "Country.dat") Then Return Nothing
-        For Each Fld As String() In ReadRegions()
+        Dim Regions As List(Of String())
+        Try
+            Regions = ReadRegions()
+        Catch ex As IO.FileNotFoundException
+            Return Nothing
+        Catch ex As IO.DirectoryNotFoundException
+            Return Nothing
+        End Try
+        For Each Fld As String() In Regions
             If Fld(0) = RType And (Parent = "" Or Fld(2) = Parent) Then
                 If (Code <> "" And Fld(1) = Code) Or (Name <> "" And Fld(3) = Name) Then Return Fld
             End If
@@ -274,9 +281,16 @@ Module modLookups
     ''' there is none, Agcy is blank or Contrib.dat is missing.
     ''' </summary>
     Friend Function ContribLine(Agcy As String) As String
+        Dim Lines As List(Of String)
         If Trim(Agcy) = "" Then Return ""
-        If Not My.Computer.FileSystem.FileExists(SupportFilePath & "Contrib.dat") Then Return ""
-        For Each Lin As String In ReadSupportLines(SupportFilePath & "Contrib.dat")
+        Try
+            Lines = ReadSupportLines(SupportFilePath & "Contrib.dat")
+        Catch ex As IO.FileNotFoundException
+            Return ""
+        Catch ex As IO.DirectoryNotFoundException
+            Return ""
+        End Try
+        For Each Lin As String In Lines
             If Trim(Mid(Lin, 2, 6)) = Trim(Agcy) Then Return Lin
         Next
         Return ""
