@@ -1,7 +1,6 @@
 Option Strict Off
 Option Explicit On
 
-Imports Microsoft.Office.Interop
 
 Friend Class dlgBadPhoto
     Inherits System.Windows.Forms.Form

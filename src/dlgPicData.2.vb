@@ -1,6 +1,5 @@
 Option Strict Off
 Option Explicit On
-Imports Microsoft.VisualBasic.PowerPacks
 
 Partial Friend Class dlgPicData
     Inherits System.Windows.Forms.Form

@@ -1,4 +1,3 @@
-Imports Microsoft.Office.Interop
 Imports System.Resources
 Imports System.IO
 Imports System.Windows.Forms.Form

@@ -1,4 +1,3 @@
-Imports Microsoft.Office.Interop
 Imports VB = Microsoft.VisualBasic
 
 Partial Friend Class frmRecovery

@@ -1,6 +1,5 @@
 Imports VB = Microsoft.VisualBasic
 Imports System.IO
-Imports Microsoft.Office.Interop
 Partial Friend Class frmRecovery
 	Inherits System.Windows.Forms.Form
 	''' <summary>

@@ -1,9 +1,6 @@
 Option Strict Off
 Option Explicit On
 Imports VB = Microsoft.VisualBasic
-Imports Microsoft.Office.Interop
-Imports Microsoft.Office.Interop.Word
-Imports VBPowerPacksVs = Microsoft.VisualBasic.PowerPacks.Vs
 Imports System.Data.OleDb
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Friend Class frmRecovery

@@ -1,7 +1,6 @@
 Imports Microsoft.VisualBasic
 Imports System.Math
 Imports System.IO
-Imports Microsoft.Office.Interop
 
 Module modCalcs
 

@@ -1,5 +1,4 @@
 Option Explicit On
-Imports Microsoft.Office.Interop
 Partial Module modDsdata
 
     Sub ConvertGarminHH()

@@ -1,7 +1,5 @@
 Imports OblaLor.modCalcs
 Imports OblaLor.modFU
-Imports OblaLor.clsMDB
-Imports Microsoft.Office.Interop
 
 Partial Module modDsdata
 

@@ -1,6 +1,5 @@
 Imports System.Math
 Imports System.IO
-Imports Microsoft.Office.Interop
 
 Partial Module modDsdata
     Public arrDsDataIndex() As String
