@@ -596,7 +596,7 @@ ErrHandler:
     PrinterSettings.DefaultPageSettings.Margins.Bottom = 50
     PrinterSettings.DefaultPageSettings.Margins.Right = 50
     frmMain.PD1.PrinterSettings = PrinterSettings
-    frmMain.PD1.ShowDialog()
+    If frmMain.PD1.ShowDialog() <> DialogResult.OK Then Exit Sub
 
     Try
       ' The menu bar is hidden so only the plot is captured. Finally brings it back even when

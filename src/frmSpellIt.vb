@@ -145,6 +145,7 @@ Friend Class frmSpellIt
 		
 		If Len(sWordToFix) = 0 Then Exit Sub
 		
+		lStart = lStart + Len(sWordToFix) - Len(LTrim(sWordToFix))
 		sWordToFix = LTrim(sWordToFix)
 		
 		Dim I As Integer

@@ -1977,7 +1977,7 @@ ErrorHandler:
         Dim i As Short
         Dim myclassid As New Guid("13709620-C279-11CE-A49E-444553540000")
 
-        oShl = System.Activator.CreateInstance(System.Type.GetTypeFromCLSID(myclassid))
+        oShl = New Shell32.Shell
         ReDim baZipHdr(21)
         baZipHdr(0) = 80    'P
         baZipHdr(1) = 75    'K
@@ -2003,7 +2003,7 @@ ErrorHandler:
         Dim unzipFldr As Shell32.Folder
         Dim zipFldr As Shell32.Folder
 
-        Dim actListing As Shell32.Shell = System.Activator.CreateInstance(System.Type.GetTypeFromCLSID(myclassid))
+        Dim actListing As Shell32.Shell = New Shell32.Shell
 
         unzipFldr = actListing.NameSpace(strOutputDirectory)
 
