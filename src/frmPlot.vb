@@ -1119,4 +1119,249 @@ ErrHandler:
     Me.Close()
     MsgBox(Err.Description & vbCrLf & ErrMsg)
   End Sub
+  ' View state of the plot: the resolution that fits every point (m/pixel at zoom factor 0) and the
+  ' centre of that fit. m_Res = m_FitRes / 2 ^ m_ZF, and m_ZoomX / m_ZoomY hold the easting and
+  ' northing at the centre of the view.
+  Private m_FitRes As Double
+  Private m_FitE As Double
+  Private m_FitN As Double
+
+  Private Sub frmPlot_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Me.Paint
+    '===========================================================================================================
+    ' Purpose: Draws the stations of UTMCoords.dat (and the towns of UTMCities.dat) as the Options ask.
+    '          The first paint after Load or Plot loads the file and fits every station in the window.
+    '===========================================================================================================
+    Dim ErrMsg As String = ""
+    Dim Pt As Short, i As Integer
+    Dim x As Integer, y As Integer
+    Dim Lbl As String
+    Dim Fnt As New Font(If(SelectedFont = "", "Arial", SelectedFont), 8)
+    Dim CityFnt As New Font(Fnt, FontStyle.Italic)
+    Dim TitleFnt As New Font(Fnt.FontFamily, 12, FontStyle.Bold)
+    Dim Pn As New Pen(System.Drawing.Color.Black, 1)
+    Dim sz As SizeF
+
+    If m_blnInitial Then
+      m_blnInitial = False
+      LoadPlotFile(ErrMsg)
+      FitPlot()
+    End If
+    If HighPt < LowPt Or m_Res <= 0 Then
+      e.Graphics.DrawString("Nothing to plot. " & Replace(ErrMsg, vbCrLf, " "), Fnt, Brushes.Black, 20, MainMenu1.Height + 20)
+      Exit Sub
+    End If
+    SetView()
+
+    If mnuPltTitle.Checked And gblProjTitle <> "" Then
+      sz = e.Graphics.MeasureString(gblProjTitle, TitleFnt)
+      e.Graphics.DrawString(gblProjTitle, TitleFnt, Brushes.Black, (ClientSize.Width - sz.Width) / 2, MainMenu1.Height + 4)
+    End If
+
+    If mnuPlotGridTks.Checked Then
+      ' PlotLatLonTicks places a value at ((E - LowEast) / m_Res + 20, (HighNorth - N) / m_Res + 40).
+      Try
+        PlotLatLonTicks(m_URect.Y - 40 * m_Res, m_URect.X + 20 * m_Res, e)
+      Catch ex As Exception
+        e.Graphics.DrawString("Grid ticks: " & ex.Message, Fnt, Brushes.Gray, 4, ClientSize.Height - 16)
+      End Try
+    End If
+
+    If mnuPlotCities.Checked And CityName IsNot Nothing Then
+      For i = 0 To UBound(CityName)
+        If CityName(i) <> "" And (CityN(i) <> 0 Or CityE(i) <> 0) Then
+          UTMToScrXY(CityN(i), CityE(i), x, y)
+          If m_CRect.Contains(x, y) Then
+            e.Graphics.DrawLine(Pens.Gray, x - 3, y, x + 3, y)
+            e.Graphics.DrawLine(Pens.Gray, x, y - 3, x, y + 3)
+            e.Graphics.DrawString(CityName(i), CityFnt, Brushes.Gray, x + 4, y - 6)
+          End If
+        End If
+      Next i
+    End If
+
+    For Pt = LowPt To HighPt
+      If North(Pt) <> 0 Or East(Pt) <> 0 Then
+        UTMToScrXY(North(Pt), East(Pt), x, y)
+        If m_CRect.Contains(x, y) Then
+          ' Landmarks are squares, stations with a horizontal order triangles, the others circles.
+          If blnLndMk(Pt) Then
+            e.Graphics.FillRectangle(Brushes.Black, x - 3, y - 3, 7, 7)
+          ElseIf H(Pt) <> "" Then
+            e.Graphics.FillPolygon(Brushes.Black, New Point() {New Point(x, y - 4), New Point(x - 4, y + 3), New Point(x + 4, y + 3)})
+          Else
+            e.Graphics.FillEllipse(Brushes.Black, x - 3, y - 3, 7, 7)
+          End If
+          If booFound And Pt = SnapPt Then e.Graphics.DrawEllipse(New Pen(System.Drawing.Color.Red, 2), x - 9, y - 9, 19, 19)
+          Lbl = ""
+          If mnuPltNum.Checked Then Lbl = Format(Pt, "0000")
+          If mnuPltPID.Checked And Pid(Pt) <> "" Then Lbl = Trim(Lbl & " " & Pid(Pt))
+          If mnuPltDes.Checked Then Lbl = Trim(Lbl & " " & Des(Pt))
+          If Lbl <> "" Then e.Graphics.DrawString(Lbl, Fnt, Brushes.Black, x + 5, y - 6)
+        End If
+      End If
+    Next Pt
+  End Sub
+
+  Private Sub FitPlot()
+    '===========================================================================================================
+    ' Purpose: Finds the resolution and centre that show every station, with 20 pixels of margin (plus room
+    '          for the labels on the right and the menu and title on top), and resets the zoom.
+    '===========================================================================================================
+    Dim Pt As Short
+    Dim MinE As Double = Double.MaxValue, MaxE As Double = Double.MinValue
+    Dim MinN As Double = Double.MaxValue, MaxN As Double = Double.MinValue
+    Dim PlotWd As Integer, PlotHt As Integer
+
+    m_Res = 0
+    For Pt = LowPt To HighPt
+      If North(Pt) <> 0 Or East(Pt) <> 0 Then
+        If East(Pt) < MinE Then MinE = East(Pt)
+        If East(Pt) > MaxE Then MaxE = East(Pt)
+        If North(Pt) < MinN Then MinN = North(Pt)
+        If North(Pt) > MaxN Then MaxN = North(Pt)
+      End If
+    Next Pt
+    If MinE > MaxE Then Exit Sub
+    PlotWd = Math.Max(ClientSize.Width - 20 - 160, 50)
+    PlotHt = Math.Max(ClientSize.Height - MainMenu1.Height - 40 - 20, 50)
+    ' For example, points 5000 m apart east-west in 500 pixels give 10 m/pixel. A single point is shown at
+    ' 1 m/pixel.
+    m_FitRes = Math.Max((MaxE - MinE) / PlotWd, (MaxN - MinN) / PlotHt)
+    If m_FitRes <= 0 Then m_FitRes = 1
+    ' The plot is centred on the middle of the points, shifted for the uneven label margin.
+    m_FitE = (MinE + MaxE) / 2 + (160 - 20) / 2 * m_FitRes
+    m_FitN = (MinN + MaxN) / 2 + (40 - 20) / 2 * m_FitRes
+    ' Zooming in stops at about 5 cm per pixel.
+    m_MaxZoom = CShort(Math.Max(0, Int(Math.Log(m_FitRes / 0.05) / Math.Log(2))))
+    m_ZF = 0
+    m_Zoom = False
+    m_ZoomX = m_FitE
+    m_ZoomY = m_FitN
+    SetView()
+  End Sub
+
+  Private Sub SetView()
+    '===========================================================================================================
+    ' Purpose: Sets m_Res and m_URect (X = easting of the left edge, Y = northing of the top edge, as
+    '          ScrXYToUTM and UTMToScrXY use them) from the zoom factor and the centre of the view.
+    '===========================================================================================================
+    Dim CentreY As Double
+    m_CRect = Me.ClientRectangle
+    m_Res = m_FitRes / (2 ^ m_ZF)
+    CentreY = (MainMenu1.Height + ClientSize.Height) / 2
+    m_URect = New RectangleF(CSng(m_ZoomX - ClientSize.Width / 2 * m_Res), CSng(m_ZoomY + CentreY * m_Res),
+                             CSng(ClientSize.Width * m_Res), CSng(ClientSize.Height * m_Res))
+  End Sub
+
+  Private Sub ZoomAt(ByVal NewZF As Integer, ByVal x As Integer, ByVal y As Integer)
+    '===========================================================================================================
+    ' Purpose: Changes the zoom factor (0 to m_MaxZoom) keeping the point under screen position x, y in
+    '          place. Zoom factor 0 shows every station again.
+    '===========================================================================================================
+    Dim UTMN As Double, UTME As Double
+    If m_FitRes <= 0 Then Exit Sub
+    If NewZF < 0 Then NewZF = 0
+    If NewZF > m_MaxZoom Then NewZF = m_MaxZoom
+    If NewZF = m_ZF Then Exit Sub
+    ScrXYToUTM(x, y, UTMN, UTME)
+    m_ZF = CShort(NewZF)
+    If m_ZF = 0 Then
+      m_ZoomX = m_FitE
+      m_ZoomY = m_FitN
+    Else
+      ' The centre moves so that (UTME, UTMN) stays at x, y at the new resolution.
+      m_Res = m_FitRes / (2 ^ m_ZF)
+      m_ZoomX = UTME - (x - ClientSize.Width / 2) * m_Res
+      m_ZoomY = UTMN + (y - (MainMenu1.Height + ClientSize.Height) / 2) * m_Res
+    End If
+    m_Zoom = (m_ZF > 0)
+    Me.Refresh()
+  End Sub
+
+  Private Sub frmPlot_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    '===========================================================================================================
+    ' Purpose: Ends a drag: zooms to the rectangle drawn. A right click while a station list is being
+    '          picked shows the list.
+    '===========================================================================================================
+    Dim Button As Short = e.Button \ &H100000
+    Dim N1 As Double, E1 As Double, N2 As Double, E2 As Double
+    Dim NeedRes As Double, NewZF As Integer
+
+    If Button = 1 And Dragging Then
+      Dragging = False
+      DragX2 = e.X
+      DragY2 = e.Y
+      ' A press and release without moving (under 5 pixels) is a click, not a zoom.
+      If Math.Abs(DragX2 - DragX1) < 5 Or Math.Abs(DragY2 - DragY1) < 5 Or m_FitRes <= 0 Then
+        Me.Refresh()
+        Exit Sub
+      End If
+      ScrXYToUTM(CInt(DragX1), CInt(DragY1), N1, E1)
+      ScrXYToUTM(CInt(DragX2), CInt(DragY2), N2, E2)
+      ' The largest zoom factor whose view still holds the whole rectangle.
+      NeedRes = Math.Max(Math.Abs(E2 - E1) / ClientSize.Width, Math.Abs(N2 - N1) / (ClientSize.Height - MainMenu1.Height))
+      NewZF = CInt(Int(Math.Log(m_FitRes / NeedRes) / Math.Log(2)))
+      If NewZF < 0 Then NewZF = 0
+      If NewZF > m_MaxZoom Then NewZF = m_MaxZoom
+      m_ZF = CShort(NewZF)
+      m_Zoom = (m_ZF > 0)
+      m_ZoomX = (E1 + E2) / 2
+      m_ZoomY = (N1 + N2) / 2
+      Me.Refresh()
+    ElseIf Button = 2 And blnStaListing Then
+      blnStaListing = False
+      Inversing = False
+      InvFromPt = 0
+      frmMain.ViewFile(strStaList, False, 0, "Station List")
+    End If
+  End Sub
+
+  Private Sub frmPlot_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    '===========================================================================================================
+    ' Purpose: Wheel forward zooms in, backward zooms out, one factor of 2 per notch, around the mouse.
+    '===========================================================================================================
+    If e.Delta > 0 Then
+      ZoomAt(m_ZF + 1, e.X, e.Y)
+    ElseIf e.Delta < 0 Then
+      ZoomAt(m_ZF - 1, e.X, e.Y)
+    End If
+  End Sub
+
+  Private Sub mnuZoomIn_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    ZoomAt(m_ZF + 1, ClientSize.Width \ 2, (MainMenu1.Height + ClientSize.Height) \ 2)
+  End Sub
+
+  Private Sub mnuZoomOut_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    ZoomAt(m_ZF - 1, ClientSize.Width \ 2, (MainMenu1.Height + ClientSize.Height) \ 2)
+  End Sub
+
+  Private Sub mnuFind_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+    '===========================================================================================================
+    ' Purpose: Finds a station by PID or point number, selects it (SnapPt), centres the view on it and
+    '          circles it.
+    '===========================================================================================================
+    Dim Ans As String
+    Dim Pt As Short, Found As Short = 0
+
+    Ans = UCase(Trim(InputBox("PID or point number:", "Find")))
+    If Ans = "" Then Exit Sub
+    For Pt = LowPt To HighPt
+      If North(Pt) <> 0 Or East(Pt) <> 0 Then
+        If UCase(Pid(Pt)) = Ans Or (IsNumeric(Ans) AndAlso Val(Ans) = Pt) Then
+          Found = Pt
+          Exit For
+        End If
+      End If
+    Next Pt
+    If Found = 0 Then
+      booFound = False
+      MsgBox(Ans & " not found!", MsgBoxStyle.Exclamation, "Find")
+      Exit Sub
+    End If
+    booFound = True
+    SnapPt = Found
+    m_ZoomX = East(Found)
+    m_ZoomY = North(Found)
+    Me.Refresh()
+  End Sub
 End Class
