@@ -1,0 +1,88 @@
+Imports System.Reflection
+
+''' <summary>
+''' Every form of the program can be created (its resources found), shown and closed again.
+''' </summary>
+Public Class FormsTests
+
+    <Fact>
+    Public Sub EveryFormCreatesShowsAndCloses()
+        Dim tmp As String = Path.Combine(Path.GetTempPath(), "OblaLorForms" & Guid.NewGuid().ToString("N"))
+        Dim Failures As New List(Of String)
+        Dim Dialogs As New List(Of String)
+        Dim Tested As Integer
+        Dim UnderTest As Form = Nothing
+
+        Directory.CreateDirectory(tmp)
+        gblAppDataFolder = tmp & "\"
+        SupportFilePath = FindSupportFiles()
+
+        ' A message box or dialog that a form opens while loading would wait for a user: the timer
+        ' closes it and notes it (it is not a failure by itself).
+        Dim Watchdog As New Timer With {.Interval = 300}
+        AddHandler Watchdog.Tick,
+            Sub()
+                Dim Open As New List(Of Form)
+                For Each fm As Form In Application.OpenForms
+                    Open.Add(fm)
+                Next
+                For Each fm As Form In Open
+                    If fm IsNot UnderTest AndAlso fm.Visible AndAlso fm.Modal Then
+                        Dialogs.Add(If(UnderTest Is Nothing, "", UnderTest.GetType().Name) & ": closed dialog '" & fm.Text & "'")
+                        fm.Close()
+                    End If
+                Next
+            End Sub
+        Dim OnThreadException As Threading.ThreadExceptionEventHandler =
+            Sub(s, e) Failures.Add(If(UnderTest Is Nothing, "", UnderTest.GetType().Name) & ": " & e.Exception.GetType().Name & ": " & e.Exception.Message)
+        AddHandler Application.ThreadException, OnThreadException
+        Watchdog.Start()
+        Try
+            For Each t As Type In GetType(frmImage).Assembly.GetTypes()
+                If Not GetType(Form).IsAssignableFrom(t) OrElse t.IsAbstract Then Continue For
+                Tested += 1
+                UnderTest = Nothing
+                Try
+                    UnderTest = CType(Activator.CreateInstance(t, True), Form)
+                    UnderTest.Show()
+                    Application.DoEvents()
+                    UnderTest.Close()
+                    Application.DoEvents()
+                Catch ex As Exception
+                    Dim inner As Exception = If(TypeOf ex Is TargetInvocationException AndAlso ex.InnerException IsNot Nothing, ex.InnerException, ex)
+                    Failures.Add(t.Name & ": " & inner.GetType().Name & ": " & inner.Message)
+                Finally
+                    If UnderTest IsNot Nothing AndAlso Not UnderTest.IsDisposed Then UnderTest.Dispose()
+                End Try
+            Next
+        Finally
+            Watchdog.Stop()
+            ' Forms that a Load opened without a dialog are closed too.
+            Dim Left As New List(Of Form)
+            For Each fm As Form In Application.OpenForms
+                Left.Add(fm)
+            Next
+            For Each fm As Form In Left
+                fm.Close()
+            Next
+            RemoveHandler Application.ThreadException, OnThreadException
+            For Each d As String In Dialogs
+                Console.WriteLine(d)
+            Next
+        End Try
+
+        Assert.True(Tested >= 28, "only " & Tested & " forms found")
+        Assert.True(Failures.Count = 0, String.Join(vbLf, Failures))
+    End Sub
+
+    ''' <summary>The SupportFiles folder beside the program or in src/ above the test's folder, "" if none.</summary>
+    Private Shared Function FindSupportFiles() As String
+        Dim d As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+        If Directory.Exists(Path.Combine(d.FullName, "SupportFiles")) Then Return Path.Combine(d.FullName, "SupportFiles") & "\"
+        While d IsNot Nothing
+            If Directory.Exists(Path.Combine(d.FullName, "src", "SupportFiles")) Then Return Path.Combine(d.FullName, "src", "SupportFiles") & "\"
+            d = d.Parent
+        End While
+        Return ""
+    End Function
+End Class
