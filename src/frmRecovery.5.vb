@@ -113,11 +113,11 @@ Partial Friend Class frmRecovery
                 ' Once the primary upload fails, blnNOSOL stays set, so the backup is tried on
                 ' this call and later closes skip the primary.
                 If Not frmMain.blnNOSOL Then                                                 'NOSOL tried
-                    FtpUpldFile("anonymous", UsrInitials, "ftp://ftp.primary-upload.example/incoming/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
+                    FtpUpldFile("anonymous", UsrInitials, "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "PrimaryUploadHost", "ftp.primary-upload.example") & "/incoming/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
                     If StnNum <> "" Then frmMain.blnNOSOL = True : frmMain.connectedflag = False
                 End If
                 If frmMain.blnNOSOL Then
-                    FtpUpldFile("anonymous", "anonymous", "ftp://ftp.backup-upload.example/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
+                    FtpUpldFile("anonymous", "anonymous", "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "BackupUploadHost", "ftp.backup-upload.example") & "/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
                 End If
 
                 Me.Cursor = System.Windows.Forms.Cursors.Default
