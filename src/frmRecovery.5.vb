@@ -100,7 +100,7 @@ Partial Friend Class frmRecovery
                 RecDesFile = Format(Dt, "MMdd-HHmmss") & "-rec.des"
                 ' Rename, FileExists, FtpUpldFile and Kill below take bare file names, so the
                 ' current drive and folder must be the app data folder.
-                ChDrive(Microsoft.VisualBasic.Left(gblAppDataFolder, 1))
+                If Mid(gblAppDataFolder, 2, 1) = ":" Then ChDrive(Microsoft.VisualBasic.Left(gblAppDataFolder, 1))
                 ChDir(gblAppDataFolder)
                 ' Renaming before the upload frees DesFile.des for new saves; the name is
                 ' month-day then 24-hour time to the second, plus "-rec.des".

@@ -443,7 +443,6 @@ L0:     ErrMsg = Err.Description
             End If
 
         Catch e As Exception
-            WC = Nothing
             ErrMsg = "Unable to connect!"
             frmMain.Pb.Visible = False
             frmMain.sbStatusBar.Items(0).Text = "Error encountered."

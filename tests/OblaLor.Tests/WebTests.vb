@@ -1,0 +1,136 @@
+Imports System.Linq
+
+''' <summary>One stand-in server for all web tests, used as this process's HTTP proxy.</summary>
+Public Class AgencyServerFixture
+    Implements IDisposable
+    Public ReadOnly Server As New AgencyStub()
+
+    Public Sub New()
+        Server.UseAsProxy()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Server.Dispose()
+    End Sub
+End Class
+
+''' <summary>
+''' The program's web routines (modIntData) against the stand-in of stubs/AgencyServer and its data
+''' set (marks.txt: parent TT1001 SMITH, RM 1 TT1002, RM 2 TT1003, AZ MK TT1004, bench mark TT1005,
+''' destroyed TT1006, TT1007 beyond the neighbour radius).
+''' </summary>
+Public Class WebTests
+    Implements IClassFixture(Of AgencyServerFixture)
+    Private ReadOnly srv As AgencyStub
+    Private ReadOnly tmp As String
+
+    Public Sub New(f As AgencyServerFixture)
+        srv = f.Server
+        tmp = Path.Combine(Path.GetTempPath(), "OblaLorWeb-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(tmp)
+        gblAppDataFolder = tmp & "\"
+    End Sub
+
+    <Fact>
+    Public Sub GetIDBData_GivesOneRowPerPidInRequestOrder()
+        Dim arrPids() As String = {"TT1005", "TT1001", "XX9999"}
+        Dim arrRows(0) As String, ErrMsg As String = ""
+        modIntData.GetIDBDataForAll(arrPids, arrRows, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim r0() As String = Split(arrRows(0), "|"), r1() As String = Split(arrRows(1), "|"), r2() As String = Split(arrRows(2), "|")
+        Assert.Equal({"TT1005", "K 12", "12345"}, {r0(4), r0(2), r0(3)})
+        Assert.Equal({"TT1001", "SMITH", "N420530.12345", "W0723510.12128"}, {r1(4), r1(2), r1(31), r1(32)})
+        ' Unknown PID: only the PID is filled.
+        Assert.Equal({"XX9999", "", ""}, {r2(4), r2(2), r2(31)})
+
+        Dim arrData(0) As String
+        modIntData.GetIDBData("TT1006", arrData, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal({"OLD MILL", "X"}, {arrData(2), arrData(13)})
+    End Sub
+
+    <Fact>
+    Public Sub GetNeighbor_ListsMarksWithinRadiusNearestFirst()
+        Dim arrNbrs(0) As String, ErrMsg As String = ""
+        modIntData.GetNeighbor("420530.12345", "0723510.12128", arrNbrs, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim pids As New List(Of String), km As New List(Of Double)
+        For i As Integer = 1 To UBound(arrNbrs)
+            pids.Add(Split(arrNbrs(i), "|")(0))
+            km.Add(Val(Split(arrNbrs(i), "|")(1)))
+        Next
+        Assert.Equal({"TT1001", "TT1002", "TT1003", "TT1004", "TT1005", "TT1006"}, pids.ToArray)
+        Assert.Equal(km.OrderBy(Function(x) x).ToArray, km.ToArray)
+        Assert.Equal(0.021, km(1), 3)
+    End Sub
+
+    <Fact>
+    Public Sub HHFromBoxScore_ReproducesEachReferenceMarkPosition()
+        Dim strHH As String = "", ErrMsg As String = ""
+        modIntData.HHFromBoxScore("TT1001", strHH, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim lines() As String = Split(strHH, vbCrLf).Where(Function(l) l <> "").ToArray
+        Assert.Equal(3, lines.Length)
+        Const Sec As Double = Math.PI / 180 / 3600
+        For Each strLine As String In lines
+            Dim f() As String = Split(strLine, "|")
+            Dim arrData(0) As String
+            modIntData.GetIDBData(f(0), arrData, 30, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Assert.Equal(arrData(2), f(1))
+            Assert.InRange(Math.Abs(modCalcs.DMSToRad(Mid(f(2), 2)) - modCalcs.DMSToRad(Mid(arrData(31), 2))) / Sec, 0, 0.01)
+            Assert.InRange(Math.Abs(modCalcs.DMSToRad(Mid(f(3), 2)) - modCalcs.DMSToRad(Mid(arrData(32), 2))) / Sec, 0, 0.01)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub GetIntPhotoList_AndGetIntPhotoFile_FetchAPhoto()
+        Dim arrName(0) As String, arrNum(0) As String, ErrMsg As String = ""
+        modIntData.GetIntPhotoList("TT1001", arrName, arrNum, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal({"TT1001-SMITH-1-20150612.jpg", "TT1001-SMITH-2-20150612.jpg"}, arrName)
+        Assert.Equal({"5001", "5002"}, arrNum)
+        modIntData.GetIntPhotoFile(arrNum(1), tmp & "\", arrName(1), ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim b() As Byte = File.ReadAllBytes(Path.Combine(tmp, arrName(1)))
+        Assert.Equal(New Byte() {&HFF, &HD8}, New Byte() {b(0), b(1)})              'JPEG start of image
+
+        modIntData.GetIntPhotoList("TT1002", arrName, arrNum, 30, ErrMsg)
+        Assert.Equal("No photos found.", ErrMsg)
+    End Sub
+
+    ''' <summary>A failed photo download (unknown IID) must not break later downloads.</summary>
+    <Fact>
+    Public Sub FtpDnldFile_Failure_LeavesDownloadsWorking()
+        Dim strName As String = "missing.jpg", ErrMsg As String = ""
+        modIntData.FtpDnldFile("anonymous", "x", "http://www.ngs.noaa.gov/cgi-bin/get_image.prl?PROCESSING=get_image&IID=9", tmp, strName, False, ErrMsg)
+        Assert.Equal("Unable to connect!", ErrMsg)
+        ErrMsg = ""
+        modIntData.GetIntPhotoFile("5001", tmp & "\", "p.jpg", ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.True(File.Exists(Path.Combine(tmp, "p.jpg")))
+    End Sub
+
+    ''' <summary>
+    ''' The recovery upload of frmRecovery's close path (frmRecovery.5.vb), through FtpUpldFile, the
+    ''' routine it calls (the close event itself needs message boxes): the primary path, and the backup
+    ''' path when the primary host refuses.
+    ''' </summary>
+    <Fact>
+    Public Sub FtpUpldFile_RecoveryReachesPrimary_OrBackupWhenPrimaryRefuses()
+        Dim strDes As String = Path.Combine(tmp, "1215-120000-rec.des"), strResp As String = "", ErrMsg As String = ""
+        File.WriteAllText(strDes, "TT1001 RECOVERY")
+        modIntData.FtpUpldFile("anonymous", "me@host", srv.FtpUrl("/incoming/OblaLor/Recovery/1215-120000-rec.des"), strDes, strResp, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal("TT1001 RECOVERY", File.ReadAllText(Path.Combine(srv.FtpDir, "incoming", "OblaLor", "Recovery", "1215-120000-rec.des")))
+
+        Using refusing As New AgencyStub("/incoming")
+            modIntData.FtpUpldFile("anonymous", "me@host", refusing.FtpUrl("/incoming/OblaLor/Recovery/1215-120000-rec.des"), strDes, strResp, ErrMsg)
+            Assert.Equal("Unable to connect!", ErrMsg)
+            modIntData.FtpUpldFile("anonymous", "anonymous", refusing.FtpUrl("/OblaLor/Recovery/1215-120000-rec.des"), strDes, strResp, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Assert.True(File.Exists(Path.Combine(refusing.FtpDir, "OblaLor", "Recovery", "1215-120000-rec.des")))
+            Assert.False(Directory.Exists(Path.Combine(refusing.FtpDir, "incoming")))
+        End Using
+    End Sub
+End Class
