@@ -1,4 +1,3 @@
-Imports Microsoft.Office.Interop
 Imports VB = Microsoft.VisualBasic
 
 Partial Friend Class frmRecovery
@@ -100,7 +99,7 @@ Partial Friend Class frmRecovery
                 RecDesFile = Format(Dt, "MMdd-HHmmss") & "-rec.des"
                 ' Rename, FileExists, FtpUpldFile and Kill below take bare file names, so the
                 ' current drive and folder must be the app data folder.
-                ChDrive(Microsoft.VisualBasic.Left(gblAppDataFolder, 1))
+                If Mid(gblAppDataFolder, 2, 1) = ":" Then ChDrive(Microsoft.VisualBasic.Left(gblAppDataFolder, 1))
                 ChDir(gblAppDataFolder)
                 ' Renaming before the upload frees DesFile.des for new saves; the name is
                 ' month-day then 24-hour time to the second, plus "-rec.des".
@@ -113,11 +112,11 @@ Partial Friend Class frmRecovery
                 ' Once the primary upload fails, blnNOSOL stays set, so the backup is tried on
                 ' this call and later closes skip the primary.
                 If Not frmMain.blnNOSOL Then                                                 'NOSOL tried
-                    FtpUpldFile("anonymous", UsrInitials, "ftp://ftp.primary-upload.example/incoming/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
+                    FtpUpldFile("anonymous", UsrInitials, "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "PrimaryUploadHost", "ftp.primary-upload.example") & "/incoming/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
                     If StnNum <> "" Then frmMain.blnNOSOL = True : frmMain.connectedflag = False
                 End If
                 If frmMain.blnNOSOL Then
-                    FtpUpldFile("anonymous", "anonymous", "ftp://ftp.backup-upload.example/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
+                    FtpUpldFile("anonymous", "anonymous", "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "BackupUploadHost", "ftp.backup-upload.example") & "/OblaLor/Recovery/" & RecDesFile, RecDesFile, UplStns, StnNum)
                 End If
 
                 Me.Cursor = System.Windows.Forms.Cursors.Default
