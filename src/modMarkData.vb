@@ -583,7 +583,7 @@ Module modMarkData
         Desc.SurfMkr = arrData(15)
         Desc.SurfMag = arrData(16)
         Desc.StabOver = arrData(17)
-        Desc.SurfSet = arrData(18)
+        If IsNumeric(arrData(18)) Then Desc.SurfSet = CInt(arrData(18)).ToString("00") Else Desc.SurfSet = arrData(18)
         Desc.SurfSetPhrase = arrData(19)
         Desc.LogoAgcyCode = arrData(20)
         Desc.Stamping = arrData(21)
@@ -606,9 +606,19 @@ Module modMarkData
             Desc.Hemi2 = Left(Trim(arrData(32)), 1)
             Desc.Longitude = Mid(Trim(arrData(32)), 2)
         End If
-        Desc.HSource = arrData(33)
-        Desc.HClass = arrData(34)
-        Desc.HTech = arrData(35)
+        ' The position source comes as a code (A, O, S) or as the datasheet word for it.
+        Select Case Trim(arrData(33))
+            Case "ADJUSTED" : Desc.HSource = "A"
+            Case "HD_HELD1", "HD_HELD2" : Desc.HSource = "O"
+            Case "SCALED" : Desc.HSource = "S"
+            Case Else : Desc.HSource = Left(Trim(arrData(33)), 1)
+        End Select
+        Desc.HClass = Left(Trim(arrData(34)), 1)
+        Select Case Trim(arrData(33))
+            Case "HD_HELD1" : Desc.HTech = "X"
+            Case "HD_HELD2" : Desc.HTech = "W"
+            Case Else : Desc.HTech = Left(Trim(arrData(35)), 1)
+        End Select
         Desc.RFP = arrData(36)
         Desc.RFPHeight = arrData(37)
         ' Fields the callers test with Asc or fixed widths must not be empty.
@@ -680,6 +690,11 @@ Module modMarkData
 
         ErrMsg = ""
         arrFound.Add("")
+        If Not File.Exists(DesFileName) Then
+            ErrMsg = "Station list: " & DesFileName & " not found."
+            arrStn = arrFound.ToArray()
+            Exit Sub
+        End If
         Try
             FNum = FreeFile()
             FileOpen(FNum, DesFileName, OpenMode.Random, OpenAccess.Read, OpenShare.Shared, RecLen)
