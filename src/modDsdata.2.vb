@@ -6,7 +6,7 @@ Partial Module modDsdata
     ''' coordinates, "!" factors, ":" azimuth mark, "|" reference box, "_" marker data, "+"
     ''' continuation, "'" description text.
     ''' </summary>
-    Public Sub ExportDsdata(ByRef PointID As String, ByRef FileNum As Short, ByVal ErrMsg As String)
+    Public Sub ExportDsdata(ByRef PointID As String, ByRef FileNum As Short, ByRef ErrMsg As String)
         Dim SpecialCOR As Boolean
         Dim TempCnt As Short
         Dim SPCSysE, NCorrZ, SPCSys, CenMer As Double
@@ -49,8 +49,7 @@ Partial Module modDsdata
         Dim CurLC As String = ""
         Dim UTMString As String = ""
 
-        ' ErrMsg is ByVal, so this clears only the local copy. The checks after UTM2USNG then
-        ' see only what that call put there.
+        ' The checks after UTM2USNG see only what that call put there.
         ErrMsg = ""
 
         ' The record opens with a "1" line and closes with the Chr(12) form feed at the end.

@@ -56,6 +56,7 @@ Public Class MarkDataTests
         FileOpen(FNum, Folder & "sheets.dat", OpenMode.Output)
         ExportDsdata("TT1001", FNum, ErrMsg)
         FileClose(FNum)
+        Assert.Equal("", ErrMsg)
         ' Another sheet's line before it: the search must pick the PID's own lines.
         Dim AllLines As New List(Of String) From {"1", " TT0999  PID         -  TT0999"}
         AllLines.AddRange(File.ReadAllLines(Folder & "sheets.dat"))
