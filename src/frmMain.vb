@@ -44,6 +44,7 @@ Friend Class frmMain
         gblZone1 = GetSetting(My.Application.Info.Title, "Settings", "Zone", "MD   1900")
         blnWorkOffline = False
         blnInHouse = CBool(GetSetting(My.Application.Info.Title, "Settings", "InHouse", "False"))
+        mnuInHouse.Visible = blnInHouse
 
         If Me.WindowState = FormWindowState.Normal Then
             If gblMonitors = 2 Then
@@ -66,6 +67,9 @@ Friend Class frmMain
             If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left" & sSuffix, Me.Left.ToString)
         End If
     End Sub
+
+#Region "Recovery, datasheet, plot, conversion and tool jobs"
+#End Region
 
     ''' <summary>
     ''' Shows a file (blnIsFile True) or a text in a read-only editor window titled strCaption.
@@ -198,4 +202,7 @@ Friend Class frmMain
     Private Sub mnuHelpContents_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpContents.Click
         Help.ShowHelp(Me, My.Application.Info.DirectoryPath & "\OblaLor.chm")
     End Sub
+
+#Region "Submit, photo and in-house jobs"
+#End Region
 End Class
