@@ -385,10 +385,8 @@ OptSPCMtErr:
             lblUTMZone.Text = Strings.Left(Zone5, 10)
             Call GPPCTM(Zone5, lat1, long1, dNorth, dEast, Theta, Scale1)
             If lat1 < 0 Then
-                ' South of the equator UTM northings carry a 10,000,000 m false northing, and the
-                ' convergence sign is flipped to match.
+                ' South of the equator UTM northings carry a 10,000,000 m false northing.
                 dNorth = dNorth + 10000000.0#
-                Theta = -Theta
             End If
         Else
             cboSPCZone.Visible = True
@@ -460,7 +458,7 @@ OptSPCMtErr:
         ' XYZ is shown only when the ellipsoid height box has text, even if Ell_Ht was derived
         ' above.
         If Trim(txtLatitude.Text) <> "" And Trim(txtLongitude.Text) <> "" And Trim(txtEllipHt.Text) <> "" Then
-            Call GeoToXYZ(lat1, long1, Ell_Ht, Ix, Iy, iz)
+            Call GeoToXYZ(lat1, -long1, Ell_Ht, Ix, Iy, iz)
             txtX.Text = Ix.ToString("#######0.000")
             txtY.Text = Iy.ToString("#######0.000")
             txtZ.Text = iz.ToString("#######0.000")
@@ -517,7 +515,7 @@ ComputeDataErr:
         ' still runs either way.
         If Northing > 0 And Easting > 0 Then
             If OptUTM.Checked = True Then
-                UTMZone = Val(lblUTMZone.Text)
+                UTMZone = Val(Strings.Right(lblUTMZone.Text, 2))
                 Call UTMConst(Zone8, Long1, UTMZone)
                 txtUnits.Text = "Meters"
             ElseIf optSPCFt.Checked = True Then

@@ -201,10 +201,10 @@ DMSConversion:
     ' ==========================================================================
     Sub DegToDMS(ByVal AngDeg As Double, _
            ByRef Ang As String, _
-           ByVal AngType As Int16, _
-           ByVal NumDec As Int16, _
-           ByVal booLeadSpc As Boolean, _
-           ByVal blnLeadZero As Boolean)
+           Optional ByVal AngType As Int16 = 6, _
+           Optional ByVal NumDec As Int16 = 0, _
+           Optional ByVal booLeadSpc As Boolean = False, _
+           Optional ByVal blnLeadZero As Boolean = False)
         ' NumDec must be 0 to 5; any other value leaves the minutes and seconds empty. AngType 1
         ' to 6 picks the layout, and any other value leaves Ang unchanged. blnLeadZero is ignored
         ' when NumDec is 0.
@@ -424,8 +424,8 @@ DMSConversion:
            ByRef AngDMS As String, _
            ByRef intType As Int16, _
            ByRef NumberOfDec As Int16, _
-            ByRef booLeadSpc As Boolean, _
-            ByRef blnLeadZero As Boolean)
+            Optional ByRef booLeadSpc As Boolean = False, _
+            Optional ByRef blnLeadZero As Boolean = False)
 
         ' Dim the variables
 

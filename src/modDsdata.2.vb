@@ -846,6 +846,7 @@ Partial Module modDsdata
             ZoneList = 0
             UTMConst(UTMString, Lng, ZoneList)
             GPPCTM(UTMString, Lat, Lng, SPCSys, SPCSysE, CenMer, NCorrZ)
+            If [Desc].Hemi1 = "S" Then SPCSys = 10000000 - SPCSys
             ' The sixth argument grows from 1 to 10 to 100 as the stated accuracy worsens:
             ' HTech X is +/- 3 meters, W is +/- 10 meters, and all other methods are coarser.
             Select Case Desc.HTech

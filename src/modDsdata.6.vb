@@ -196,8 +196,8 @@ Partial Module modDsdata
                         GetSPCZone(DbState, DbCounty, DesZone, DsState, DsCounty, slash, ErrMsg)
                         If ErrMsg <> "" Then Exit Sub
                         ' The zone returned by GetSPCZone is replaced. The compared value is
-                        ' DbState and DsState joined by one space.
-                        DesZone = DbState + " " + DsState
+                        ' DbState and DsState joined by one space, trimmed ("MD", "VA S").
+                        DesZone = Trim(DbState + " " + DsState)
                         ' A sheet is reported only when neither zone matches.
                         If DsSPCSZone <> DesZone And DbSPCSZone <> DesZone Then
                             strRpt += Pid + "  " + DsSPCSZone + "   " + DesZone + vbCrLf
