@@ -21,7 +21,7 @@ Friend Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
-        Dim sExeSupport As String = My.Application.Info.DirectoryPath & "\SupportFiles\"
+        Dim sExeSupport As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SupportFiles")
 
         ' The work folder and the support files live in the user's application data; the support
         ' files are seeded from the copies beside the exe, since the program rewrites some of them.
