@@ -21,7 +21,7 @@ Friend Class frmMain
 
     Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim i As Integer
-        Dim sExeSupport As String = My.Application.Info.DirectoryPath & "\SupportFiles\"
+        Dim sExeSupport As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SupportFiles")
 
         ' The work folder and the support files live in the user's application data; the support
         ' files are seeded from the copies beside the exe, since the program rewrites some of them.
@@ -44,6 +44,7 @@ Friend Class frmMain
         gblZone1 = GetSetting(My.Application.Info.Title, "Settings", "Zone", "MD   1900")
         blnWorkOffline = False
         blnInHouse = CBool(GetSetting(My.Application.Info.Title, "Settings", "InHouse", "False"))
+        mnuInHouse.Visible = blnInHouse
 
         If Me.WindowState = FormWindowState.Normal Then
             If gblMonitors = 2 Then
@@ -66,6 +67,9 @@ Friend Class frmMain
             If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left" & sSuffix, Me.Left.ToString)
         End If
     End Sub
+
+#Region "Recovery, datasheet, plot, conversion and tool jobs"
+#End Region
 
     ''' <summary>
     ''' Shows a file (blnIsFile True) or a text in a read-only editor window titled strCaption.
@@ -198,4 +202,7 @@ Friend Class frmMain
     Private Sub mnuHelpContents_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHelpContents.Click
         Help.ShowHelp(Me, My.Application.Info.DirectoryPath & "\OblaLor.chm")
     End Sub
+
+#Region "Submit, photo and in-house jobs"
+#End Region
 End Class
