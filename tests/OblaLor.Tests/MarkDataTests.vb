@@ -16,17 +16,24 @@ Public Class MarkDataTests
         Return Folder & "\"
     End Function
 
+    ''' <summary>
+    ''' The datasheet is written the way the plot's D-Sheet item writes it (frmPlot.mnuDSht_Click: the
+    ''' station read from the .des file, ExportDsdata into temp.$$$): VB file numbers belong to the
+    ''' assembly that opened the file, so the test cannot open the file for ExportDsdata itself.
+    ''' </summary>
     <Fact>
     Public Sub ExportedDatasheetParsesBackToTheSameFields()
         Dim Folder As String = TempFolder("Monument.dat", "DD;SURVEY DISK" & vbCrLf, "Setting.dat", "07;SET IN TOP OF CONCRETE MONUMENT" & vbCrLf)
         Dim ErrMsg As String = ""
         Dim PrevDesc As Boolean
-        Dim FNum As Short
+        Dim ErrNum As Short
         Dim Start As Integer = 1
         Dim Diffs As New List(Of String)
+        Dim Plot As New frmPlot
 
         SupportFilePath = Folder
-        DesFile = Folder & "DesFile.des"                    'Header only: no azimuth marks to look for
+        gblAppDataFolder = Folder
+        DesFile = Folder & "DesFile.des"
         ClearDescVariable()
         Desc.SSNum = "0000"
         WriteRecord(DesFile, 0, PrevDesc, ErrMsg)
@@ -43,23 +50,31 @@ Public Class MarkDataTests
         Desc.RFP = "P" : Desc.RFPHeight = "5" : Desc.RFPUnits = "CM" : Desc.SurfMag = "N" : Desc.StabOver = "C"
         Desc.Satellite = "Y" : Desc.SatRptDt = "20150612" : Desc.RPDepth = "1.5" : Desc.RPUnits = "FT"
         Desc.MonDate = "19340101" : Desc.MonAgcySymbol = "CGS"
-        Desc.RecHistory = Fmt3("19340101MCGS      19850612GNGS      ", 900)
+        Desc.RecHistory = "19340101MCGS      19850612GNGS      "
         Desc.Condition = "G" : Desc.RcvrDate = "20150612" : Desc.RcvrAgcySymbol = "GEOCAC"
         Desc.BoxScore = "TT1002L35.125    0452312.5SMITH RM 1                    " &
                         "TT1003A512.300   1353030.0SMITH AZ MK                   "
         Desc.HistoricalText = "DESCRIBED BY COAST AND GEODETIC SURVEY 1934" & vbCrLf &
             "THE STATION IS LOCATED ABOUT 3 MI NORTH OF THE TOWN ON THE HIGHEST POINT OF A HILL IN A FIELD, 30 FT EAST OF A FENCE." &
             vbCrLf & vbCrLf & "RECOVERY NOTE BY NATIONAL GEODETIC SURVEY 1985" & vbCrLf & "RECOVERED AS DESCRIBED."
+        WriteRecord(DesFile, 1, PrevDesc, ErrMsg)
+        ReIndex(DesFile, ErrMsg)
+        ReadRecord(DesFile, ErrNum, 1)
         Dim Want As DescType = Desc
 
-        FNum = CShort(FreeFile())
-        FileOpen(FNum, Folder & "sheets.dat", OpenMode.Output)
-        ExportDsdata("TT1001", FNum, ErrMsg)
-        FileClose(FNum)
-        Assert.Equal("", ErrMsg)
+        GetType(frmPlot).GetField("SnapPt", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Plot, 1S)
+        Plot.mnuDSht_Click(Nothing, EventArgs.Empty)
+        Dim Views As New List(Of Form)
+        For Each Frm As Form In Application.OpenForms
+            If TypeOf Frm Is frmEdit Then Views.Add(Frm)
+        Next
+        For Each Frm As Form In Views
+            Frm.Close()
+        Next
+        Plot.Dispose()
         ' Another sheet's line before it: the search must pick the PID's own lines.
         Dim AllLines As New List(Of String) From {"1", " TT0999  PID         -  TT0999"}
-        AllLines.AddRange(File.ReadAllLines(Folder & "sheets.dat"))
+        AllLines.AddRange(File.ReadAllLines(Folder & "temp.$$$"))
         Dim Lines() As String = AllLines.ToArray()
 
         Desc.Designation = "STALE"
