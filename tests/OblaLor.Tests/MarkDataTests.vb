@@ -5,6 +5,20 @@ Imports System.Reflection
 ''' of a .des file, and the datasheet style rules of the description text.
 ''' </summary>
 Public Class MarkDataTests
+    Implements IDisposable
+
+    ' The globals the tests set, put back after each test (xunit makes one instance per test).
+    Private ReadOnly SavedAppData As String = gblAppDataFolder
+    Private ReadOnly SavedSupport As String = SupportFilePath
+    Private ReadOnly SavedDesFile As String = DesFile
+    Private ReadOnly SavedUnits As String = gblUnits
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        gblAppDataFolder = SavedAppData
+        SupportFilePath = SavedSupport
+        DesFile = SavedDesFile
+        gblUnits = SavedUnits
+    End Sub
 
     ''' <summary>A temp folder (ends in "\") holding the given support files.</summary>
     Private Shared Function TempFolder(ParamArray NameAndText() As String) As String
@@ -106,25 +120,20 @@ Public Class MarkDataTests
         Dim OutText As String = ""
         Dim Again As String = ""
         Dim ErrMsg As String = "old"
-        Dim Units As String = gblUnits
 
         SupportFilePath = TempFolder("Abbreviations.txt", "HWY                 HIGHWAY" & vbCrLf)
-        Try
-            gblUnits = "METERS"
-            FormatText("it is 30 ft ne of power pole,  12 FT W of fence AND ABOUT 2 FT HIGHER THAN THE HWY ." & vbCrLf & vbCrLf & vbCrLf &
-                       "OMAHA, NE", OutText, ErrMsg)
-            Assert.Equal("", ErrMsg)
-            Assert.Equal("IT IS 9.1 M (30.0 FT) NORTHEAST OF POWER POLE, 3.7 M (12.0 FT) WEST OF FENCE AND ABOUT 0.6 M (2.0 FT) HIGHER THAN THE HIGHWAY." &
-                         vbCrLf & vbCrLf & "OMAHA, NE", OutText)
-            FormatText(OutText, Again, ErrMsg)                'Formatted text stays as it is
-            Assert.Equal(OutText, Again)
+        gblUnits = "METERS"
+        FormatText("it is 30 ft ne of power pole,  12 FT W of fence AND ABOUT 2 FT HIGHER THAN THE HWY ." & vbCrLf & vbCrLf & vbCrLf &
+                   "OMAHA, NE", OutText, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal("IT IS 9.1 M (30.0 FT) NORTHEAST OF POWER POLE, 3.7 M (12.0 FT) WEST OF FENCE AND ABOUT 0.6 M (2.0 FT) HIGHER THAN THE HIGHWAY." &
+                     vbCrLf & vbCrLf & "OMAHA, NE", OutText)
+        FormatText(OutText, Again, ErrMsg)                    'Formatted text stays as it is
+        Assert.Equal(OutText, Again)
 
-            gblUnits = "FEET"
-            FormatText("IT IS 3 M S OF A TREE.", OutText, ErrMsg)
-            Assert.Equal("IT IS 9.8 FT (3.0 M) SOUTH OF A TREE.", OutText)
-        Finally
-            gblUnits = Units
-        End Try
+        gblUnits = "FEET"
+        FormatText("IT IS 3 M S OF A TREE.", OutText, ErrMsg)
+        Assert.Equal("IT IS 9.8 FT (3.0 M) SOUTH OF A TREE.", OutText)
     End Sub
 
     <Fact>
