@@ -3,7 +3,7 @@
 Public Class MainWindowTests
     <Fact>
     Public Sub LoadOpensTheMainWindowAndSetsTheGlobals()
-        Dim frm As frmMain = OblaLor.My.MyProject.Forms.frmMain
+        Dim frm As New frmMain
         frm.Show()
         Application.DoEvents()
         Assert.EndsWith(Path.DirectorySeparatorChar, gblAppDataFolder)
@@ -13,6 +13,6 @@ Public Class MainWindowTests
         Assert.True(gblTimeOut > 0)
         Assert.False(frm.Pb.Visible)
         Assert.True(frm.mnuSupPhotoRename.CheckOnClick)
-        frm.Hide()
+        frm.Close()
     End Sub
 End Class
