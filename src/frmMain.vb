@@ -180,10 +180,80 @@ Friend Class frmMain
 
     ''' <summary>
     ''' Submits photos (J4). PhotosSubmitted counts the photos sent; frmRecovery reads it after
-    ''' the call.
+    ''' the call. Each chosen photo is shown (frmImage) and described (dlgPicData); it gets the
+    ''' standard name, is cropped (dlgAutoCrop), scaled, labelled and uploaded (SubmitPhotoFile).
+    ''' Photos kept from a failed upload are sent first.
     ''' </summary>
     Public Sub mnuSubPhoto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubPhoto.Click
+        Dim ErrMsg As String = "", strMsg As String = "", strPID As String = "", strDesig As String = ""
+        Dim strDir As String = "", strDate As String = "", strName As String, strLabel As String
+        Dim Lon As Double, Lat As Double, Alt As Double, Bearing As Double, Wd As Integer, Ht As Integer
+        Dim FileDt As Date, TakenDt As Date, dtPhoto As Date, strType As String = ""
+
         PhotosSubmitted = 0
+        If Directory.Exists(gblAppDataFolder & "PhotoUpload") Then
+            For Each strName In Directory.GetFiles(gblAppDataFolder & "PhotoUpload", "*.jpg")
+                If Not UploadSubmission(strName, "Photo", Path.GetFileName(strName), ErrMsg) Then Exit For
+            Next
+        End If
+        With OFD1
+            .Filter = "Photos (*.jpg)|*.jpg"
+            .Title = "Submit Photo"
+            .FileName = ""
+            If Directory.Exists(gblPhotoDir) Then .InitialDirectory = gblPhotoDir
+            .Multiselect = True
+            If .ShowDialog() <> DialogResult.OK Then .Multiselect = False : Exit Sub
+            .Multiselect = False
+        End With
+        For Each strPhoto As String In OFD1.FileNames
+            ' The name gives what it can (PID-DESIG-nDIR-yyyyMMdd); the date comes from the name,
+            ' else the EXIF taken date, else the file date (dlgPicData's DateMethod 1, 2, 3).
+            strPID = FindPid(strPhoto) : strDesig = "" : strDir = "" : strDate = ""
+            ParsePhotoName(strPhoto, strPID, strDesig, strDir, strDate)
+            If strPID = "" AndAlso IsFormLoaded("frmRecovery") AndAlso frmRecovery.Visible Then strPID = UCase(Trim(frmRecovery.cboPid.Text))
+            frmImage.GetExif(strPhoto, Lon, Lat, Alt, Bearing, FileDt, TakenDt, Wd, Ht, strType)
+            frmImage.PicFName = strPhoto
+            frmImage.LoadPic()
+            frmImage.Show()
+            With dlgPicData
+                .Tag = ""
+                .blnExif = (TakenDt <> Nothing)
+                If Date.TryParseExact(strDate, "yyyyMMdd", Globalization.CultureInfo.InvariantCulture, Globalization.DateTimeStyles.None, dtPhoto) Then
+                    .DateMethod = 1
+                ElseIf .blnExif Then
+                    .DateMethod = 2 : dtPhoto = TakenDt
+                Else
+                    .DateMethod = 3 : dtPhoto = FileDt
+                End If
+                .DTPicker1.Value = dtPhoto
+                .txtFileName.Text = strPhoto
+                .txtPid.Text = strPID
+                .optPhotoNum2.Checked = (Val(strDir) = 2)
+                .optPhotoNum3.Checked = (Val(strDir) = 3)
+                .optPhotoNum1.Checked = Not (.optPhotoNum2.Checked Or .optPhotoNum3.Checked)
+                .cboDirection.Text = Mid(strDir, 2)
+                .Image1.Image = New Bitmap(frmImage.Picture2.Image)
+                .ShowDialog()
+            End With
+            If dlgPicData.Tag <> "Okay" Then frmImage.Hide() : Exit For
+            strPID = UCase(Trim(dlgPicData.txtPid.Text))
+            strDesig = Trim(dlgPicData.txtDesignation.Text)
+            strName = StdPhotoName(strPID, strDesig, frmImage.PicNumber, frmImage.PicDirection, frmImage.PicDate)
+            Using Crop As New dlgAutoCrop
+                Dim blnCrop As Boolean = (Crop.ShowDialog() = DialogResult.OK)
+                strLabel = Trim(InputBox("Label written below the photo (blank: no label):", "Submit Photo", strPID & " " & strDesig))
+                If SubmitPhotoFile(strPhoto, strName, If(blnCrop, Crop, Nothing), strLabel, ErrMsg) Then
+                    strMsg &= strName & " submitted." & vbCrLf
+                Else
+                    strMsg &= strName & ": " & ErrMsg & vbCrLf
+                End If
+            End Using
+            frmImage.Hide()
+        Next
+        ' dlgPicData saves changed positions and mark data in the HH, ST, LC, MT, SC and DN files.
+        strMsg &= SendSubmissions("HHFile.txt", "STFile.txt", "LCFile.txt", "MTFile.txt", "SCFile.txt", "DNFile.txt")
+        EndJob()
+        If Trim(strMsg) <> "" Then MsgBox(strMsg, MsgBoxStyle.Information, "Submit Photo")
     End Sub
 
     Private Sub mnuExit_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExit.Click
@@ -204,5 +274,398 @@ Friend Class frmMain
     End Sub
 
 #Region "Submit, photo and in-house jobs"
+    Private Delegate Sub FileCheck(ByRef strFName As String, ByRef strRptFName As String, ByRef ErrMsg As String)
+
+    ''' <summary>
+    ''' Clears the status strip and hides the progress bar after a job.
+    ''' </summary>
+    Private Sub EndJob()
+        sbStatusBar.Items(0).Text = ""
+        sbStatusBar.Items(1).Text = ""
+        Pb.Hide()
+    End Sub
+
+    ''' <summary>
+    ''' The standard photo name PID-DESIG-nDIR-yyyyMMdd.jpg (PID-DESIG-V-yyyyMMdd.jpg for a view,
+    ''' number 6 and above), as ViewPhoto builds it.
+    ''' </summary>
+    Friend Function StdPhotoName(ByVal strPID As String, ByVal strDesig As String, ByVal intNum As Short, ByVal strDir As String, ByVal strDate As String) As String
+        If intNum < 6 Then Return FixPicName(strPID & "-" & strDesig & "-" & intNum & strDir & "-" & strDate & ".jpg")
+        Return FixPicName(strPID & "-" & strDesig & "-V-" & strDate & ".jpg")
+    End Function
+
+    ''' <summary>
+    ''' Submits one photo (J4). Unless mnuSupPhotoRename is checked the photo is renamed strName in
+    ''' its folder (strPhoto follows). A copy named strName is made in the data folder's PhotoUpload
+    ''' folder, cut by Crop's margins (none when Crop is Nothing), scaled and cut to 1024 x 768,
+    ''' labelled with strLabel (none when "") and uploaded; PhotosSubmitted counts it once sent. A
+    ''' copy that could not be sent stays in PhotoUpload for the next submission.
+    ''' </summary>
+    Friend Function SubmitPhotoFile(ByRef strPhoto As String, ByVal strName As String, ByVal Crop As dlgAutoCrop, ByVal strLabel As String, ByRef ErrMsg As String) As Boolean
+        Dim strCopy As String = gblAppDataFolder & "PhotoUpload" & Path.DirectorySeparatorChar & strName
+        Dim blnDone As Boolean
+        ErrMsg = ""
+        Try
+            If Not mnuSupPhotoRename.Checked AndAlso Path.GetFileName(strPhoto) <> strName Then
+                If File.Exists(Path.Combine(Path.GetDirectoryName(strPhoto), strName)) Then
+                    ErrMsg = strName & " exists already!"
+                    Return False
+                End If
+                File.Move(strPhoto, Path.Combine(Path.GetDirectoryName(strPhoto), strName))
+                strPhoto = Path.Combine(Path.GetDirectoryName(strPhoto), strName)
+            End If
+            Directory.CreateDirectory(gblAppDataFolder & "PhotoUpload")
+            File.Copy(strPhoto, strCopy, True)
+            If Crop IsNot Nothing Then CropPhoto(strCopy, CInt(Val(Crop.tbLtSide.Text)), CInt(Val(Crop.tbRtSide.Text)), CInt(Val(Crop.tbTop.Text)), CInt(Val(Crop.tbBottom.Text)), blnDone)
+            ResizePhoto(strCopy, blnDone)
+            ' A scaled photo can still be taller than 768 (or 1024 upright): it is cut around the centre.
+            CropPhoto(strCopy, 0, 0, 0, 0, blnDone)
+            If strLabel <> "" Then InsertLabel(strCopy, strLabel)
+        Catch ex As Exception
+            ErrMsg = ex.Message
+            Return False
+        End Try
+        If Not UploadSubmission(strCopy, "Photo", strName, ErrMsg) Then Return False
+        PhotosSubmitted += 1
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Uploads strFile as strRemote, as the recovery upload sends DesFile.des: to
+    ''' incoming/OblaLor/strKind/ on the primary upload host (setting "PrimaryUploadHost"), or, once
+    ''' the primary has failed (blnNOSOL), to OblaLor/strKind/ on the backup host
+    ''' ("BackupUploadHost"). A file sent is logged in gblArrLogFName(7) and deleted; a file not
+    ''' sent is kept and ErrMsg says why. Returns True when sent.
+    ''' </summary>
+    Friend Function UploadSubmission(ByVal strFile As String, ByVal strKind As String, ByVal strRemote As String, ByRef ErrMsg As String) As Boolean
+        Dim strResp As String = "", FNum As Integer
+        ErrMsg = ""
+        If blnWorkOffline Then
+            ErrMsg = "Working offline: kept for later transmission."
+            Return False
+        End If
+        If Not blnNOSOL Then
+            FtpUpldFile("anonymous", GetUserName() & "@" & My.Computer.Name, "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "PrimaryUploadHost", "ftp.primary-upload.example") & "/incoming/OblaLor/" & strKind & "/" & strRemote, strFile, strResp, ErrMsg)
+            If ErrMsg <> "" Then blnNOSOL = True : connectedflag = False
+        End If
+        If blnNOSOL Then
+            FtpUpldFile("anonymous", "anonymous", "ftp://" & GetSetting(My.Application.Info.Title, "Settings", "BackupUploadHost", "ftp.backup-upload.example") & "/OblaLor/" & strKind & "/" & strRemote, strFile, strResp, ErrMsg)
+        End If
+        If ErrMsg <> "" Then
+            ErrMsg = "FTP Problem (" & ErrMsg & "): kept for later transmission."
+            Return False
+        End If
+        FNum = FreeFile()
+        FileOpen(FNum, gblArrLogFName(7), OpenMode.Append)
+        PrintLine(FNum, Format(Now, "MM/dd/yy") & "  " & strKind & "/" & strRemote & "  " & Path.GetFileName(strFile))
+        FileClose(FNum)
+        File.Delete(strFile)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Sends each named file of the data folder that holds data (e.g. HHFile.txt as
+    ''' MMdd-HHmmss-hh.txt to the HH folder, Photopr.txt as …-photopr.txt to Photopr) through
+    ''' UploadSubmission. Returns a line per file: submitted, or kept and why; "" when none had data.
+    ''' </summary>
+    Friend Function SendSubmissions(ByVal ParamArray arrNames() As String) As String
+        Dim strMsg As String = "", strKind As String, ErrMsg As String = ""
+        For Each strName As String In arrNames
+            If File.Exists(gblAppDataFolder & strName) AndAlso FileLen(gblAppDataFolder & strName) > 0 Then
+                strKind = Replace(Replace(strName, "File.txt", ""), ".txt", "")
+                If UploadSubmission(gblAppDataFolder & strName, strKind, Format(Now, "MMdd-HHmmss") & "-" & LCase(strKind) & ".txt", ErrMsg) Then
+                    strMsg &= strName & " submitted." & vbCrLf
+                Else
+                    strMsg &= strName & ": " & ErrMsg & vbCrLf
+                End If
+            End If
+        Next
+        Return strMsg
+    End Function
+
+    ''' <summary>
+    ''' Shows the result of a submission, or that the dialog saved nothing.
+    ''' </summary>
+    Private Sub ShowSubmitted(ByVal strMsg As String, ByVal strCaption As String)
+        EndJob()
+        If strMsg = "" Then strMsg = "Nothing was saved to submit."
+        MsgBox(strMsg, MsgBoxStyle.Information, strCaption)
+    End Sub
+
+    ''' <summary>
+    ''' Appends the photo-trouble report of dlgBadPhoto, PID|lat|lon|IID|problem (the layout
+    ''' ChkPhotoProblemFile reads), to Photopr.txt in the data folder.
+    ''' </summary>
+    Friend Sub SaveBadPhotoReport()
+        Dim FNum As Integer = FreeFile()
+        With dlgBadPhoto
+            FileOpen(FNum, gblAppDataFolder & "Photopr.txt", OpenMode.Append)
+            PrintLine(FNum, UCase(Trim(.txtPid.Text)) & "|" & Desc.Hemi1 & Trim(RemNull(Desc.Latitude)) & "|" & Desc.Hemi2 & Trim(RemNull(Desc.Longitude)) & "|" &
+                      Trim(Mid(.lstChoices.SelectedItem, 51)) & "|" & .Controls.Find("rb" & .intOptionSelected, True)(0).Text)
+            FileClose(FNum)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Appends the new agency name request of dlgNewAgcyName to AgcyFile.txt in the data folder:
+    ''' name|type|email|requester|country|state|county.
+    ''' </summary>
+    Friend Sub SaveAgcyRequest()
+        Dim FNum As Integer = FreeFile()
+        With dlgNewAgcyName
+            FileOpen(FNum, gblAppDataFolder & "AgcyFile.txt", OpenMode.Append)
+            PrintLine(FNum, Trim(.txtAgcyName.Text) & "|" & Trim(.cboAgcyType.Text) & "|" & Trim(.txtEmailAddress.Text) & "|" & Trim(.txtYourName.Text) & "|" &
+                      Trim(.cboCountry.Text) & "|" & Trim(.cboState.Text) & "|" & Trim(.cboCounty.Text))
+            FileClose(FNum)
+        End With
+    End Sub
+
+    Private Sub mnuSubPhotoTrouble_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubPhotoTrouble.Click
+        dlgBadPhoto.Tag = ""
+        dlgBadPhoto.ShowDialog()
+        If dlgBadPhoto.Tag = "Okay" Then SaveBadPhotoReport()
+        ShowSubmitted(SendSubmissions("Photopr.txt"), "Photo Trouble")
+    End Sub
+
+    Private Sub mnuSubHH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubHH.Click
+        dlgLatLonHH.ShowDialog()
+        ShowSubmitted(SendSubmissions("HHFile.txt", "DNFile.txt", "STFile.txt", "LCFile.txt", "MTFile.txt", "SCFile.txt"), "Hand-held Position")
+    End Sub
+
+    Private Sub mnuSubCounty_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubCounty.Click
+        dlgChangeCounty.ShowDialog()
+        ShowSubmitted(SendSubmissions("CTFile.txt"), "State/County Change")
+    End Sub
+
+    Private Sub mnuSubTextProblem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubTextProblem.Click
+        dlgTextProblem.ShowDialog()
+        ShowSubmitted(SendSubmissions("TXFile.txt"), "Text Problem")
+    End Sub
+
+    Private Sub mnuSubAgcyName_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuSubAgcyName.Click
+        dlgNewAgcyName.Tag = ""
+        dlgNewAgcyName.ShowDialog()
+        If dlgNewAgcyName.Tag = "Okay" Then SaveAgcyRequest()
+        ShowSubmitted(SendSubmissions("AgcyFile.txt"), "New Agency Name")
+    End Sub
+
+    Private Sub mnuViewIDBPhotos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewIDBPhotos.Click
+        Dim ErrMsg As String = ""
+        Dim strPID As String = UCase(Trim(InputBox("PID of the mark:", "View IDB Photos")))
+        If strPID = "" Then Exit Sub
+        ViewWebPhoto(strPID, gblTimeOut, ErrMsg)
+        EndJob()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "View IDB Photos")
+    End Sub
+
+    Private Sub mnuComparePhotos_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuComparePhotos.Click
+        Dim ErrMsg As String = ""
+        ListPhotosHDIDB(ErrMsg)
+        EndJob()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Compare Photos")
+    End Sub
+
+    ''' <summary>
+    ''' J29: the photo is shown in frmImage, whose Edit menu resizes, crops and labels it.
+    ''' </summary>
+    Private Sub mnuPreparePhoto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPreparePhoto.Click
+        Dim strDir As String = "", strDate As String = ""
+        With OFD1
+            .Filter = "Photos (*.jpg)|*.jpg"
+            .Title = "Prepare a Photo"
+            .FileName = ""
+            If Directory.Exists(gblPhotoDir) Then .InitialDirectory = gblPhotoDir
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
+        End With
+        With frmImage
+            .PicPid = "" : .picDesig = ""
+            ParsePhotoName(OFD1.FileName, .PicPid, .picDesig, strDir, strDate)
+            .PicFName = OFD1.FileName
+            .LoadPic()
+            .Show()
+            .BringToFront()
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Picks a submitted file (OFD1), runs Check on it and shows the report it wrote.
+    ''' </summary>
+    Private Sub RunFileCheck(ByVal Check As FileCheck, ByVal strCaption As String)
+        Dim strFile As String, strRpt As String = "", ErrMsg As String = ""
+        With OFD1
+            .Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"
+            .Title = strCaption
+            .FileName = ""
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
+            strFile = .FileName
+        End With
+        Check(strFile, strRpt, ErrMsg)
+        ShowReport(strRpt, True, strCaption, ErrMsg)
+    End Sub
+
+    ''' <summary>
+    ''' Ends a job: shows ErrMsg when set, else the report (a file when blnIsFile, else text).
+    ''' </summary>
+    Private Sub ShowReport(ByVal strRpt As String, ByVal blnIsFile As Boolean, ByVal strCaption As String, ByVal ErrMsg As String)
+        EndJob()
+        If ErrMsg <> "" Then
+            MsgBox(ErrMsg, MsgBoxStyle.Exclamation, strCaption)
+        Else
+            ViewFile(strRpt, blnIsFile, 0, strCaption)
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The .dat checks read the datasheet file open for offline work; File > Open datasheet file is
+    ''' offered when none is. Returns the file name without its extension, "" when none is open.
+    ''' </summary>
+    Private Function DatFileBase() As String
+        If DatFile = "" Then mnuOpenDat.PerformClick()
+        If DatFile = "" OrElse arrDsDataIndex Is Nothing Then
+            MsgBox("Open a datasheet file first (File > Open datasheet file).", MsgBoxStyle.Exclamation)
+            Return ""
+        End If
+        Return Strings.Left(DatFile, Len(DatFile) - 4)
+    End Function
+
+    ''' <summary>
+    ''' Reads a PID file (one PID a line) picked with OFD1; Nothing when cancelled.
+    ''' </summary>
+    Private Function PickPidFile(ByVal strCaption As String) As String()
+        Dim arrPids() As String = Nothing, ErrMsg As String = ""
+        With OFD1
+            .Filter = "PID files (*.txt)|*.txt|All files (*.*)|*.*"
+            .Title = strCaption
+            .FileName = ""
+            If .ShowDialog() <> DialogResult.OK Then Return Nothing
+        End With
+        FTA(OFD1.FileName, arrPids, "", ErrMsg)
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, strCaption) : Return Nothing
+        Pb.Maximum = UBound(arrPids) + 1
+        Pb.Value = 0
+        Pb.Visible = True
+        Return arrPids
+    End Function
+
+    Private Sub mnuChkCountyFile_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkCountyFile.Click
+        RunFileCheck(AddressOf ChkCountyFile, "Check County File")
+    End Sub
+
+    Private Sub mnuChkLogoCode_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkLogoCode.Click
+        RunFileCheck(AddressOf ChkLogoCode, "Check Logo Code File")
+    End Sub
+
+    Private Sub mnuChkFPR_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkFPR.Click
+        RunFileCheck(AddressOf ChkFPR, "Check FPR File")
+    End Sub
+
+    Private Sub mnuChkMarkType_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkMarkType.Click
+        RunFileCheck(AddressOf ChkMarkType, "Check Mark Type File")
+    End Sub
+
+    Private Sub mnuChkSetCode_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkSetCode.Click
+        RunFileCheck(AddressOf CkkSetCode, "Check Setting Code File")
+    End Sub
+
+    Private Sub mnuChkDesignation_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkDesignation.Click
+        RunFileCheck(AddressOf ChkDesignation, "Check Designation File")
+    End Sub
+
+    Private Sub mnuChkStamping_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkStamping.Click
+        RunFileCheck(AddressOf ChkStamping, "Check Stamping File")
+    End Sub
+
+    Private Sub mnuChkTextReports_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkTextReports.Click
+        RunFileCheck(AddressOf ChkTextReports, "Check Text Reports")
+    End Sub
+
+    Private Sub mnuHHDiscrep_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHHDiscrep.Click
+        RunFileCheck(AddressOf HHDiscrep, "HH Discrepancies")
+    End Sub
+
+    Private Sub mnuChkPhotoProblems_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuChkPhotoProblems.Click
+        Dim strRpt As String = "", ErrMsg As String = ""
+        ChkPhotoProblemFile(strRpt, gblTimeOut, ErrMsg)
+        ShowReport(strRpt, True, "Check Photo Problem File", ErrMsg)
+    End Sub
+
+    Private Sub mnuDupRecReports_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDupRecReports.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = "", intNum As Integer
+        If strBase = "" Then Exit Sub
+        DupRecReports(DatFile, strBase & "-DupRec.txt", intNum, ErrMsg)
+        ShowReport(strBase & "-DupRec.txt", True, "Duplicate recoveries: " & intNum & " PIDs", ErrMsg)
+    End Sub
+
+    Private Sub mnuFindBadChar_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFindBadChar.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = "", intNum As Integer
+        If strBase = "" Then Exit Sub
+        FindBadChar(DatFile, strBase & "-BadChar.txt", strBase & "-BadChar.rpt", intNum, ErrMsg)
+        ShowReport(strBase & "-BadChar.rpt", True, "Bad characters: " & intNum & " PIDs", ErrMsg)
+    End Sub
+
+    Private Sub mnuFindBadFormat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFindBadFormat.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = "", intNum As Integer
+        If strBase = "" Then Exit Sub
+        Dim arrPar() As String = Split(InputBox("Percent of short note lines allowed, and the length of a short line:", "Find Bad Format", "50,40") & ",", ",")
+        If Val(arrPar(1)) <= 0 Then Exit Sub
+        FindBadFormat(DatFile, strBase & "-BadFormat.txt", CSng(Val(arrPar(0))), CInt(Val(arrPar(1))), intNum, ErrMsg)
+        ShowReport(strBase & "-BadFormat.txt", True, "Bad format: " & intNum & " PIDs", ErrMsg)
+    End Sub
+
+    Private Sub mnuFindWhiteSpace_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFindWhiteSpace.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = "", intNum As Integer
+        If strBase = "" Then Exit Sub
+        FindWhiteSpace(DatFile, strBase & "-WhiteSpace.txt", intNum, ErrMsg)
+        ShowReport(strBase & "-WhiteSpace.txt", True, "Blank note lines: " & intNum & " PIDs", ErrMsg)
+    End Sub
+
+    Private Sub mnuFindNoMkType_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFindNoMkType.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = "", intNum As Integer
+        If strBase = "" Then Exit Sub
+        FindNoMkType(DatFile, strBase & "-NoMkType.txt", intNum, ErrMsg)
+        ShowReport(strBase & "-NoMkType.txt", True, "No mark type: " & intNum & " PIDs", ErrMsg)
+    End Sub
+
+    Private Sub mnuFindZeroSetClass_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuFindZeroSetClass.Click
+        Dim strBase As String = DatFileBase(), ErrMsg As String = ""
+        If strBase = "" Then Exit Sub
+        FindZeroSetClass(DatFile, strBase & "-ZeroSetClass.txt", ErrMsg)
+        ShowReport(strBase & "-ZeroSetClass.txt", True, "Setting 0 with a mark type", ErrMsg)
+    End Sub
+
+    Private Sub mnuCheckSPC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCheckSPC.Click
+        Dim strRpt As String = "", ErrMsg As String = ""
+        If DatFileBase() = "" Then Exit Sub
+        CheckSPC(strRpt, ErrMsg)
+        ShowReport(strRpt, False, "SPC Zone Check", ErrMsg)
+    End Sub
+
+    Private Sub mnuGetPosEllipHts_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGetPosEllipHts.Click
+        Dim strData As String = "", ErrMsg As String = ""
+        Dim arrPids() As String = PickPidFile("Positions and Ellipsoid Heights")
+        If arrPids Is Nothing Then Exit Sub
+        ' The routine skips a list with only index 0: a single PID gets a blank entry after it.
+        If UBound(arrPids) = 0 Then ReDim Preserve arrPids(1)
+        GetPosEllipHts(arrPids, strData, gblTimeOut, ErrMsg)
+        ShowReport(strData, False, "Positions and Ellipsoid Heights", ErrMsg)
+    End Sub
+
+    Private Sub mnuGetPhotoList_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGetPhotoList.Click
+        Dim strReport As String = "", ErrMsg As String = ""
+        Dim arrPids() As String = PickPidFile("Photos in the IDB")
+        If arrPids Is Nothing Then Exit Sub
+        GetPhotoList(arrPids, strReport, gblTimeOut, ErrMsg)
+        ShowReport(strReport, False, "Photos in the IDB", "")
+    End Sub
+
+    Private Sub mnuDelPhotosLoaded_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDelPhotosLoaded.Click
+        Dim strRpt As String, ErrMsg As String = ""
+        FBD1.Description = "Photo folder"
+        If FBD1.ShowDialog() <> DialogResult.OK Then Exit Sub
+        If MsgBox("Delete the photos of " & FBD1.SelectedPath & " that are already in the IDB?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Delete Photos Loaded") <> MsgBoxResult.Yes Then Exit Sub
+        strRpt = Path.Combine(FBD1.SelectedPath, "PhotosDeleted.txt")
+        DelPhotosAlreadyLoaded(strRpt, FBD1.SelectedPath & Path.DirectorySeparatorChar, gblTimeOut, ErrMsg)
+        ShowReport(strRpt, True, "Photos Deleted", ErrMsg)
+    End Sub
 #End Region
 End Class
