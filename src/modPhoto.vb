@@ -747,7 +747,7 @@ L0:
             gr.DrawString(strLabel2, title_font, Brushes.Black, lblRect, sf)
         End If
 
-        TgtBmp.Save(PicFName)
+        TgtBmp.Save(PicFName, Imaging.ImageFormat.Jpeg)
         gr.Dispose()
 
         Return True

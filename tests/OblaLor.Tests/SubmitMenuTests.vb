@@ -1,0 +1,217 @@
+Imports System.Drawing
+Imports System.Drawing.Imaging
+Imports System.Linq
+
+''' <summary>
+''' The main window's submit, photo and in-house jobs (J4-J11, J25, J29) against the stand-in of
+''' stubs/AgencyServer, whose FTP receiver is saved as both upload hosts.
+''' </summary>
+Public Class SubmitMenuTests
+    Implements IClassFixture(Of AgencyServerFixture), IDisposable
+    Private ReadOnly srv As AgencyStub
+    Private ReadOnly tmp As String
+    Private ReadOnly frm As frmMain = OblaLor.My.MyProject.Forms.frmMain
+
+    Public Sub New(f As AgencyServerFixture)
+        srv = f.Server
+        frm.Show()
+        Application.DoEvents()
+        tmp = Path.Combine(Path.GetTempPath(), "OblaLorSubmit-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(tmp)
+        gblAppDataFolder = tmp & Path.DirectorySeparatorChar
+        gblArrLogFName(7) = Path.Combine(tmp, "log7.txt")
+        SetUploadHosts("127.0.0.1:" & srv.FtpPort)
+        frm.blnNOSOL = False
+        modFU.blnWorkOffline = False
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        DeleteSetting(OblaLor.My.Application.Info.Title, "Settings", "PrimaryUploadHost")
+        DeleteSetting(OblaLor.My.Application.Info.Title, "Settings", "BackupUploadHost")
+        frm.blnNOSOL = False
+        frm.Hide()
+    End Sub
+
+    Private Shared Sub SetUploadHosts(strHost As String)
+        SaveSetting(OblaLor.My.Application.Info.Title, "Settings", "PrimaryUploadHost", strHost)
+        SaveSetting(OblaLor.My.Application.Info.Title, "Settings", "BackupUploadHost", strHost)
+    End Sub
+
+    ''' <summary>The files received in the FTP folder strDir.</summary>
+    Private Function Received(strDir As String) As String()
+        Return Directory.GetFiles(Path.Combine(srv.FtpDir, strDir))
+    End Function
+
+    Private Shared Function LoadImage(strFile As String) As Image
+        Return Image.FromStream(New MemoryStream(File.ReadAllBytes(strFile)))
+    End Function
+
+    Private Shared Sub MakePhoto(strFile As String, intWd As Integer, intHt As Integer)
+        Using bmp As New Bitmap(intWd, intHt)
+            Using gr As Graphics = Graphics.FromImage(bmp)
+                gr.Clear(Color.Gray)
+            End Using
+            bmp.Save(strFile, ImageFormat.Jpeg)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J4_SubmitPhoto_RenamesCropsScalesLabelsAndUploads()
+        Directory.CreateDirectory(Path.Combine(tmp, "photos"))
+        Dim strPhoto As String = Path.Combine(tmp, "photos", "IMG_0001.jpg"), ErrMsg As String = ""
+        MakePhoto(strPhoto, 2000, 1500)
+        frm.mnuSupPhotoRename.Checked = False
+        PhotosSubmitted = 0
+        Dim strName As String = frm.StdPhotoName("TT1001", "SMITH", 3, "NE", "20250102")
+        Assert.Equal("TT1001-SMITH-3NE-20250102.jpg", strName)
+
+        Using Crop As New dlgAutoCrop
+            Crop.tbLtSide.Text = "100"
+            Assert.True(frm.SubmitPhotoFile(strPhoto, strName, Crop, "TT1001 SMITH", ErrMsg), ErrMsg)
+        End Using
+        Assert.Equal(Path.Combine(tmp, "photos", strName), strPhoto)
+        Assert.True(File.Exists(strPhoto))
+        Assert.Equal(1, PhotosSubmitted)
+        ' 1900 x 1500 after the margin, scaled to 1024 x 808, cut to 1024 x 768, white label band below.
+        Using img As Image = LoadImage(Path.Combine(srv.FtpDir, "incoming", "OblaLor", "Photo", strName))
+            Assert.Equal(ImageFormat.Jpeg.Guid, img.RawFormat.Guid)
+            Assert.Equal({1024, 768}, {img.Width, img.Height})
+            Assert.True(CType(img, Bitmap).GetPixel(1, 766).R > 230)
+        End Using
+        Assert.Empty(Directory.GetFiles(Path.Combine(tmp, "PhotoUpload")))
+        Assert.Contains("Photo/" & strName, File.ReadAllText(gblArrLogFName(7)))
+    End Sub
+
+    <Fact>
+    Public Sub J7_PhotoTrouble_WritesThePrLineAndSendsIt()
+        Dim ErrMsg As String = ""
+        modMarkData.GetMkData("TT1001", ErrMsg)
+        Assert.Equal("", ErrMsg)
+        With OblaLor.My.MyProject.Forms.dlgBadPhoto
+            .txtPid.Text = "TT1001"
+            .lstChoices.Items.Clear()
+            .lstChoices.Items.Add(Fmt3("TT1001-SMITH-2-20150612.jpg", 50) & "5002")
+            .lstChoices.SelectedIndex = 0
+            .intOptionSelected = 5
+        End With
+        frm.SaveBadPhotoReport()
+        Assert.Contains("Photopr.txt submitted.", frm.SendSubmissions("Photopr.txt"))
+        Dim arrSent() As String = Received(Path.Combine("incoming", "OblaLor", "Photopr"))
+        Assert.Single(arrSent)
+        Assert.EndsWith("pr.txt", arrSent(0))
+        Assert.Equal("TT1001|N420530.12345|W0723510.12128|5002|Poor quality", File.ReadAllText(arrSent(0)).TrimEnd())
+        Assert.False(File.Exists(gblAppDataFolder & "Photopr.txt"))
+    End Sub
+
+    ''' <summary>
+    ''' J8 (J9 and J10 send their CT/TX files the same way): the saved HH record is kept while no
+    ''' upload host answers, and sent (then deleted and logged) once one does.
+    ''' </summary>
+    <Fact>
+    Public Sub J8_HandHeldPosition_IsSavedKeptOnFailureAndSent()
+        Using dlg As New dlgLatLonHH
+            dlg.rbDDMMSSs.Checked = True
+            dlg.cboAgcy.Text = "TESTAG"
+            dlg.txtPid.Text = "TT1001"
+            dlg.txtDesignation.Text = "SMITH"
+            dlg.txtHemi1.Text = "N" : dlg.txtNewLat.Text = "420530.12"
+            dlg.txtHemi2.Text = "W" : dlg.txtNewLon.Text = "0723510.12"
+            GetType(dlgLatLonHH).GetMethod("OK_Button_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dlg, {Nothing, EventArgs.Empty})
+        End Using
+        Assert.True(File.Exists(gblAppDataFolder & "HHFile.txt"))
+
+        SetUploadHosts("127.0.0.1:1")
+        Assert.Contains("HHFile.txt: FTP Problem", frm.SendSubmissions("HHFile.txt"))
+        Assert.True(File.Exists(gblAppDataFolder & "HHFile.txt"))
+        Assert.True(frm.blnNOSOL)
+
+        frm.blnNOSOL = False
+        SetUploadHosts("127.0.0.1:" & srv.FtpPort)
+        Assert.Contains("HHFile.txt submitted.", frm.SendSubmissions("HHFile.txt", "CTFile.txt"))
+        Dim arrSent() As String = Received(Path.Combine("incoming", "OblaLor", "HH"))
+        Assert.Single(arrSent)
+        Assert.Matches("^\d{4}-\d{6}-hh\.txt$", Path.GetFileName(arrSent(0)))
+        Assert.Equal("TT1001|SMITH|N420530.12|W0723510.12|HH1|TESTAG", File.ReadAllText(arrSent(0)).TrimEnd())
+        Assert.False(File.Exists(gblAppDataFolder & "HHFile.txt"))
+        Assert.Contains("HH/" & Path.GetFileName(arrSent(0)), File.ReadAllText(gblArrLogFName(7)))
+    End Sub
+
+    <Fact>
+    Public Sub J11_NewAgencyName_RequestIsWrittenAndSent()
+        With OblaLor.My.MyProject.Forms.dlgNewAgcyName
+            .txtAgcyName.Text = "TEST COUNTY SURVEYOR"
+            .cboAgcyType.Text = "COUNTY"
+            .txtEmailAddress.Text = "lee@example.org"
+            .txtYourName.Text = "Lee Sample"
+            .cboCountry.Text = "US" : .cboState.Text = "MD" : .cboCounty.Text = "HOWARD"
+        End With
+        frm.SaveAgcyRequest()
+        Assert.Contains("AgcyFile.txt submitted.", frm.SendSubmissions("AgcyFile.txt"))
+        Dim arrSent() As String = Received(Path.Combine("incoming", "OblaLor", "Agcy"))
+        Assert.Equal("TEST COUNTY SURVEYOR|COUNTY|lee@example.org|Lee Sample|US|MD|HOWARD", File.ReadAllText(arrSent(0)).TrimEnd())
+    End Sub
+
+    <Fact>
+    Public Sub J5_ViewIDBPhotos_OffersTheMarksPhotos()
+        Dim arrOffered As New List(Of String), ErrMsg As String = ""
+        ' The list is read and cancelled as soon as it shows, so no photo is fetched.
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   If OblaLor.My.MyProject.Forms.frmListings.Visible Then
+                                       For Each o As Object In OblaLor.My.MyProject.Forms.frmListings.lstChoices.Items
+                                           arrOffered.Add(CStr(o))
+                                       Next
+                                       OblaLor.My.MyProject.Forms.frmListings.cmdCancel.PerformClick()
+                                   End If
+                               End Sub
+        Watch.Start()
+        ViewWebPhoto("TT1001", 30, ErrMsg)
+        Watch.Stop()
+        Assert.Equal("", ErrMsg)
+        Assert.Equal({Fmt3("TT1001-SMITH-1-20150612.jpg", 50) & "5001", Fmt3("TT1001-SMITH-2-20150612.jpg", 50) & "5002"}, arrOffered.ToArray)
+    End Sub
+
+    <Fact>
+    Public Sub J6_ComparePhotos_GridPlaceholderIsBesideTheProgram()
+        Using img As Image = LoadImage(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath), "1photo.png"))
+            Assert.Equal(ImageFormat.Png.Guid, img.RawFormat.Guid)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J29_PreparePhoto_CropsAndLabelsOnTwoLinesAsJpeg()
+        Dim strPhoto As String = Path.Combine(tmp, "TT1005-K_12-1-20240501.jpg"), blnCropped As Boolean
+        MakePhoto(strPhoto, 1100, 700)
+        CropPhoto(strPhoto, 50, 50, 0, 0, blnCropped)
+        Assert.True(blnCropped)
+        ' Longer than 8% of the 1000-pixel width: two lines split at the comma, 40 more rows.
+        Assert.True(InsertLabel(strPhoto, "TT1005 K 12 BENCH MARK DISK SET IN THE TOP OF A CONCRETE POST, LOOKING NORTH FROM THE ROAD"))
+        Using img As Image = LoadImage(strPhoto)
+            Assert.Equal(ImageFormat.Jpeg.Guid, img.RawFormat.Guid)
+            Assert.Equal({1000, 740}, {img.Width, img.Height})
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub J25_InHouseFindBadChar_ReportsTheBadStationOnly()
+        Dim strDat As String = Path.Combine(tmp, "sheets.dat")
+        File.WriteAllLines(strDat, {"1        SHEET 1",
+                                    "TT1001 " & "  PID  " & Space(10) & "TT1001",
+                                    "TT1001 'THE MARK IS set IN ROCK.",
+                                    "1        SHEET 2",
+                                    "TT1002 " & "  PID  " & Space(10) & "TT1002",
+                                    "TT1002 'THE MARK IS SET IN ROCK.",
+                                    "1"})
+        frm.DatFile = strDat
+        arrDsDataIndex = {"TT1001", "TT1002"}
+        frm.mnuFindBadChar.PerformClick()
+        Application.DoEvents()
+        Dim arrRpt() As String = File.ReadAllLines(Path.Combine(tmp, "sheets-BadChar.rpt"))
+        Assert.Equal({"TT1001  s e t "}, arrRpt)
+        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Assert.StartsWith("TT1001  s e t", Viewer.txtEdit.Text)
+        Viewer.Close()
+        Assert.False(frm.Pb.Visible)
+        frm.DatFile = ""
+    End Sub
+End Class
