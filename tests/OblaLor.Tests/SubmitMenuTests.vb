@@ -11,11 +11,13 @@ Public Class SubmitMenuTests
     Private ReadOnly srv As AgencyStub
     Private ReadOnly tmp As String
     Private ReadOnly frm As frmMain = OblaLor.My.MyProject.Forms.frmMain
+    Private ReadOnly strOldFolder As String, strOldLog As String
 
     Public Sub New(f As AgencyServerFixture)
         srv = f.Server
         frm.Show()
         Application.DoEvents()
+        strOldFolder = gblAppDataFolder : strOldLog = gblArrLogFName(7)
         tmp = Path.Combine(Path.GetTempPath(), "OblaLorSubmit-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(tmp)
         gblAppDataFolder = tmp & Path.DirectorySeparatorChar
@@ -29,7 +31,12 @@ Public Class SubmitMenuTests
         DeleteSetting(OblaLor.My.Application.Info.Title, "Settings", "PrimaryUploadHost")
         DeleteSetting(OblaLor.My.Application.Info.Title, "Settings", "BackupUploadHost")
         frm.blnNOSOL = False
+        gblAppDataFolder = strOldFolder : gblArrLogFName(7) = strOldLog
         frm.Hide()
+        Try
+            Directory.Delete(tmp, True)
+        Catch
+        End Try
     End Sub
 
     Private Shared Sub SetUploadHosts(strHost As String)
