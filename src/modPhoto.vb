@@ -986,7 +986,7 @@ L0:
                     PoznanC = ""
                 End If
                 With frmDataGridView
-                    .DGV.Rows.Add(False, System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\1photo.png"), PicList(j), False, System.Drawing.Image.FromFile(My.Application.Info.DirectoryPath & "\1photo.png"), PID(j), intDirection(j), PoznanC)
+                    .DGV.Rows.Add(False, System.Drawing.Image.FromFile(Path.Combine(My.Application.Info.DirectoryPath, "1photo.png")), PicList(j), False, System.Drawing.Image.FromFile(Path.Combine(My.Application.Info.DirectoryPath, "1photo.png")), PID(j), intDirection(j), PoznanC)
                     If PID(j) <> " " Then
                         Print(intFilenum, Fmt3((PicList(j)), 40) & "  " & Fmt3(PID(j), 40))
                         Print(intFilenum, " " & Fmt(intDirection(j), "#####0"))
@@ -1021,7 +1021,7 @@ L0:
                 ' check in column 3 collects the column 6 value for the clipboard.
                 For Each MyDGV_row As DataGridViewRow In frmDataGridView.DGV.Rows
                     If MyDGV_row.Cells(0).Value = True Then
-                        FileIO.FileSystem.DeleteFile(MyDGV_row.Cells(2).Value, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+                        FileIO.FileSystem.DeleteFile(gblPhotoDir & MyDGV_row.Cells(2).Value, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
                         intFileCnt += 1
                     End If
                     'Add the IID to the list
