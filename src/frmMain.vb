@@ -69,6 +69,360 @@ Friend Class frmMain
     End Sub
 
 #Region "Recovery, datasheet, plot, conversion and tool jobs"
+    ''' <summary>J1: the main window hides while frmRecovery is open; frmRecovery shows it again on close.</summary>
+    Private Sub mnuNewRecovery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuNewRecovery.Click
+        Me.Hide()
+        frmRecovery.Show()
+    End Sub
+
+    ''' <summary>J2: pick a saved station of DesFile and open it through EditDescription.</summary>
+    Private Sub mnuEditRecovery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditRecovery.Click
+        If Not PickRecoveries("Select the Station to Edit", False) Then Exit Sub
+        If frmSelectPoints.Tag = "Okay" AndAlso frmSelectPoints.lstPoints.SelectedIndex >= 0 Then
+            EditDescription(CShort(Val(frmSelectPoints.lstPoints.SelectedItem)))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' J28: Okay shows the preliminary datasheets of the selected stations, Delete removes them
+    ''' from DesFile, Insert starts a new recovery.
+    ''' </summary>
+    Private Sub mnuDsOfRecoveries_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDsOfRecoveries.Click
+        Dim ErrMsg As String = ""
+        Dim arrSSN As New List(Of Short)
+        If Not PickRecoveries("Select Points to Print", True) Then Exit Sub
+        For Each s As Object In frmSelectPoints.lstPoints.SelectedItems
+            arrSSN.Add(CShort(Val(s)))
+        Next
+        Select Case frmSelectPoints.Tag
+            Case "Okay"
+                If arrSSN.Count = 0 Then Exit Sub
+                ExportRecoveryDatasheets(arrSSN.ToArray, gblAppDataFolder & "temp.$$$", ErrMsg)
+                If ErrMsg = "" Then ViewFile(gblAppDataFolder & "temp.$$$", True, 0, "Preliminary Datasheets") Else MsgBox(ErrMsg, MsgBoxStyle.Exclamation)
+            Case "Delete"
+                For Each n As Short In arrSSN
+                    DeleteRecord(DesFile, n, ErrMsg)
+                    If ErrMsg <> "" Then Exit For
+                Next
+                If ErrMsg = "" Then Compress(DesFile, ErrMsg)
+                If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation)
+            Case "Insert"
+                mnuNewRecovery_Click(sender, e)
+        End Select
+    End Sub
+
+    ''' <summary>
+    ''' Lists the stations of DesFile ("SSN PID DESIGNATION") in frmSelectPoints and shows it;
+    ''' False when there is no saved station. Delete and Insert are offered when blnAll is True.
+    ''' </summary>
+    Private Function PickRecoveries(ByVal strTitle As String, ByVal blnAll As Boolean) As Boolean
+        Dim arrStn() As String = RecoveryList()
+        If arrStn.Length = 0 Then
+            MsgBox("No saved recoveries.", MsgBoxStyle.Information, strTitle)
+            Return False
+        End If
+        With frmSelectPoints
+            .Text = strTitle
+            .lstPoints.Items.Clear()
+            .lstPoints.Items.AddRange(arrStn)
+            .lstPoints.SelectionMode = If(blnAll, SelectionMode.MultiExtended, SelectionMode.One)
+            .cmdDelete.Visible = blnAll
+            .cmdInsert.Visible = blnAll
+            .btnSelectAll.Visible = blnAll
+            .Tag = ""
+            .SizeForm()
+            .ShowDialog()
+        End With
+        Return True
+    End Function
+
+    ''' <summary>The stations of DesFile as "SSN PID DESIGNATION" (SSN in four digits), re-indexed first.</summary>
+    Friend Function RecoveryList() As String()
+        Dim arrStn As New List(Of String)
+        Dim ErrMsg As String = ""
+        Dim ErrNum As Short
+        If DesFile = "" OrElse Not File.Exists(DesFile) Then Return arrStn.ToArray
+        ReIndex(DesFile, ErrMsg)
+        For i As Short = 1 To HighSSN
+            If RecordNumber(i) > 0 Then
+                ReadRecord(DesFile, ErrNum, i)
+                If ErrNum = 0 Then arrStn.Add(i.ToString("0000") & " " & Trim(RemNull(Desc.Pid)) & " " & Trim(RemNull(Desc.Designation)))
+            End If
+        Next
+        Return arrStn.ToArray
+    End Function
+
+    ''' <summary>Writes the preliminary datasheet (ExportDsdata) of each station arrSSN of DesFile to strFile.</summary>
+    Friend Sub ExportRecoveryDatasheets(ByVal arrSSN() As Short, ByVal strFile As String, ByRef ErrMsg As String)
+        Dim ErrNum As Short
+        Dim FNum As Short = FreeFile()
+        ErrMsg = ""
+        FileOpen(FNum, strFile, OpenMode.Output)
+        Try
+            For Each n As Short In arrSSN
+                ReadRecord(DesFile, ErrNum, n)
+                If ErrNum <> 0 Then
+                    ErrMsg = "Station " & n & " was not found in " & DesFile
+                    Exit For
+                End If
+                ExportDsdata(If(Trim(RemNull(Desc.Pid)) = "", Space(6), Desc.Pid), FNum, "")
+            Next
+        Finally
+            FileClose(FNum)
+        End Try
+    End Sub
+
+    ''' <summary>J3: the project data of DesFile ("Registry" settings when there is none).</summary>
+    Private Sub mnuProjData_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuProjData.Click
+        frmDataSet.SetUpForm(If(DesFile <> "" AndAlso File.Exists(DesFile), "des", "Registry"))
+        frmDataSet.ShowDialog()
+        If frmDataSet.Tag = "Okay" Then sbStatusBar.Items(0).Text = "Project data saved in " & DesFile
+    End Sub
+
+    ''' <summary>J12: open a datasheet file for offline work.</summary>
+    Private Sub mnuOpenDat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOpenDat.Click
+        With OFD1
+            .Filter = "Datasheet files (*.dat)|*.dat"
+            .Title = "Open Datasheet File"
+            .FileName = ""
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
+            OpenDatFile(.FileName)
+        End With
+    End Sub
+
+    ''' <summary>
+    ''' Makes strFile the datasheet file (DatFile) and indexes it into NdxFile (same name, .ndx);
+    ''' CreateMarkIndex puts "Download date: …" in the status strip. Work offline becomes available.
+    ''' </summary>
+    Public Sub OpenDatFile(ByVal strFile As String)
+        Dim ErrMsg As String = ""
+        DatFile = strFile
+        NdxFile = Path.ChangeExtension(strFile, ".ndx")
+        CreateMarkIndex(DatFile, NdxFile, ErrMsg)
+        mnuWorkOffline.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' J13: marks around a position (neighbour service) or of a county, their datasheets saved as
+    ''' a .dat file and opened; for a position also the Google Earth, GPX and Street Atlas files.
+    ''' </summary>
+    Private Sub mnuGetMarks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGetMarks.Click
+        Dim ErrMsg As String = ""
+        Dim strFile As String = ""
+        ReDim arrCriteria(11)
+        arrCriteria(0) = GetSetting(My.Application.Info.Title, "Settings", "State", "MA")
+        arrCriteria(1) = GetSetting(My.Application.Info.Title, "Settings", "County", "HAMPDEN")
+        arrCriteria(2) = "N"
+        arrCriteria(3) = "W"
+        With dlgSelectionCriteria
+            .Text = "Marks around a position, or else of a county"
+            .SetUpForm()
+            .ShowDialog()
+            If .Tag <> "OK" Then Exit Sub
+        End With
+        Me.Cursor = Cursors.WaitCursor
+        GetMarksByCriteria(strFile, ErrMsg)
+        Me.Cursor = Cursors.Default
+        Pb.Visible = False
+        If ErrMsg <> "" Then
+            sbStatusBar.Items(0).Text = ""
+            MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Get Marks and Datasheets")
+        Else
+            OpenDatFile(strFile)
+            sbStatusBar.Items(1).Text = "Saved " & strFile
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' The retrieval of J13 by arrCriteria: a latitude and longitude (2, 3: "N420530", "W0723510")
+    ''' give the marks of the neighbour service (E3) and their KML/GPX/_SA.txt/-Pids.txt files;
+    ''' otherwise state and county (0, 1) give the marks of the county. The datasheets (E4) are saved
+    ''' in gblAppDataFolder as Marks-yyyyMMdd-HHmmss.dat, returned in strDatFile.
+    ''' </summary>
+    Public Sub GetMarksByCriteria(ByRef strDatFile As String, ByRef ErrMsg As String)
+        Dim strResult As String = "", strData As String = "", strVersion As String = "", strCo As String = ""
+        Dim arrList(0) As String
+        Dim arrPids As New List(Of String)
+        Dim strBase As String = gblAppDataFolder & "Marks-" & Format(Now, "yyyyMMdd-HHmmss")
+
+        ErrMsg = ""
+        If Len(Trim(arrCriteria(2))) > 1 And Len(Trim(arrCriteria(3))) > 1 Then
+            GetIntData("http://www.ngs.noaa.gov/CORS-Proxy/neighbors41/get_neighbors41?Lat=" & Mid(Trim(arrCriteria(2)), 2) & _
+                       "&Lon=" & Mid(Trim(arrCriteria(3)), 2), strResult, gblTimeOut, 3, ErrMsg)
+            If ErrMsg = "" Then ParseHTMLAllMks(strResult, arrList, ErrMsg)
+            If ErrMsg <> "" Then Exit Sub
+            For Each s As String In arrList
+                arrPids.Add(Trim(Mid(s, 7, 6)))
+            Next
+            CreateGEFiles(arrList, gblAppDataFolder, strBase & ".kml", ErrMsg)
+        Else
+            GetStateCo(Trim(arrCriteria(0)), Trim(arrCriteria(1)), strCo)
+            If strCo = "" Then strCo = Trim(arrCriteria(1))
+            GetMkListByCO(Trim(arrCriteria(0)), strCo, arrList, gblTimeOut, ErrMsg)
+            If ErrMsg <> "" Then Exit Sub
+            For Each s As String In arrList
+                If Trim(Split(s, "|")(4)) <> "" Then arrPids.Add(Trim(Split(s, "|")(4)))
+            Next
+        End If
+        If ErrMsg <> "" Then Exit Sub
+        If arrPids.Count = 0 Then
+            ErrMsg = "No marks found"
+            Exit Sub
+        End If
+        GetIntDsdata1(arrPids.ToArray, strData, strVersion, gblTimeOut, ErrMsg)
+        If ErrMsg <> "" Then Exit Sub
+        strDatFile = strBase & ".dat"
+        File.WriteAllText(strDatFile, strData)
+    End Sub
+
+    ''' <summary>
+    ''' J13: Google Earth (.kml), GPX and Street Atlas (_SA.txt) files for a list of marks saved by
+    ''' Get marks (a -Pids.txt file of list lines).
+    ''' </summary>
+    Private Sub mnuGEFiles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGEFiles.Click
+        Dim ErrMsg As String = ""
+        Dim arrList(0) As String
+        With OFD1
+            .Filter = "Mark lists (*-Pids.txt)|*-Pids.txt|Text files (*.txt)|*.txt"
+            .Title = "Open a Mark List"
+            .FileName = ""
+            If .ShowDialog() <> DialogResult.OK Then Exit Sub
+            FTA(.FileName, arrList, "", ErrMsg)
+            If ErrMsg = "" Then CreateGEFiles(arrList, Path.GetDirectoryName(.FileName) & "\", Replace(.FileName, "-Pids.txt", "") & "-GE.kml", ErrMsg)
+        End With
+        Pb.Visible = False
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Google Earth Files") Else sbStatusBar.Items(0).Text = "Saved " & Replace(OFD1.FileName, "-Pids.txt", "") & "-GE.kml, .gpx, _SA.txt"
+    End Sub
+
+    ''' <summary>J14: plot the recoveries of DesFile.</summary>
+    Private Sub mnuPlotRecoveries_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotRecoveries.Click
+        Dim ErrMsg As String = ""
+        If DesFile = "" OrElse Not File.Exists(DesFile) Then MsgBox("No saved recoveries.") : Exit Sub
+        ReIndex(DesFile, ErrMsg)
+        CreateUTMFile(ErrMsg)
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.Show()
+    End Sub
+
+    ''' <summary>J14: plot the marks of the open datasheet file.</summary>
+    Private Sub mnuPlotDatasheets_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotDatasheets.Click
+        Dim ErrMsg As String = ""
+        If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
+        CreateUTMFile2(ErrMsg)
+        Pb.Visible = False
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.Show()
+    End Sub
+
+    ''' <summary>J15: the marks of the open datasheet file as delimited text with the fields chosen in frmCDT.</summary>
+    Private Sub mnuExportDelim_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExportDelim.Click
+        Dim ErrMsg As String = ""
+        Dim strOut As String
+        If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
+        frmCDT.ShowDialog()
+        If frmCDT.Tag <> "Okay" Then Exit Sub
+        strOut = Path.ChangeExtension(DatFile, Nothing) & "_Delim.txt"
+        ExportDelimited(DatFile, strOut, ErrMsg)
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else ViewFile(strOut, True, 0, strOut)
+    End Sub
+
+    ''' <summary>J16, J17: GPX and Garmin text conversions (each asks for its file).</summary>
+    Private Sub mnuGPXToHH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPXToHH.Click
+        ConvertGPXToHH("HH")
+    End Sub
+
+    Private Sub mnuGPXToDelim_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPXToDelim.Click
+        ConvertGPXToHH("Delimited")
+    End Sub
+
+    Private Sub mnuGPXToText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPXToText.Click
+        ConvertGPXToHH("Text")
+    End Sub
+
+    Private Sub mnuGarminToHH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGarminToHH.Click
+        ConvertGarminHH()
+    End Sub
+
+    ''' <summary>J18: hand-held positions quoted in the datasheet text, to &lt;dat name&gt;-hh.txt.</summary>
+    Private Sub mnuHHFromText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHHFromText.Click
+        If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
+        Dim strHHFile As String = Strings.Left(DatFile, Len(DatFile) - 4) & "-hh.txt"
+        HHFromText(DatFile, strHHFile)
+        ViewFile(strHHFile, True, 0, strHHFile)
+    End Sub
+
+    ''' <summary>J18: reference mark positions from the box scores of the datasheet file, to &lt;dat name&gt;-bx.txt.</summary>
+    Private Sub mnuHHFromBoxScores_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHHFromBoxScores.Click
+        Dim strHH As String = "", ErrMsg As String = ""
+        If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
+        HHFromBoxScoreAll(strHH, ErrMsg)
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) : Exit Sub
+        Dim strHHFile As String = Strings.Left(DatFile, Len(DatFile) - 4) & "-bx.txt"
+        File.WriteAllText(strHHFile, strHH)
+        ViewFile(strHHFile, True, 0, strHHFile)
+    End Sub
+
+    ''' <summary>J19, J20: geodetic forward/inverse and GP-PC conversion.</summary>
+    Private Sub mnuGeoInv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGeoInv.Click
+        frmGeoInvOblaLor.Show()
+    End Sub
+
+    Private Sub mnuGPPC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPPC.Click
+        frmGPPC.Show()
+    End Sub
+
+    ''' <summary>J21: the system time zones in a viewer.</summary>
+    Private Sub mnuTimeZones_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuTimeZones.Click
+        GetTimeZoneInfo(gblAppDataFolder & "TimeZones.txt")
+        ViewFile(gblAppDataFolder & "TimeZones.txt", True, 0, "Time Zones")
+    End Sub
+
+    ''' <summary>J22: new Contrib.dat and Country.dat from the agency.</summary>
+    Private Sub mnuUpdateSupport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuUpdateSupport.Click
+        Dim strResult As String = "", strResult2 As String = "", ErrMsg As String = ""
+        UpdateContribDatFile(strResult, gblTimeOut, ErrMsg)
+        If ErrMsg = "" Then UpdateCountryDatFile(strResult2, gblTimeOut, ErrMsg)
+        sbStatusBar.Items(0).Text = ""
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Update Support Files") Else MsgBox("Update of Contrib.dat: " & strResult & vbCrLf & "Update of Country.dat: " & strResult2, MsgBoxStyle.Information, "Update Support Files")
+    End Sub
+
+    ''' <summary>J23: download a file by its http URL into gblAppDataFolder; a .zip is extracted there.</summary>
+    Private Sub mnuDownload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDownload.Click
+        Dim strURL As String = Trim(InputBox("URL of the file to download (http://...):", "Download File"))
+        If strURL = "" Then Exit Sub
+        Dim dlg As New dlgHttp
+        dlg.strURL = strURL
+        dlg.strHttpFile = gblAppDataFolder & Path.GetFileName(New Uri(strURL).LocalPath)
+        If Not dlg.StartHttpDownload() Then Exit Sub
+        If LCase(Path.GetExtension(dlg.strHttpFile)) = ".zip" Then
+            UnZip(Path.GetFileName(dlg.strHttpFile), gblAppDataFolder)
+        Else
+            sbStatusBar.Items(0).Text = "Saved " & dlg.strHttpFile
+        End If
+    End Sub
+
+    ''' <summary>J23: the census county boundaries (KML) of a state into gblAppDataFolder.</summary>
+    Private Sub mnuCoBdy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCoBdy.Click
+        Dim ErrMsg As String = ""
+        Dim strState As String = UCase(Trim(InputBox("State (2 letters):", "County Boundaries", GetSetting(My.Application.Info.Title, "Settings", "State", ""))))
+        If strState = "" Then Exit Sub
+        GetCoBdyFiles(strState, ErrMsg)
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "County Boundaries") Else sbStatusBar.Items(0).Text = "County boundaries saved in " & gblAppDataFolder
+    End Sub
+
+    ''' <summary>J24: view or print a text file.</summary>
+    Private Sub mnuViewText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewText.Click
+        If PickTextFile("View Text File") Then ViewFile(OFD1.FileName, True, 0, Path.GetFileName(OFD1.FileName))
+    End Sub
+
+    Private Sub mnuPrintText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPrintText.Click
+        If PickTextFile("Print Text File") AndAlso PD1.ShowDialog() = DialogResult.OK Then PrintFile(OFD1.FileName, Path.GetFileName(OFD1.FileName))
+    End Sub
+
+    Private Function PickTextFile(ByVal strTitle As String) As Boolean
+        OFD1.Filter = "Text files (*.txt;*.dat)|*.txt;*.dat|All files (*.*)|*.*"
+        OFD1.Title = strTitle
+        OFD1.FileName = ""
+        Return OFD1.ShowDialog() = DialogResult.OK
+    End Function
 #End Region
 
     ''' <summary>
@@ -164,6 +518,11 @@ Friend Class frmMain
     ''' Called by the editor after it saved a file: a saved datasheet file is indexed again.
     ''' </summary>
     Public Sub UpdateFiles()
+        Dim ErrMsg As String = ""
+        ' The saved file was DatFile when DatFile is now newer than its index.
+        If DatFile <> "" AndAlso File.Exists(DatFile) AndAlso NdxFile <> "" Then
+            If File.GetLastWriteTime(DatFile) > File.GetLastWriteTime(NdxFile) Then CreateMarkIndex(DatFile, NdxFile, ErrMsg)
+        End If
     End Sub
 
     ''' <summary>
