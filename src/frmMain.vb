@@ -210,8 +210,9 @@ Friend Class frmMain
         Dim ErrMsg As String = ""
         Dim strFile As String = ""
         ReDim arrCriteria(11)
-        arrCriteria(0) = GetSetting(My.Application.Info.Title, "Settings", "State", "MA")
-        arrCriteria(1) = GetSetting(My.Application.Info.Title, "Settings", "County", "HAMPDEN")
+        ' A criterion shows in the dialog only when it holds a value: a space shows an empty box.
+        arrCriteria(0) = GetSetting(My.Application.Info.Title, "Settings", "State", " ")
+        arrCriteria(1) = GetSetting(My.Application.Info.Title, "Settings", "County", " ")
         arrCriteria(2) = "N"
         arrCriteria(3) = "W"
         With dlgSelectionCriteria
@@ -236,7 +237,8 @@ Friend Class frmMain
     ''' <summary>
     ''' The retrieval of J13 by arrCriteria: a latitude and longitude (2, 3: "N420530", "W0723510")
     ''' give the marks of the neighbour service (E3) and their KML/GPX/_SA.txt/-Pids.txt files;
-    ''' otherwise state and county (0, 1) give the marks of the county. The datasheets (E4) are saved
+    ''' otherwise state and county (0, 1; the county name or its 3-digit number) give the marks of
+    ''' the county. The datasheets (E4) are saved
     ''' in gblAppDataFolder as Marks-yyyyMMdd-HHmmss.dat, returned in strDatFile.
     ''' </summary>
     Public Sub GetMarksByCriteria(ByRef strDatFile As String, ByRef ErrMsg As String)
@@ -261,7 +263,7 @@ Friend Class frmMain
             GetMkListByCO(Trim(arrCriteria(0)), strCo, arrList, gblTimeOut, ErrMsg)
             If ErrMsg <> "" Then Exit Sub
             For Each s As String In arrList
-                If Trim(Split(s, "|")(4)) <> "" Then arrPids.Add(Trim(Split(s, "|")(4)))
+                If UBound(Split(s, "|")) >= 4 AndAlso Trim(Split(s, "|")(4)) <> "" Then arrPids.Add(Trim(Split(s, "|")(4)))
             Next
         End If
         If ErrMsg <> "" Then Exit Sub

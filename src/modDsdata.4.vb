@@ -383,7 +383,6 @@ Partial Module modDsdata
             strKmz = " "
         End If
 
-        DsIndex = DsIndex + 1
 
         ' Save
         ReDim Preserve arrDsDataIndex(DsIndex + 1)

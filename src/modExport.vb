@@ -11,7 +11,7 @@ Module modExport
     ''' <summary>
     ''' Writes OutFile from the marks of DsDataFile listed in arrDsDataIndex (CreateMarkIndex), each
     ''' read with GetDsData and parsed into Desc by GetDsht. "Horizontal/Vertical Control Only" keep
-    ''' the marks with an adjusted position / height. ErrMsg "" = written.
+    ''' the marks with a position that is not scaled or hand-held / an adjusted height. ErrMsg "" = written.
     ''' </summary>
     Public Sub ExportDelimited(ByRef DsDataFile As String, ByVal OutFile As String, ByRef ErrMsg As String)
         Dim arrItems As New List(Of Integer)
@@ -53,7 +53,8 @@ Module modExport
             arrLines = Split(Replace(strDesc, vbCr, ""), vbLf)
             GetDsht(strPid, arrLines, 1, False, False, False, True, ErrMsg)
             If ErrMsg <> "" Then Exit Sub
-            If frmCDT.OptHoriz.Checked And Desc.HSource <> "A" Then Continue For
+            ' Scaled and hand-held positions (order 4) are not horizontal control.
+            If frmCDT.OptHoriz.Checked And (Desc.HOrder = "4" Or Trim(RemNull(Desc.Latitude)) = "") Then Continue For
             If frmCDT.OptVert.Checked And Desc.VSource <> "A" Then Continue For
             arrFld.Clear()
             For Each i In arrItems

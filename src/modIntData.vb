@@ -2120,10 +2120,9 @@ FoundTroubleExit:
             If UBound(arrWord) = 8 Then
                 lrow = lrow + 1
                 ReDim Preserve arrMkList(lrow)
-                ' A blank cell 3 and the cell after it become one space each before padding.
+                ' A blank cell 3 becomes one space before padding.
                 If Trim(arrWord(3)) = "" Then
                     arrWord(3) = " "
-                    arrWord(4) = " "
                 End If
                 arrMkList(lrow) = ("|" & arrWord(1) & "|" & Fmt3(arrWord(2), 30) & "|" & _
                                  Fmt3(arrWord(3), 13) & "|" & Fmt3(arrWord(4), 14) & "|" & _

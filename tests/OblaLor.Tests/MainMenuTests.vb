@@ -1,0 +1,267 @@
+Imports System.Linq
+
+''' <summary>
+''' The recovery, datasheet, plot, conversion and tool jobs of the main window, through its menu
+''' items where they run without a prompt, else through the routine the item calls. The datasheet
+''' file holds the stand-in's TT1001 and TT1005; the .des file two stations written by WriteRecord.
+''' </summary>
+Public Class MainMenuTests
+    Implements IClassFixture(Of AgencyServerFixture)
+    Private ReadOnly srv As AgencyStub
+    Private ReadOnly tmp As String
+    Private ReadOnly frm As frmMain = OblaLor.My.MyProject.Forms.frmMain
+
+    Public Sub New(f As AgencyServerFixture)
+        srv = f.Server
+        frm.Show()                                  'Load seeds the support files and globals
+        Application.DoEvents()
+        tmp = Path.Combine(Path.GetTempPath(), "OblaLorMenu-" & Guid.NewGuid.ToString("N"))
+        Directory.CreateDirectory(tmp)
+        gblAppDataFolder = tmp & "\"
+        gblTimeOut = 30
+    End Sub
+
+    ''' <summary>A .dat file of the stand-in's datasheets of TT1001 and TT1005, opened as J12 does.</summary>
+    Private Function OpenTwoSheetDat() As String
+        Dim strData As String = "", strVer As String = "", ErrMsg As String = ""
+        modIntData.GetIntDsdata1({"TT1001", "TT1005"}, strData, strVer, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim strFile As String = Path.Combine(tmp, "two.dat")
+        File.WriteAllText(strFile, strData)
+        frm.OpenDatFile(strFile)
+        Return strFile
+    End Function
+
+    ''' <summary>A .des file with the header and stations 1 (TT1001 SMITH) and 2 (TT1005 K 12).</summary>
+    Private Sub WriteTwoStationDes()
+        Dim ErrMsg As String = "", blnPrev As Boolean
+        DesFile = Path.Combine(tmp, "DesFile.des")
+        ClearDescVariable()
+        WriteRecord(DesFile, 0, blnPrev, ErrMsg)
+        For Each s() As String In {New String() {"1", "TT1001", "SMITH", "420530.12345", "0723510.12128"},
+                                   New String() {"2", "TT1005", "K 12", "420525.00000", "0723445.00000"}}
+            ClearDescVariable()
+            Desc.Pid = s(1) : Desc.Designation = s(2)
+            Desc.Hemi1 = "N" : Desc.Latitude = s(3) : Desc.Hemi2 = "W" : Desc.Longitude = s(4)
+            Desc.HDat = "83" : Desc.State = "MA" : Desc.Country = "US"
+            WriteRecord(DesFile, CInt(s(0)), blnPrev, ErrMsg)
+            Assert.Equal("", ErrMsg)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub NewRecovery_HidesTheMainWindowUntilTheRecoveryFormCloses()
+        frm.mnuNewRecovery.PerformClick()
+        Application.DoEvents()
+        Assert.True(OblaLor.My.MyProject.Forms.frmRecovery.Visible)
+        Assert.False(frm.Visible)
+        OblaLor.My.MyProject.Forms.frmRecovery.Close()
+        Application.DoEvents()
+        Assert.True(frm.Visible)
+    End Sub
+
+    <Fact>
+    Public Sub SavedRecoveries_ListEditPreliminaryDatasheetsAndDelete()
+        WriteTwoStationDes()
+        Assert.Equal({"0001 TT1001 SMITH", "0002 TT1005 K 12"}, frm.RecoveryList())
+
+        ' J28 Okay: the preliminary datasheets of both stations in one file.
+        Dim ErrMsg As String = ""
+        Dim strOut As String = Path.Combine(tmp, "prelim.txt")
+        frm.ExportRecoveryDatasheets(New Short() {1, 2}, strOut, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim strText As String = File.ReadAllText(strOut)
+        Assert.Contains(" TT1001  SSN         -  0001", strText)
+        Assert.Contains(" TT1005  SSN         -  0002", strText)
+        frm.ExportRecoveryDatasheets(New Short() {7}, strOut, ErrMsg)
+        Assert.Contains("Station 7 was not found", ErrMsg)
+
+        ' J2: station 2 opens in the recovery form.
+        frm.EditDescription(2)
+        Application.DoEvents()
+        Assert.Equal("TT1005", OblaLor.My.MyProject.Forms.frmRecovery.cboPid.Text)
+        OblaLor.My.MyProject.Forms.frmRecovery.Close()
+        Application.DoEvents()
+
+        ' J28 Delete: DeleteRecord + Compress leave station 1.
+        DeleteRecord(DesFile, 2, ErrMsg)
+        Compress(DesFile, ErrMsg)
+        Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
+    End Sub
+
+    <Fact>
+    Public Sub ProjectData_ShowsTheHeaderOfTheDesFile()
+        WriteTwoStationDes()
+        ClearDescVariable()
+        Desc.DescriptiveText = Space(37) & "ACC12345"
+        Dim ErrMsg As String = "", blnPrev As Boolean
+        WriteRecord(DesFile, 0, blnPrev, ErrMsg)
+        OblaLor.My.MyProject.Forms.frmDataSet.SetUpForm("des")
+        Assert.Equal("ACC12345", OblaLor.My.MyProject.Forms.frmDataSet.txtAccession.Text)
+    End Sub
+
+    <Fact>
+    Public Sub OpenDatFile_IndexesBothSheetsAndOffersWorkOffline()
+        OpenTwoSheetDat()
+        Assert.Equal({"TT1001", "TT1005"}, arrDsDataIndex.Where(Function(s) Trim(Left(s & "", 6)) <> "").Select(Function(s) Left(s, 6)).ToArray)
+        Assert.StartsWith("Download date: ", frm.sbStatusBar.Items(0).Text)
+        Assert.True(frm.mnuWorkOffline.Enabled)
+        Assert.False(frm.Pb.Visible)
+
+        ' The editor saved the .dat file with a third sheet: UpdateFiles indexes it again.
+        Dim strData As String = "", strVer As String = "", ErrMsg As String = ""
+        modIntData.GetIntDsdata1({"TT1006"}, strData, strVer, 30, ErrMsg)
+        File.AppendAllText(frm.DatFile, strData)
+        File.SetLastWriteTime(frm.DatFile, Now.AddMinutes(1))
+        frm.UpdateFiles()
+        Assert.Contains(arrDsDataIndex, Function(s) Left(s & "", 6) = "TT1006")
+    End Sub
+
+    <Fact>
+    Public Sub GetMarks_ByPositionAndByCounty()
+        Dim strDat As String = "", ErrMsg As String = ""
+        ReDim arrCriteria(11)
+        arrCriteria(2) = "N420530" : arrCriteria(3) = "W0723510"
+        frm.GetMarksByCriteria(strDat, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim strText As String = File.ReadAllText(strDat)
+        For Each p As String In {"TT1001", "TT1002", "TT1003", "TT1004", "TT1005", "TT1006"}
+            Assert.Contains(" " & p & "  PID         -  " & p, strText)
+        Next
+        Assert.DoesNotContain("TT1007", strText)
+        Dim strBase As String = Left(strDat, Len(strDat) - 4)
+        Assert.Contains("<name>", File.ReadAllText(strBase & ".kml"))
+        Assert.True(File.Exists(strBase & ".gpx"))
+        Assert.True(File.Exists(strBase & "_SA.txt"))
+        Assert.Equal(6, File.ReadAllLines(strBase & "-Pids.txt").Count(Function(l) Mid(l, 7, 2) = "TT"))
+
+        ReDim arrCriteria(11)
+        arrCriteria(0) = "MA" : arrCriteria(1) = "013"
+        System.Threading.Thread.Sleep(1100)         'the file name carries the second
+        frm.GetMarksByCriteria(strDat, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        strText = File.ReadAllText(strDat)
+        Assert.Contains(" TT1001  PID         -  TT1001", strText)
+        Assert.Contains(" TT1006  PID         -  TT1006", strText)
+        Assert.DoesNotContain("TT1007", strText)
+    End Sub
+
+    <Fact>
+    Public Sub PlotDatasheets_ShowsThePlotOfTheDatFile()
+        OpenTwoSheetDat()
+        frm.mnuPlotDatasheets.PerformClick()
+        Application.DoEvents()
+        Assert.True(OblaLor.My.MyProject.Forms.frmPlot.Visible)
+        Assert.Equal(2, File.ReadAllLines(gblAppDataFolder & "UTMCoords.dat").Count(Function(l) l.Contains("TT100")))
+        OblaLor.My.MyProject.Forms.frmPlot.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExportDelimited_WritesTheCheckedItemsOfEachMark()
+        Dim strDat As String = OpenTwoSheetDat()
+        Dim ErrMsg As String = ""
+        For i As Integer = 0 To 50
+            CType(OblaLor.My.MyProject.Forms.frmCDT.Controls.Find("chkItem_" & i, True)(0), CheckBox).Checked = (i = 6 Or i = 11 Or i = 14 Or i = 27 Or i = 40 Or i = 44 Or i = 49)
+        Next
+        OblaLor.My.MyProject.Forms.frmCDT.cboDelimChar.Text = "|"
+        OblaLor.My.MyProject.Forms.frmCDT.cboSPCZone.Text = "MD"
+        OblaLor.My.MyProject.Forms.frmCDT.cboUTMZone.Text = ""
+        OblaLor.My.MyProject.Forms.frmCDT.optMeters.Checked = True
+        OblaLor.My.MyProject.Forms.frmCDT.optBoth.Checked = True
+        Dim strOut As String = Path.Combine(tmp, "delim.txt")
+        ExportDelimited(strDat, strOut, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim lines() As String = File.ReadAllLines(strOut)
+        Assert.Equal(3, lines.Length)
+        Assert.Equal("PID|Latitude|Longitude|Ortho Ht (meters)|US National Grid|SPC Northing|SPC Easting|UTM Zone|UTM Northing (m)|UTM Easting (m)|Elevation - NGVD 29 (M)", lines(0))
+        Dim f1() As String = Split(lines(1), "|"), f2() As String = Split(lines(2), "|")
+        Assert.Equal({"TT1001", "N420530.12345", "W0723510.12128", ""}, f1.Take(4).ToArray)
+        Assert.Equal({"TT1005", "104.118"}, {f2(0), f2(3)})
+        Assert.StartsWith("18T", f1(4))
+        Assert.Equal("18", f1(7))
+        ' The bench mark lies 5.1" (158 m) south and 25" (574 m) east: on a grid turned by the
+        ' convergence (1.6 deg in UTM 18, more in the MD zone) the northings differ by less.
+        Assert.InRange(Val(f1(8)) - Val(f2(8)), 135, 150)
+        Assert.InRange(Val(f1(5)) - Val(f2(5)), 115, 150)
+        Assert.InRange(Val(f2(9)) - Val(f1(9)), 560, 590)
+        Assert.Equal("", f1(10))
+
+        ' Horizontal control only: the scaled bench mark drops out.
+        OblaLor.My.MyProject.Forms.frmCDT.OptHoriz.Checked = True
+        ExportDelimited(strDat, strOut, ErrMsg)
+        Assert.Equal(2, File.ReadAllLines(strOut).Length)
+        OblaLor.My.MyProject.Forms.frmCDT.optBoth.Checked = True
+    End Sub
+
+    <Fact>
+    Public Sub HHFromBoxScores_WritesTheReferenceMarksOfTheDatFile()
+        Dim strDat As String = OpenTwoSheetDat()
+        frm.mnuHHFromBoxScores.PerformClick()
+        Dim strHH As String = File.ReadAllText(Left(strDat, Len(strDat) - 4) & "-bx.txt")
+        For Each p As String In {"TT1002", "TT1003", "TT1004"}
+            Assert.Contains(p, strHH)
+        Next
+        frm.mnuHHFromText.PerformClick()
+        Assert.True(File.Exists(Left(strDat, Len(strDat) - 4) & "-hh.txt"))
+    End Sub
+
+    <Fact>
+    Public Sub ToolWindows_GeodeticInverseGPPCAndTimeZones()
+        frm.mnuGeoInv.PerformClick()
+        frm.mnuGPPC.PerformClick()
+        Application.DoEvents()
+        Assert.True(OblaLor.My.MyProject.Forms.frmGeoInvOblaLor.Visible)
+        Assert.True(OblaLor.My.MyProject.Forms.frmGPPC.Visible)
+        OblaLor.My.MyProject.Forms.frmGeoInvOblaLor.Close()
+        OblaLor.My.MyProject.Forms.frmGPPC.Close()
+
+        frm.mnuTimeZones.PerformClick()
+        Dim strText As String = File.ReadAllText(gblAppDataFolder & "TimeZones.txt")
+        Assert.Contains(TimeZoneInfo.Local.Id, strText)
+    End Sub
+
+    <Fact>
+    Public Sub UpdateSupportFiles_RewritesContribAndCountry()
+        SupportFilePath = tmp & "\"
+        Dim strResult As String = "", ErrMsg As String = ""
+        UpdateContribDatFile(strResult, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.StartsWith("Update complete!", strResult)
+        Assert.True(File.ReadAllLines(Path.Combine(tmp, "contrib.dat")).Length > 4000)
+        UpdateCountryDatFile(strResult, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.True(File.ReadAllLines(Path.Combine(tmp, "country.dat")).Length > 3500)
+    End Sub
+
+    <Fact>
+    Public Sub Downloads_CountyBoundariesHttpFileAndUnzip()
+        Dim ErrMsg As String = ""
+        GetCoBdyFiles("MA", ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Contains("<kml", File.ReadAllText(gblAppDataFolder & "2010dtcounty_25.kml"))
+
+        Dim dlg As New dlgHttp
+        dlg.strURL = "http://www2.census.gov/geo/tiger/KML/2010_Proto/2010county_dt/2010dtcounty_25.kml"
+        dlg.strHttpFile = Path.Combine(tmp, "dl.kml")
+        Assert.True(dlg.StartHttpDownload())
+        Assert.Equal(File.ReadAllText(gblAppDataFolder & "2010dtcounty_25.kml"), File.ReadAllText(dlg.strHttpFile))
+
+        Directory.CreateDirectory(Path.Combine(tmp, "z"))
+        Zip({dlg.strHttpFile}, Path.Combine(tmp, "z", "a.zip"))
+        File.Delete(dlg.strHttpFile)
+        UnZip("a.zip", Path.Combine(tmp, "z"))
+        Assert.True(File.Exists(Path.Combine(tmp, "z", "dl.kml")))
+        Assert.Equal("File(s) extracted.", frm.sbStatusBar.Items(0).Text)
+    End Sub
+
+    <Fact>
+    Public Sub ViewFile_ShowsATextFileInTheViewer()
+        Dim strFile As String = Path.Combine(tmp, "view.txt")
+        File.WriteAllText(strFile, "LINE ONE" & vbCrLf & "LINE TWO")
+        frm.ViewFile(strFile, True, 0, "view.txt")
+        Dim ed As frmEdit = Application.OpenForms.OfType(Of frmEdit)().Last()
+        Assert.Equal("LINE ONE" & vbCrLf & "LINE TWO", ed.txtEdit.Text)
+        Assert.Equal(strFile, ed.EditFileName)
+        ed.Close()
+    End Sub
+End Class
