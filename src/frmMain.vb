@@ -356,6 +356,7 @@ Friend Class frmMain
         Dim strHH As String = "", ErrMsg As String = ""
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
         HHFromBoxScoreAll(strHH, ErrMsg)
+        Pb.Visible = False
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) : Exit Sub
         Dim strHHFile As String = Strings.Left(DatFile, Len(DatFile) - 4) & "-bx.txt"
         File.WriteAllText(strHHFile, strHH)
