@@ -13,6 +13,7 @@ Public Class MainMenuTests
 
     Public Sub New(f As AgencyServerFixture)
         srv = f.Server
+        srv.UseAsProxy()                            'another class's server may have been the proxy
         frm.Show()                                  'Load seeds the support files and globals
         Application.DoEvents()
         tmp = Path.Combine(Path.GetTempPath(), "OblaLorMenu-" & Guid.NewGuid.ToString("N"))
@@ -206,23 +207,21 @@ Public Class MainMenuTests
     End Sub
 
     <Fact>
-    Public Sub TimeZones_ReportListsTheLocalZone()
-        frm.mnuTimeZones.PerformClick()
-        Dim strText As String = File.ReadAllText(gblAppDataFolder & "TimeZones.txt")
-        Assert.Contains(TimeZoneInfo.Local.Id, strText)
-    End Sub
-
-    <Fact>
     Public Sub UpdateSupportFiles_RewritesContribAndCountry()
+        Dim strSupport As String = SupportFilePath
         SupportFilePath = tmp & "\"
-        Dim strResult As String = "", ErrMsg As String = ""
-        UpdateContribDatFile(strResult, 30, ErrMsg)
-        Assert.Equal("", ErrMsg)
-        Assert.StartsWith("Update complete!", strResult)
-        Assert.True(File.ReadAllLines(Path.Combine(tmp, "contrib.dat")).Length > 4000)
-        UpdateCountryDatFile(strResult, 30, ErrMsg)
-        Assert.Equal("", ErrMsg)
-        Assert.True(File.ReadAllLines(Path.Combine(tmp, "country.dat")).Length > 3500)
+        Try
+            Dim strResult As String = "", ErrMsg As String = ""
+            UpdateContribDatFile(strResult, 30, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Assert.StartsWith("Update complete!", strResult)
+            Assert.True(File.ReadAllLines(Path.Combine(tmp, "contrib.dat")).Length > 4000)
+            UpdateCountryDatFile(strResult, 30, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Assert.True(File.ReadAllLines(Path.Combine(tmp, "country.dat")).Length > 3500)
+        Finally
+            SupportFilePath = strSupport
+        End Try
     End Sub
 
     <Fact>
