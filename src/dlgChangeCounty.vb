@@ -13,10 +13,10 @@ Friend Class dlgChangeCounty
             If TheType = "TextBox" Or TheType = "ComboBox" Then
                 Control.Text = ""
                 Control.Visible = True
-                ' OLE system colours 5 and 8 are Window and WindowText. They replace the gray
+                ' The system colours Window and WindowText replace the gray
                 ' read-only look.
-                Control.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-                Control.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000008)
+                Control.BackColor = System.Drawing.SystemColors.Window
+                Control.ForeColor = System.Drawing.SystemColors.WindowText
             ElseIf TheType = "Frame" Or TheType = "Label" Or TheType = "CommandButton" Then
                 Control.Visible = True
             End If

@@ -16,8 +16,8 @@ Partial Friend Class dlgPicData
 				If ctrl.Name <> "cboIDBPhotos" Then
 					ctrl.Text = ""
 					' These OLE values are the system window background and window text colors.
-					ctrl.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-					ctrl.ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000008)
+					ctrl.BackColor = System.Drawing.SystemColors.Window
+					ctrl.ForeColor = System.Drawing.SystemColors.WindowText
 				End If
 				ctrl.Visible = True
 			End If

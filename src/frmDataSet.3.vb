@@ -346,9 +346,9 @@ ErrorHandler:
         sErr = ""
         For Each txt In Me.Controls
             If TypeOf txt Is TextBox Or TypeOf txt Is ComboBox Then
-                ' &H80000005 is the OLE system Window colour. This clears highlights left by an
+                ' The system Window colour clears highlights left by an
                 ' earlier check, but only for controls placed directly on the form.
-                txt.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                txt.BackColor = System.Drawing.SystemColors.Window
             End If
         Next txt
         sD = Trim(txtDtStart.Text)

@@ -408,14 +408,14 @@ ErrHandler:
             If Trim(.txtLatitude.Text) <> "" Then
                 ' &H80000005 is the system window color; empty coordinate and hemisphere fields
                 ' get the &HE0FFFF highlight instead.
-                .txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                .txtLatitude.BackColor = System.Drawing.SystemColors.Window
             Else
                 .txtLatitude.BackColor = System.Drawing.ColorTranslator.FromOle(&HE0FFFF)
             End If
 
             .txtLongitude.Text = Trim(Desc.Longitude)
             If Trim(.txtLongitude.Text) <> "" Then
-                .txtLongitude.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                .txtLongitude.BackColor = System.Drawing.SystemColors.Window
             Else
                 .txtLongitude.BackColor = System.Drawing.ColorTranslator.FromOle(&HE0FFFF)
             End If
@@ -428,13 +428,13 @@ ErrHandler:
             End If
 
             If Trim(.txtHemi1.Text) <> "" Then
-                .txtHemi1.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                .txtHemi1.BackColor = System.Drawing.SystemColors.Window
             Else
                 .txtHemi1.BackColor = System.Drawing.ColorTranslator.FromOle(&HE0FFFF)
             End If
 
             .txtHemi2.Text = Trim(Desc.Hemi2)
-            .txtHemi2.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+            .txtHemi2.BackColor = System.Drawing.SystemColors.Window
 
             If .txtHemi2.Text = "" Then ' hemi2 from proc
                 .txtHemi2.Text = gblHemi2
@@ -443,7 +443,7 @@ ErrHandler:
             ' This later test decides the final color and replaces the one set just after Hemi2 is
             ' loaded.
             If Trim(.txtHemi2.Text) <> "" Then
-                .txtHemi2.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+                .txtHemi2.BackColor = System.Drawing.SystemColors.Window
             Else
                 .txtHemi2.BackColor = System.Drawing.ColorTranslator.FromOle(&HE0FFFF)
             End If

@@ -305,17 +305,17 @@ SaveDataError:
                     If TypeOf Ctl2 Is TextBox Or TypeOf Ctl2 Is ComboBox Or TypeOf Ctl2 Is ListBox Then
                         Ctl2.Text = ""
                         Ctl2.Visible = True
-                        ' &H80000005 and &H80000008 are the OLE system colours for window
+                        ' The system colours for window
                         ' background and window text, so cleared fields follow the Windows colour
                         ' scheme.
-                        Ctl2.BackColor = ColorTranslator.FromOle(&H80000005)
-                        Ctl.ForeColor = ColorTranslator.FromOle(&H80000008)
+                        Ctl2.BackColor = SystemColors.Window
+                        Ctl.ForeColor = SystemColors.WindowText
                     End If
                 Next Ctl2
             ElseIf TypeOf Ctl Is TextBox Or TypeOf Ctl Is ComboBox Or TypeOf Ctl Is ListBox Then
                 Ctl.Text = ""
-                Ctl.BackColor = ColorTranslator.FromOle(&H80000005)
-                Ctl.ForeColor = ColorTranslator.FromOle(&H80000008)
+                Ctl.BackColor = SystemColors.Window
+                Ctl.ForeColor = SystemColors.WindowText
                 Ctl.Visible = True
             ElseIf TypeOf Ctl Is Button Or TypeOf Ctl Is Label Then
                 Ctl.Visible = True
@@ -479,7 +479,7 @@ SaveDataError:
             MsgBox("Invalid Latitude!")
             Exit Sub
         Else
-            Me.txtLatitude.BackColor = ColorTranslator.FromOle(&H80000005)
+            Me.txtLatitude.BackColor = SystemColors.Window
         End If
 
     End Sub

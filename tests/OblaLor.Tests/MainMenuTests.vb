@@ -16,6 +16,7 @@ Public Class MainMenuTests
         srv.UseAsProxy()                            'another class's server may have been the proxy
         frm.Show()                                  'Load seeds the support files and globals
         Application.DoEvents()
+        SupportFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SupportFiles") & Path.DirectorySeparatorChar   'another class may have pointed it elsewhere
         tmp = Path.Combine(Path.GetTempPath(), "OblaLorMenu-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(tmp)
         gblAppDataFolder = tmp & "\"

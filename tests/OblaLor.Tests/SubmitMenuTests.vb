@@ -17,6 +17,7 @@ Public Class SubmitMenuTests
         srv = f.Server
         frm.Show()
         Application.DoEvents()
+        SupportFilePath = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SupportFiles") & Path.DirectorySeparatorChar   'another class may have pointed it elsewhere
         strOldFolder = gblAppDataFolder : strOldLog = gblArrLogFName(7)
         tmp = Path.Combine(Path.GetTempPath(), "OblaLorSubmit-" & Guid.NewGuid.ToString("N"))
         Directory.CreateDirectory(tmp)
