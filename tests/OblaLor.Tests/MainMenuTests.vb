@@ -256,4 +256,33 @@ Public Class MainMenuTests
         Assert.Equal(strFile, ed.EditFileName)
         ed.Close()
     End Sub
+    ''' <summary>J19: the inverse form gives the azimuths and distance between two typed positions.</summary>
+    <Fact>
+    Public Sub GeodeticInverse_GivesAzimuthsAndDistance()
+        Dim f As New frmGeoInvOblaLor
+        f.Show()
+        f.OptInverse.Checked = True
+        f.txtLatitude.Text = "38-54-00" : f.txtLongitude.Text = "077-00-00"
+        f.txtToLat.Text = "39-00-00" : f.txtToLon.Text = "076-30-00"
+        f.cmdCompute.PerformClick()
+        Assert.Equal("44,742.707", f.txtEllpDistM.Text)
+        Assert.Equal("75-28-36.5", Trim(f.txtFdAz.Text))
+        Assert.Equal("255-47-28.0", Trim(f.txtBkAz.Text))
+        f.Close()
+    End Sub
+
+    ''' <summary>J20: the GP-PC form turns a typed position into Maryland plane coordinates.</summary>
+    <Fact>
+    Public Sub PlaneCoordinates_FromATypedPosition()
+        Dim f As New frmGPPC
+        f.Show()
+        f.OptSPCMt.Checked = True
+        f.cboSPCZone.Text = "MD   1900"
+        f.txtLatitude.Text = "39-00-00" : f.txtLongitude.Text = "076-30-00"
+        GetType(frmGPPC).GetMethod("ComputeData", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, Nothing)
+        Assert.Equal("148,125", f.txtNorth.Text)
+        Assert.Equal("443,311", f.txtEast.Text)
+        Assert.Equal("0.99995219", f.txtScale.Text)
+        f.Close()
+    End Sub
 End Class
