@@ -58,6 +58,21 @@ Friend Class frmMain
         If Me.Top > 768 Then Me.Top = 0
         If Me.Left > 1024 Then Me.Left = 0
         Pb.Hide()
+        AddHandler Application.Idle, AddressOf EnableWindowsAfterDialog
+    End Sub
+
+    ''' <summary>
+    ''' The program's dialogs hide themselves so that their callers can read them. Under Mono a
+    ''' modal dialog that hides, rather than closes, leaves the other windows disabled: once no
+    ''' modal dialog is showing, they are enabled again.
+    ''' </summary>
+    Private Sub EnableWindowsAfterDialog(ByVal sender As Object, ByVal e As EventArgs)
+        For Each frm As Form In Application.OpenForms
+            If frm.Modal AndAlso frm.Visible Then Exit Sub
+        Next
+        For Each frm As Form In Application.OpenForms
+            If Not frm.Enabled Then frm.Enabled = True
+        Next
     End Sub
 
     Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
