@@ -56,7 +56,7 @@ Module modPhoto
             .WindowState = FormWindowState.Normal
             .Width = 528
             .Height = j
-            .Top = Screen.PrimaryScreen.Bounds.Height - .Height \ 2
+            .Top = (Screen.PrimaryScreen.Bounds.Height - .Height) \ 2
             .Text = "Select photo to view:" 'Combo Box
             .ShowDialog()
             .WindowState = FormWindowState.Normal
