@@ -114,6 +114,7 @@ Partial Class frmRecovery
             ' record.
             If Filename = "" Then
                 Desc = Desc2
+                DesFile = gblAppDataFolder & "DesFile.des" 'the saved recoveries are listed from DesFile
             Else
                 GoTo SaveDataError
             End If
