@@ -141,7 +141,7 @@ ExitSub:
             txtHemi2.ReadOnly = False
             txtHemi2.BackColor = System.Drawing.Color.White
         End If
-        ' strCurPid is set only after a full load, so a failed load is retried on the next leave.
+        ' strCurPid is set only after a full load (or by LoadForm), so a failed load is retried on the next leave.
         strCurPid = strPid
         Exit Sub
 

@@ -298,6 +298,7 @@ ErrHandler:
         On Error GoTo ErrHandler 'bum deal?
         txtDesignation.Text = Trim(Desc.Designation)
         cboPid.Text = Trim(Desc.Pid)
+        strCurPid = cboPid.Text
         txtAlias.Text = Trim(Desc.Alias_Renamed)
         cboCountry.Text = Trim(Desc.Country)
         cboState.Text = Trim(Desc.State)
