@@ -92,6 +92,25 @@ Public Class MainMenuTests
     End Sub
 
     <Fact>
+    Public Sub SavedRecovery_IsListedAtOnceAndKeepsItsValuesWhenEdited()
+        Dim f As frmRecovery = OblaLor.My.MyProject.Forms.frmRecovery
+        DesFile = ""                                'no record file when the program started
+        f.cboPid.Text = "TT1005" : f.txtDesignation.Text = "K 12" : f.cboCondition.Text = "G" : f.txtDateRec.Text = "20240501"
+        f.txtHemi1.Text = "N" : f.txtLatitude.Text = "420525.00000" : f.txtHemi2.Text = "W" : f.txtLongitude.Text = "0723445.00000"
+        f.SaveData()
+        Assert.Equal({"0001 TT1005 K 12"}, frm.RecoveryList())
+
+        ' J2: leaving the PID box keeps the saved values; the mark is not loaded again.
+        frm.EditDescription(1)
+        Application.DoEvents()
+        f.cboPid.Focus() : f.txtDesignation.Focus()
+        Application.DoEvents()
+        Assert.Equal("20240501", f.txtDateRec.Text)
+        f.Close()
+        Application.DoEvents()
+    End Sub
+
+    <Fact>
     Public Sub ProjectData_ShowsTheHeaderOfTheDesFile()
         WriteTwoStationDes()
         ClearDescVariable()
