@@ -160,6 +160,7 @@ Partial Friend Class frmRecoveryText
         '
         'StatusBar1
         '
+        Me.StatusBar1.AutoSize = False
         Me.StatusBar1.Font = New System.Drawing.Font("Arial", 8.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.StatusBar1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me._StatusBar1_Panel1, Me._StatusBar1_Panel2, Me._StatusBar1_Panel3, Me._StatusBar1_Panel4})
         Me.StatusBar1.Location = New System.Drawing.Point(0, 426)
