@@ -202,6 +202,7 @@ Module WebAnswers
     ''' E4: the datasheets of the PIDs in PidBox, one after another, in the layout of ExportDsdata and
     ''' the parsers (HHFromBoxScore, CreateMarkIndex, GetIntDsdata1). A parent's box score lists the marks
     ''' naming it as PARENT with distance and azimuth computed by inverse from the parent's position.
+    ''' An adjusted mark also carries its HORZ ORDER line and its SPC lines (";SPC", "!SPC") from marks.txt.
     ''' </summary>
     Private Function Datasheets(q As Dictionary(Of String, String)) As String
         Dim arrPid() As String = PidArgs(q, "PidBox")
@@ -234,16 +235,31 @@ Module WebAnswers
                          55, (dblH * 39.37 / 12).ToString("0.00")), 65, "(feet)") & " ADJUSTED")
             End If
             L.Add(Tb(P, 10, New String("_"c, 70)))
+            If Val0(m, "HORZ_ORDER") <> "" Then L.Add(Tb(P, 10, "HORZ ORDER      -  " & m("HORZ_ORDER")))
             L.Add(P)
+            If Val0(m, "SPC_ZONE") <> "" Then
+                ' Plane coordinates, scale factor, convergence and combined factor as GP-PC gave them (marks.txt).
+                Dim dblK As Double = Double.Parse(m("SPC_SCALE"), Globalization.CultureInfo.InvariantCulture)
+                Dim dblC As Double = Double.Parse(m("SPC_COMBINED"), Globalization.CultureInfo.InvariantCulture)
+                L.Add(Tb(Tb(P & ";", 29, "North"), 43, "East") & Space(5) & "Units Scale Factor Converg.")
+                L.Add(Tb(Tb(Tb(Tb(Tb(Tb(P & ";SPC " & m("SPC_ZONE"), 22, "-"), 24, m("SPC_NORTH")), 38, m("SPC_EAST")), 53, " MT"), 58, m("SPC_SCALE")), 71, m("SPC_CONV")))
+                L.Add(P)
+                L.Add(Tb(P & "!", 22, "-  Elev Factor  x  Scale Factor =   Combined Factor"))
+                L.Add(Tb(Tb(Tb(Tb(Tb(Tb(P & "!SPC " & m("SPC_ZONE"), 22, "-"), 26, (dblC / dblK).ToString("0.00000000", Globalization.CultureInfo.InvariantCulture)),
+                                38, "x"), 42, m("SPC_SCALE")), 54, "="), 58, m("SPC_COMBINED")))
+                L.Add(P)
+            End If
             Dim kids = Marks.Where(Function(k) Val0(k, "PARENT") = m("PID")).ToList
             If kids.Count > 0 Then
                 Dim rows As New List(Of KeyValuePair(Of Double, String))
                 For Each k In kids
                     Dim dist As Double, az As Double
                     Inverse(LatOf(m), LonWOf(m), LatOf(k), LonWOf(k), dist, az)
-                    Dim totS As Double = Math.Round(az * 3600, 1)
+                    ' A reference mark's azimuth is given to the minute ("dddmm"), others to tenths of a second.
+                    Dim totS As Double = If(k("MARKER_TYPE") = "DR", Math.Round(az * 60) * 60, Math.Round(az * 3600, 1))
                     Dim d As Integer = CInt(Math.Floor(totS / 3600)), mi As Integer = CInt(Math.Floor((totS - d * 3600) / 60))
-                    Dim strAz As String = d.ToString("000") & mi.ToString("00") & (totS - d * 3600 - mi * 60).ToString("00.0", Globalization.CultureInfo.InvariantCulture)
+                    Dim strAz As String = d.ToString("000") & mi.ToString("00") &
+                        If(k("MARKER_TYPE") = "DR", "    ", (totS - d * 3600 - mi * 60).ToString("00.0", Globalization.CultureInfo.InvariantCulture))
                     Dim strRow As String = Tb(Tb(P & "| " & k("PID"), 17, Left(k("DESIGNATION"), 30)), 52,
                                               dist.ToString("0.000", Globalization.CultureInfo.InvariantCulture).PadLeft(8) & " METERS " & strAz & " |")
                     rows.Add(New KeyValuePair(Of Double, String)(az, strRow))

@@ -198,13 +198,15 @@ Public Class MainMenuTests
     <Fact>
     Public Sub HHFromBoxScores_WritesTheReferenceMarksOfTheDatFile()
         Dim strDat As String = OpenTwoSheetDat()
+        Dim strBase As String = Left(strDat, Len(strDat) - 4)
         frm.mnuHHFromBoxScores.PerformClick()
-        ' HHFromBoxScoreAll takes only the marks whose index line has a horizontal order (column
-        ' 8); the stand-in's sheets carry none, so the file is written empty.
-        Assert.True(File.Exists(Left(strDat, Len(strDat) - 4) & "-bx.txt"))
+        ' The reference marks of TT1001 (azimuths to the minute); its azimuth mark (tenths of a second) is left out.
+        Assert.Equal({"TT1003|SMITH RM 2|N420529.49|W0723509.50|HH1|NGS", "TT1002|SMITH RM 1|N420530.64|W0723510.73|HH1|NGS"},
+                     File.ReadAllLines(strBase & "-bx.txt"))
         Assert.False(frm.Pb.Visible)
+        ' The recovery text of the scaled TT1005 quotes a hand-held position.
         frm.mnuHHFromText.PerformClick()
-        Assert.True(File.Exists(Left(strDat, Len(strDat) - 4) & "-hh.txt"))
+        Assert.Equal({"TT1005|K 12|N420527.4|W0723441.9|HH2|NGS"}, File.ReadAllLines(strBase & "-hh.txt"))
     End Sub
 
     <Fact>
