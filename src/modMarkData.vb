@@ -639,8 +639,8 @@ Module modMarkData
     End Sub
 
     ''' <summary>
-    ''' Loads the mark online: LoadDescFromIDB with its history text, then the orders, heights and
-    ''' datum tag, which the discrepancy service does not carry, from the mark's datasheet (ds_mark)
+    ''' Loads the mark online: LoadDescFromIDB with its history text, then the orders, heights, datum
+    ''' tag and box score, which the discrepancy service does not carry, from the mark's datasheet (ds_mark)
     ''' through GetDsht. When the datasheet cannot be had those fields stay blank.
     ''' </summary>
     Public Sub GetMkData(ByVal PID As String, ByRef ErrMsg As String)
@@ -670,6 +670,7 @@ Module modMarkData
                 Online.OHt = Desc.OHt
                 Online.ESource = Desc.ESource
                 Online.EHt = Desc.EHt
+                Online.BoxScore = Desc.BoxScore
             End If
         End If
         Desc = Online

@@ -91,6 +91,24 @@ Public Class MainMenuTests
         Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
     End Sub
 
+    ''' <summary>J1 then J28: TT1001 loaded online keeps its order and box score into its preliminary datasheet.</summary>
+    <Fact>
+    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedAndTheBoxScore()
+        Dim ErrMsg As String = "", blnPrev As Boolean
+        DesFile = Path.Combine(tmp, "DesFile.des")
+        ClearDescVariable()
+        WriteRecord(DesFile, 0, blnPrev, ErrMsg)
+        GetMkData("TT1001", ErrMsg)
+        Desc.SSNum = "0001"
+        WriteRecord(DesFile, 1, blnPrev, ErrMsg)
+        Dim strOut As String = Path.Combine(tmp, "prelim.txt")
+        frm.ExportRecoveryDatasheets(New Short() {1}, strOut, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim strText As String = File.ReadAllText(strOut)
+        Assert.Contains(" TT1001* NAD 83(2011) POSITION- 42 05 30.12345(N) 072 35 10.12128(W)   ADJUSTED", strText)
+        Assert.Contains(" TT1001| TT1002 SMITH RM 1                           21.164 METERS 31819     |", strText)
+    End Sub
+
     <Fact>
     Public Sub ProjectData_ShowsTheHeaderOfTheDesFile()
         WriteTwoStationDes()
