@@ -91,6 +91,24 @@ Public Class MainMenuTests
         Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
     End Sub
 
+    ''' <summary>J1 then J28: TT1001 loaded online keeps its order and box score into its preliminary datasheet.</summary>
+    <Fact>
+    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedAndTheBoxScore()
+        Dim ErrMsg As String = "", blnPrev As Boolean
+        DesFile = Path.Combine(tmp, "DesFile.des")
+        ClearDescVariable()
+        WriteRecord(DesFile, 0, blnPrev, ErrMsg)
+        GetMkData("TT1001", ErrMsg)
+        Desc.SSNum = "0001"
+        WriteRecord(DesFile, 1, blnPrev, ErrMsg)
+        Dim strOut As String = Path.Combine(tmp, "prelim.txt")
+        frm.ExportRecoveryDatasheets(New Short() {1}, strOut, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim strText As String = File.ReadAllText(strOut)
+        Assert.Contains(" TT1001* NAD 83(2011) POSITION- 42 05 30.12345(N) 072 35 10.12128(W)   ADJUSTED", strText)
+        Assert.Contains(" TT1001| TT1002 SMITH RM 1                           21.164 METERS 31819     |", strText)
+    End Sub
+
     <Fact>
     Public Sub SavedRecovery_IsListedAtOnceAndKeepsItsValuesWhenEdited()
         Dim f As frmRecovery = OblaLor.My.MyProject.Forms.frmRecovery
@@ -217,13 +235,15 @@ Public Class MainMenuTests
     <Fact>
     Public Sub HHFromBoxScores_WritesTheReferenceMarksOfTheDatFile()
         Dim strDat As String = OpenTwoSheetDat()
+        Dim strBase As String = Left(strDat, Len(strDat) - 4)
         frm.mnuHHFromBoxScores.PerformClick()
-        ' HHFromBoxScoreAll takes only the marks whose index line has a horizontal order (column
-        ' 8); the stand-in's sheets carry none, so the file is written empty.
-        Assert.True(File.Exists(Left(strDat, Len(strDat) - 4) & "-bx.txt"))
+        ' The reference marks of TT1001 (azimuths to the minute); its azimuth mark (tenths of a second) is left out.
+        Assert.Equal({"TT1003|SMITH RM 2|N420529.49|W0723509.50|HH1|NGS", "TT1002|SMITH RM 1|N420530.64|W0723510.73|HH1|NGS"},
+                     File.ReadAllLines(strBase & "-bx.txt"))
         Assert.False(frm.Pb.Visible)
+        ' The recovery text of the scaled TT1005 quotes a hand-held position.
         frm.mnuHHFromText.PerformClick()
-        Assert.True(File.Exists(Left(strDat, Len(strDat) - 4) & "-hh.txt"))
+        Assert.Equal({"TT1005|K 12|N420527.4|W0723441.9|HH2|NGS"}, File.ReadAllLines(strBase & "-hh.txt"))
     End Sub
 
     <Fact>
