@@ -50,10 +50,6 @@ Friend Class dlgSelectionCriteria
         Me.Hide()
     End Sub
 
-    Private Sub dlgSelectionCriteria_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
-        Me.Tag = ""
-    End Sub
-
     Private Sub dlgSelectionCriteria_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
 
         ' Position is saved only when not minimised or maximised and not at negative coordinates.
@@ -247,8 +243,8 @@ LoadError:
             End If
         Next
 
-        ' "OK" tells the caller to use arrCriteria. Cancel and close set "". Hide keeps the form
-        ' alive so it can be shown again.
+        ' "OK" tells the caller to use arrCriteria. Cancel sets "", and the caller sets "" before
+        ' showing, so the close box leaves it. Hide keeps the form alive so it can be shown again.
         Me.Tag = "OK"
         Me.Hide()
 

@@ -233,6 +233,7 @@ Friend Class frmMain
         With dlgSelectionCriteria
             .Text = "Marks around a position, or else of a county"
             .SetUpForm()
+            .Tag = ""
             .ShowDialog()
             If .Tag <> "OK" Then Exit Sub
         End With

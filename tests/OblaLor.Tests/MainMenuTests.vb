@@ -121,11 +121,20 @@ Public Class MainMenuTests
 
     <Fact>
     Public Sub GetMarks_ByPositionAndByCounty()
-        Dim strDat As String = "", ErrMsg As String = ""
-        ReDim arrCriteria(11)
-        arrCriteria(2) = "N420530" : arrCriteria(3) = "W0723510"
-        frm.GetMarksByCriteria(strDat, ErrMsg)
-        Assert.Equal("", ErrMsg)
+        ' Two searches in one session through the menu: the dialog is filled and OKed as it shows.
+        Dim arrAsk As New Queue(Of String())({New String() {"", "", "N420530", "W0723510"}, New String() {"MA", "013", "N", "W"}})
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   With OblaLor.My.MyProject.Forms.dlgSelectionCriteria
+                                       If Not .Visible Then Exit Sub
+                                       Dim s() As String = arrAsk.Dequeue()
+                                       .cboState.Text = s(0) : .cboCounty.Text = s(1) : .txtLat.Text = s(2) : .txtLon.Text = s(3)
+                                       .OKButton.PerformClick()
+                                   End With
+                               End Sub
+        Watch.Start()
+        frm.mnuGetMarks.PerformClick()
+        Dim strDat As String = frm.DatFile
         Dim strText As String = File.ReadAllText(strDat)
         For Each p As String In {"TT1001", "TT1002", "TT1003", "TT1004", "TT1005", "TT1006"}
             Assert.Contains(" " & p & "  PID         -  " & p, strText)
@@ -137,12 +146,11 @@ Public Class MainMenuTests
         Assert.True(File.Exists(strBase & "_SA.txt"))
         Assert.Equal(6, File.ReadAllLines(strBase & "-Pids.txt").Count(Function(l) Mid(l, 7, 2) = "TT"))
 
-        ReDim arrCriteria(11)
-        arrCriteria(0) = "MA" : arrCriteria(1) = "013"
         System.Threading.Thread.Sleep(1100)         'the file name carries the second
-        frm.GetMarksByCriteria(strDat, ErrMsg)
-        Assert.Equal("", ErrMsg)
-        strText = File.ReadAllText(strDat)
+        frm.mnuGetMarks.PerformClick()
+        Watch.Stop()
+        Assert.NotEqual(strDat, frm.DatFile)
+        strText = File.ReadAllText(frm.DatFile)
         Assert.Contains(" TT1001  PID         -  TT1001", strText)
         Assert.Contains(" TT1006  PID         -  TT1006", strText)
         Assert.DoesNotContain("TT1007", strText)
