@@ -318,7 +318,7 @@ Friend Class frmMain
         If DesFile = "" OrElse Not File.Exists(DesFile) Then MsgBox("No saved recoveries.") : Exit Sub
         ReIndex(DesFile, ErrMsg)
         CreateUTMFile(ErrMsg)
-        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.Show()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = False : frmPlot.Show()
     End Sub
 
     ''' <summary>J14: plot the marks of the open datasheet file.</summary>
@@ -327,7 +327,7 @@ Friend Class frmMain
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
         CreateUTMFile2(ErrMsg)
         Pb.Visible = False
-        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.Show()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = True : frmPlot.Show()
     End Sub
 
     ''' <summary>J15: the marks of the open datasheet file as delimited text with the fields chosen in frmCDT.</summary>

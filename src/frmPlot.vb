@@ -11,6 +11,7 @@ Partial Friend Class frmPlot
   ''' </summary>
   Private blnLndMk(9999) As Boolean
   Private blnStaListing As Boolean
+  Friend blnDatasheets As Boolean       'set by the caller: True plots frmMain.DatFile (CreateUTMFile2), False DesFile
   Private CityN() As Double
   Private CityE() As Double
   Private CityName() As String
@@ -739,9 +740,9 @@ ErrHandler:
     '==================================================================================================
     ' Get zone and meridian of the plot
     '==================================================================================================
-    GetLatLonLimits(DesFile, nwlon, selat, selon, nwlat, hinth, TempStr, NDes, East, North)
-    ' The local East and North arrays hide the form's fields. Only North(0), filled by
-    ' GetLatLonLimits, is read, as the latitude passed to UTMConst.
+    If blnDatasheets Then GetLatLonLimits2(nwlon, selat, selon, nwlat) : North(0) = (selat + nwlat) / 2 Else GetLatLonLimits(DesFile, nwlon, selat, selon, nwlat, hinth, TempStr, NDes, East, North)
+    ' The local East and North arrays hide the form's fields. Only North(0), the middle
+    ' longitude of the plotted file, is read, as the longitude that gives UTMConst its zone.
     UTMConst(CZone, DegToRad(North(0)), ZoneN)
 
     ' The corner limits are turned into whole arc-seconds so the tick spacing below can be chosen

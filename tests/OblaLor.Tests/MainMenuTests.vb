@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Linq
 
 ''' <summary>
@@ -163,6 +164,10 @@ Public Class MainMenuTests
         Application.DoEvents()
         Assert.True(OblaLor.My.MyProject.Forms.frmPlot.Visible)
         Assert.Equal(2, File.ReadAllLines(gblAppDataFolder & "UTMCoords.dat").Count(Function(l) l.Contains("TT100")))
+        DesFile = ""                                'the grid ticks take the .dat file's limits
+        Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
+            OblaLor.My.MyProject.Forms.frmPlot.PlotLatLonTicks(0, 0, New PaintEventArgs(g, Rectangle.Empty))
+        End Using
         OblaLor.My.MyProject.Forms.frmPlot.Close()
     End Sub
 
