@@ -173,18 +173,19 @@ ErrHandler:
         dDec = txtToLat.Text
         ' When NumDec reports 2 for the latitude, the record is tagged HH1 and both coordinates
         ' get two decimals. Otherwise it is tagged HH2 with one decimal. The text boxes themselves
-        ' are rewritten in this format.
+        ' are rewritten in this format (DDMMSS.s, DDDMMSS.s), and the line carries them as
+        ' N420530.1|W0723510.1 like the other HH records.
         If NumDec(dDec, True) = 2 Then
             tmpstring = "HH1"
-            txtToLat.Text = Format(txtToLat.Text, "0000.00")
-            txtToLon.Text = Format(txtToLon.Text, "00000.00")
+            RadToDMS(DMSToRad(txtToLat.Text), txtToLat.Text, 4, 2)
+            RadToDMS(DMSToRad(txtToLon.Text), txtToLon.Text, 4, 2, False, True)
         Else
             tmpstring = "HH2"
-            txtToLat.Text = Format(txtToLat.Text, "0000.0")
-            txtToLon.Text = Format(txtToLon.Text, "00000.0")
+            RadToDMS(DMSToRad(txtToLat.Text), txtToLat.Text, 4, 1)
+            RadToDMS(DMSToRad(txtToLon.Text), txtToLon.Text, 4, 1, False, True)
         End If
         'NGS
-        StringLine = cboToPID.Text & "|" & txtToDesig.Text & "|" & txtToLat.Text & "|" & txtToLon.Text & "|" & tmpstring & "|NGS"
+        StringLine = cboToPID.Text & "|" & txtToDesig.Text & "|N" & txtToLat.Text & "|W" & txtToLon.Text & "|" & tmpstring & "|NGS"
         FileNum = CShort(FreeFile()) 'File Number
         FileOpen(FileNum, gblAppDataFolder & "HHFile" & ".txt", OpenMode.Append)
         PrintLine(FileNum, StringLine)

@@ -284,6 +284,21 @@ Public Class MainMenuTests
         f.Close()
     End Sub
 
+    ''' <summary>J19: Send to NGS appends the computed To position, as the box shows it, to HHFile.txt.</summary>
+    <Fact>
+    Public Sub GeodeticForward_SendToNGSAppendsTheToPosition()
+        Dim f As New frmGeoInvOblaLor
+        f.Show()
+        f.OptForward.Checked = True
+        f.txtLatitude.Text = "38-54-00" : f.txtLongitude.Text = "077-00-00"
+        f.txtFdAz.Text = "75-28-36.5" : f.txtEllpDistM.Text = "44,742.707"
+        f.cboToPid.Text = "TT1009" : f.txtToDesig.Text = "NEW MARK"
+        f.cmdCompute.PerformClick()
+        f.CmdSavePos.PerformClick()
+        Assert.Equal({"TT1009|NEW MARK|N390000.0|W0763000.0|HH2|NGS"}, File.ReadAllLines(gblAppDataFolder & "HHFile.txt"))
+        f.Close()
+    End Sub
+
     ''' <summary>J20: the GP-PC form turns a typed position into Maryland plane coordinates.</summary>
     <Fact>
     Public Sub PlaneCoordinates_FromATypedPosition()
