@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports System.Linq
 
 ''' <summary>
@@ -158,11 +159,20 @@ Public Class MainMenuTests
 
     <Fact>
     Public Sub GetMarks_ByPositionAndByCounty()
-        Dim strDat As String = "", ErrMsg As String = ""
-        ReDim arrCriteria(11)
-        arrCriteria(2) = "N420530" : arrCriteria(3) = "W0723510"
-        frm.GetMarksByCriteria(strDat, ErrMsg)
-        Assert.Equal("", ErrMsg)
+        ' Two searches in one session through the menu: the dialog is filled and OKed as it shows.
+        Dim arrAsk As New Queue(Of String())({New String() {"", "", "N420530", "W0723510"}, New String() {"MA", "013", "N", "W"}})
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   With OblaLor.My.MyProject.Forms.dlgSelectionCriteria
+                                       If Not .Visible Then Exit Sub
+                                       Dim s() As String = arrAsk.Dequeue()
+                                       .cboState.Text = s(0) : .cboCounty.Text = s(1) : .txtLat.Text = s(2) : .txtLon.Text = s(3)
+                                       .OKButton.PerformClick()
+                                   End With
+                               End Sub
+        Watch.Start()
+        frm.mnuGetMarks.PerformClick()
+        Dim strDat As String = frm.DatFile
         Dim strText As String = File.ReadAllText(strDat)
         For Each p As String In {"TT1001", "TT1002", "TT1003", "TT1004", "TT1005", "TT1006"}
             Assert.Contains(" " & p & "  PID         -  " & p, strText)
@@ -174,12 +184,11 @@ Public Class MainMenuTests
         Assert.True(File.Exists(strBase & "_SA.txt"))
         Assert.Equal(6, File.ReadAllLines(strBase & "-Pids.txt").Count(Function(l) Mid(l, 7, 2) = "TT"))
 
-        ReDim arrCriteria(11)
-        arrCriteria(0) = "MA" : arrCriteria(1) = "013"
         System.Threading.Thread.Sleep(1100)         'the file name carries the second
-        frm.GetMarksByCriteria(strDat, ErrMsg)
-        Assert.Equal("", ErrMsg)
-        strText = File.ReadAllText(strDat)
+        frm.mnuGetMarks.PerformClick()
+        Watch.Stop()
+        Assert.NotEqual(strDat, frm.DatFile)
+        strText = File.ReadAllText(frm.DatFile)
         Assert.Contains(" TT1001  PID         -  TT1001", strText)
         Assert.Contains(" TT1006  PID         -  TT1006", strText)
         Assert.DoesNotContain("TT1007", strText)
@@ -192,6 +201,10 @@ Public Class MainMenuTests
         Application.DoEvents()
         Assert.True(OblaLor.My.MyProject.Forms.frmPlot.Visible)
         Assert.Equal(2, File.ReadAllLines(gblAppDataFolder & "UTMCoords.dat").Count(Function(l) l.Contains("TT100")))
+        DesFile = ""                                'the grid ticks take the .dat file's limits
+        Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
+            OblaLor.My.MyProject.Forms.frmPlot.PlotLatLonTicks(0, 0, New PaintEventArgs(g, Rectangle.Empty))
+        End Using
         OblaLor.My.MyProject.Forms.frmPlot.Close()
     End Sub
 
@@ -307,6 +320,21 @@ Public Class MainMenuTests
         Assert.Equal("44,742.707", f.txtEllpDistM.Text)
         Assert.Equal("75-28-36.5", Trim(f.txtFdAz.Text))
         Assert.Equal("255-47-28.0", Trim(f.txtBkAz.Text))
+        f.Close()
+    End Sub
+
+    ''' <summary>J19: Send to NGS appends the computed To position, as the box shows it, to HHFile.txt.</summary>
+    <Fact>
+    Public Sub GeodeticForward_SendToNGSAppendsTheToPosition()
+        Dim f As New frmGeoInvOblaLor
+        f.Show()
+        f.OptForward.Checked = True
+        f.txtLatitude.Text = "38-54-00" : f.txtLongitude.Text = "077-00-00"
+        f.txtFdAz.Text = "75-28-36.5" : f.txtEllpDistM.Text = "44,742.707"
+        f.cboToPid.Text = "TT1009" : f.txtToDesig.Text = "NEW MARK"
+        f.cmdCompute.PerformClick()
+        f.CmdSavePos.PerformClick()
+        Assert.Equal({"TT1009|NEW MARK|N390000.0|W0763000.0|HH2|NGS"}, File.ReadAllLines(gblAppDataFolder & "HHFile.txt"))
         f.Close()
     End Sub
 
