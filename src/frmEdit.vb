@@ -525,8 +525,7 @@ L0:
         FileOpen(Pfile, gblAppDataFolder & "PFile.tmp", OpenMode.Output)
         Print(Pfile, strPText)
         FileClose(Pfile)
-        ' Windows file names ignore case, so Pfile.tmp is the PFile.tmp written above.
-        PrintFile(gblAppDataFolder & "Pfile.tmp", "")
+        PrintFile(gblAppDataFolder & "PFile.tmp", "")
         Exit Sub
 L0:
         FileClose()
