@@ -822,7 +822,7 @@ L0:
         ' kill file B4 writing to it to avoid editing existing version
         If File.Exists(EditFileName) Then
             ' The old file goes to the recycle bin before the new text is written.
-            My.Computer.FileSystem.DeleteFile(EditFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+            FileIO.FileSystem.DeleteFile(EditFileName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         End If
         ' Empty text writes no file, but the flag below is still cleared.
         If txtEdit.Text <> "" Then

@@ -310,7 +310,7 @@ Partial Module modDsdata
         frmMain.ToolStripStatusLabel1.Text = ""
         ' The original file goes to the Recycle Bin before the new one is written. If
         ' RemBlanksInArray or ATF fails, only the recycled copy remains.
-        My.Computer.FileSystem.DeleteFile(strHHFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strHHFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
 
         'Delete any blank lines in the array, then save it as the DOSFlat (HH) file.
         RemBlanksInArray(arrOut, arrNewHH, ErrMsg)

@@ -175,7 +175,7 @@ Partial Module modDsdata
             ' Without SQL, any old .sql beside the log goes to the Recycle Bin and the cleaned log
             ' overwrites the input file in DOS format.
             If System.IO.File.Exists(strSqlFile) Then
-                My.Computer.FileSystem.DeleteFile(strSqlFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
+                FileIO.FileSystem.DeleteFile(strSqlFile, Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin)
             End If
             ATF(strDsFile, arrPIDsInDB, "DOS", ErrMsg, 0)
         End If

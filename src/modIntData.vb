@@ -2273,7 +2273,7 @@ FoundTroubleExit:
         Else
             If IO.File.Exists(strStatusBar) Then
                 frmMain.sbStatusBar.Items(0).Text = ("Moving old to recycle bin")
-                My.Computer.FileSystem.DeleteFile(strStatusBar, FileIO.UIOption.OnlyErrorDialogs, _
+                FileIO.FileSystem.DeleteFile(strStatusBar, FileIO.UIOption.OnlyErrorDialogs, _
                                                   FileIO.RecycleOption.SendToRecycleBin)
             End If
 
@@ -2334,7 +2334,7 @@ FoundTroubleExit:
         Else
 
             If System.IO.File.Exists(SupportFilePath & ("country.dat")) Then
-                My.Computer.FileSystem.DeleteFile(SupportFilePath & ("country.dat"), FileIO.UIOption.OnlyErrorDialogs, _
+                FileIO.FileSystem.DeleteFile(SupportFilePath & ("country.dat"), FileIO.UIOption.OnlyErrorDialogs, _
                                                   FileIO.RecycleOption.SendToRecycleBin)
             End If
 

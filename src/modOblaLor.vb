@@ -506,7 +506,7 @@ ErrorHandler:
         frmMain.Pb.Visible = False
         frmMain.sbStatusBar.Items(0).Text = ""
 
-        My.Computer.FileSystem.DeleteFile(strCTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strCTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         RemBlanksInArray(arrTemp, arrErr, ErrMsg)
         ATF(strCTFName, arrErr, "DOS", ErrMsg)
 
@@ -645,7 +645,7 @@ ErrorHandler:
         FileClose(FNum)
         frmMain.Pb.Visible = False
         frmMain.sbStatusBar.Items(0).Text = ""
-        My.Computer.FileSystem.DeleteFile(strLCFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strLCFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         RemBlanksInArray(arrTemp1, arrErr, ErrMsg)
         ATF(strLCFName, arrErr, "DOS", ErrMsg)
 
@@ -1055,7 +1055,7 @@ ErrorHandler:
         FileClose(filnum, rptfilnum)
         frmMain.Pb.Visible = False
         frmMain.sbStatusBar.Items(0).Text = ""
-        My.Computer.FileSystem.DeleteFile(strMTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strMTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         RemBlanksInArray(arrTemp, arrErr, ErrMsg)
         ATF(strMTFName, arrErr, "DOS", ErrMsg)
 
@@ -1260,7 +1260,7 @@ ErrorHandler:
         frmMain.Pb.Visible = False
         frmMain.sbStatusBar.Items(0).Text = ""
 
-        My.Computer.FileSystem.DeleteFile(strSCFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strSCFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         RemBlanksInArray(arrTemp, arrErr, ErrMsg)
         ATF(strSCFName, arrErr, "DOS", ErrMsg)
 
@@ -1393,7 +1393,7 @@ ErrorHandler:
 
         RemBlanksInArray(arrTemp, arrErr, ErrMsg)
 
-        My.Computer.FileSystem.DeleteFile(strDNFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strDNFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         ATF(strDNFName, arrErr, "DOS", ErrMsg)
 
     End Sub
@@ -1606,7 +1606,7 @@ ErrorHandler:
         Next lngLineNum
 
         RemBlanksInArray(arrTemp, arrErr, ErrMsg)
-        My.Computer.FileSystem.DeleteFile(strSTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
+        FileIO.FileSystem.DeleteFile(strSTFName, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.SendToRecycleBin)
         ATF(strSTFName, arrErr, "DOS", ErrMsg)
 
     End Sub
@@ -1656,7 +1656,7 @@ ErrorHandler:
         frmMain.sbStatusBar.Items(0).Text = "Checking NGS IDB"
 
         If System.IO.File.Exists(str7 & strX2) Then
-            My.Computer.FileSystem.DeleteFile(str7 & strX2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+            FileIO.FileSystem.DeleteFile(str7 & strX2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
         End If
 
         FNum1 = FreeFile()
