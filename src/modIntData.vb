@@ -2245,7 +2245,7 @@ FoundTroubleExit:
 
 #Region "UpdateContribDatFile"
     ''' <summary>
-    ''' Replaces contrib.dat in SupportFilePath with the agency list; strStatusBar holds that file
+    ''' Replaces Contrib.dat in SupportFilePath with the agency list; strStatusBar holds that file
     ''' path here. A reply of fewer than 4101 lines is taken as incomplete and the old file is kept.
     ''' Otherwise the old file goes to the recycle bin.
     ''' </summary>
@@ -2264,8 +2264,8 @@ FoundTroubleExit:
         'Note the IDB is down every other Friday night from 6pm to 10:30pm. 
         GetIntData(strGETReq, strData, intTimeOut, 3, ErrMsg)
         If ErrMsg <> "" Then Exit Sub
-        'Replace the old contrib.dat file
-        strStatusBar = (SupportFilePath & "contrib.dat")
+        'Replace the old Contrib.dat file
+        strStatusBar = (SupportFilePath & "Contrib.dat")
         arrContrb = Split(strData, vbLf)
         If UBound(arrContrb) < 4100 Then
             ErrMsg = ("Problem getting data from the NGS IDB." & vbCrLf & "Please try again later.")
@@ -2301,7 +2301,7 @@ FoundTroubleExit:
 #End Region
 #Region "UpdateCountryDatFile"
     ''' <summary>
-    ''' Same as UpdateContribDatFile, for country.dat, with a 3601-line minimum and upper-cased
+    ''' Same as UpdateContribDatFile, for Country.dat, with a 3601-line minimum and upper-cased
     ''' text.
     ''' </summary>
     Public Sub UpdateCountryDatFile(ByRef strResult As String, intTimeOut As Integer, ByRef ErrMsg As String)
@@ -2333,14 +2333,14 @@ FoundTroubleExit:
             Exit Sub
         Else
 
-            If System.IO.File.Exists(SupportFilePath & ("country.dat")) Then
-                FileIO.FileSystem.DeleteFile(SupportFilePath & ("country.dat"), FileIO.UIOption.OnlyErrorDialogs, _
+            If System.IO.File.Exists(SupportFilePath & ("Country.dat")) Then
+                FileIO.FileSystem.DeleteFile(SupportFilePath & ("Country.dat"), FileIO.UIOption.OnlyErrorDialogs, _
                                                   FileIO.RecycleOption.SendToRecycleBin)
             End If
 
             arrContrb = Split(strData, vbLf)
             fnum = FreeFile()
-            FileOpen(fnum, SupportFilePath & ("country.dat"), OpenMode.Output)
+            FileOpen(fnum, SupportFilePath & ("Country.dat"), OpenMode.Output)
             'arrContrb has the country code web page
             For i = LBound(arrContrb) To UBound(arrContrb)
                 If Microsoft.VisualBasic.Left(arrContrb(i), 1) <> "<" Then

@@ -213,13 +213,16 @@ Public Class MainMenuTests
         SupportFilePath = tmp & "\"
         Try
             Dim strResult As String = "", ErrMsg As String = ""
-            UpdateContribDatFile(strResult, 30, ErrMsg)
-            Assert.Equal("", ErrMsg)
-            Assert.StartsWith("Update complete!", strResult)
-            Assert.True(File.ReadAllLines(Path.Combine(tmp, "contrib.dat")).Length > 4000)
-            UpdateCountryDatFile(strResult, 30, ErrMsg)
-            Assert.Equal("", ErrMsg)
-            Assert.True(File.ReadAllLines(Path.Combine(tmp, "country.dat")).Length > 3500)
+            For n As Integer = 1 To 2                   'the second run replaces the files of the first
+                UpdateContribDatFile(strResult, 30, ErrMsg)
+                Assert.Equal("", ErrMsg)
+                Assert.StartsWith("Update complete!", strResult)
+                UpdateCountryDatFile(strResult, 30, ErrMsg)
+                Assert.Equal("", ErrMsg)
+            Next
+            Assert.Equal({"Contrib.dat", "Country.dat"}, Directory.GetFiles(tmp, "*.dat").Select(Function(f) Path.GetFileName(f)).OrderBy(Function(f) f).ToArray)
+            Assert.True(File.ReadAllLines(Path.Combine(tmp, "Contrib.dat")).Length > 4000)
+            Assert.True(File.ReadAllLines(Path.Combine(tmp, "Country.dat")).Length > 3500)
         Finally
             SupportFilePath = strSupport
         End Try
