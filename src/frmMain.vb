@@ -865,7 +865,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Picks a submitted file (OFD1), runs Check on it and shows the report it wrote.
+    ''' Picks a submitted file (OFD1), runs Check on it and shows its report (the file's name with .rpt).
     ''' </summary>
     Private Sub RunFileCheck(ByVal Check As FileCheck, ByVal strCaption As String)
         Dim strFile As String, strRpt As String = "", ErrMsg As String = ""
@@ -876,6 +876,7 @@ Friend Class frmMain
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
             strFile = .FileName
         End With
+        strRpt = Strings.Left(strFile, Len(strFile) - 4) & ".rpt"
         Check(strFile, strRpt, ErrMsg)
         ShowReport(strRpt, True, strCaption, ErrMsg)
     End Sub

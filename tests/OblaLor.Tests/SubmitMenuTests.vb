@@ -222,4 +222,29 @@ Public Class SubmitMenuTests
         Assert.False(frm.Pb.Visible)
         frm.DatFile = ""
     End Sub
+
+    <Fact>
+    Public Sub J25_InHouseCheckLogoCodes_ReportsBesideTheFileAndKeepsTheDiscrepancy()
+        Dim strFile As String = Path.Combine(tmp, "LCFile.txt")
+        File.WriteAllLines(strFile, {"TT1001|900101|CGS", "TT1005|900105|XYZ"})
+        ' The file is typed in the check's open dialog as a user would; a message (the check failed) is closed.
+        Dim Pick As New Timer With {.Interval = 200}
+        AddHandler Pick.Tick, Sub()
+                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
+                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                      If FileName Is Nothing Then fm.Close() : Continue For
+                                      FileName.Text = strFile
+                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                  Next
+                              End Sub
+        Pick.Start()
+        frm.mnuChkLogoCode.PerformClick()
+        Pick.Stop()
+        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Assert.Equal(Path.Combine(tmp, "LCFile.rpt"), Viewer.EditFileName)
+        Assert.Contains("TT1001 IDB Values are correct - Removed.", Viewer.txtEdit.Text)
+        Assert.Contains("TT1005 Logo [XYZ] not valid", Viewer.txtEdit.Text)
+        Viewer.Close()
+        Assert.Equal({"TT1005|900105|XYZ"}, File.ReadAllLines(strFile))
+    End Sub
 End Class
