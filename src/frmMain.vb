@@ -1042,7 +1042,8 @@ Friend Class frmMain
         If FBD1.ShowDialog() <> DialogResult.OK Then Exit Sub
         If MsgBox("Delete the photos of " & FBD1.SelectedPath & " that are already in the IDB?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Delete Photos Loaded") <> MsgBoxResult.Yes Then Exit Sub
         strRpt = Path.Combine(FBD1.SelectedPath, "PhotosDeleted.txt")
-        DelPhotosAlreadyLoaded(strRpt, FBD1.SelectedPath & Path.DirectorySeparatorChar, gblTimeOut, ErrMsg)
+        gblPhotoDir = FBD1.SelectedPath & Path.DirectorySeparatorChar
+        DelPhotosAlreadyLoaded(strRpt, gblPhotoDir, gblTimeOut, ErrMsg)
         ShowReport(strRpt, True, "Photos Deleted", ErrMsg)
     End Sub
 #End Region
