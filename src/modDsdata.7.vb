@@ -64,7 +64,7 @@ Partial Module modDsdata
         FileClose()
         SortStringList(strDupRecPids, 1)
         blnDummy = RemDupsAndBlanksInArray(strDupRecPids)  ' Should be no dups, so this is a formality...
-        If UBound(strDupRecPids) > 0 Then intNumPids = UBound(strDupRecPids) + 1
+        If strDupRecPids(0) <> "" Then intNumPids = UBound(strDupRecPids) + 1
         ATF(strDupRecPidFname, strDupRecPids, "UNIX", ErrMsg, 50)
     End Sub
 #End Region
@@ -164,7 +164,7 @@ Partial Module modDsdata
         frmMain.Pb.Visible = False
         SortStringList(strBadCharPids, 1)
         blnDummy = RemDupsAndBlanksInArray(strBadCharPids)
-        If UBound(strBadCharPids) > 0 Then intNumPids = UBound(strBadCharPids) + 1
+        If strBadCharPids(0) <> "" Then intNumPids = UBound(strBadCharPids) + 1
         ATF(strBadCharPidFName, strBadCharPids, "UNIX", ErrMsg, 50)
     End Sub
 
@@ -274,7 +274,7 @@ next_line:
         frmMain.Refresh()
         SortStringList(strStationFormatPids, 1)
         blnDummy = RemDupsAndBlanksInArray(strStationFormatPids)
-        If UBound(strStationFormatPids) > 0 Then intNumPids = UBound(strStationFormatPids) + 1
+        If strStationFormatPids(0) <> "" Then intNumPids = UBound(strStationFormatPids) + 1
 
         frmMain.sbStatusBar.Items(0).Text = "Creating PID files..."
         ATF(strBadFormatPidFName, strStationFormatPids, "UNIX", ErrMsg, 50)
@@ -342,7 +342,7 @@ next_line:
         frmMain.Pb.Visible = False
         SortStringList(strWhiteSpacePids, 1)
         blnDummy = RemDupsAndBlanksInArray(strWhiteSpacePids)
-        If UBound(strWhiteSpacePids) > 0 Then intNumPids = UBound(strWhiteSpacePids) + 1
+        If strWhiteSpacePids(0) <> "" Then intNumPids = UBound(strWhiteSpacePids) + 1
         ATF(strWhtSpcPidFName, strWhiteSpacePids, "UNIX", ErrMsg, 500)
     End Sub
 #End Region
@@ -398,7 +398,7 @@ next_line:
         frmMain.Pb.Visible = False
         SortStringList(strNoMkPids, 1)
         blnDummy = RemDupsAndBlanksInArray(strNoMkPids)
-        If UBound(strNoMkPids) > 0 Then intNumPids = UBound(strNoMkPids) + 1
+        If strNoMkPids(0) <> "" Then intNumPids = UBound(strNoMkPids) + 1
 
         ATF(strNoMkPidFName, strNoMkPids, "UNIX", ErrMsg, 100)
     End Sub
