@@ -866,7 +866,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Picks a submitted file (OFD1), runs Check on it and shows the report it wrote.
+    ''' Picks a submitted file (OFD1), runs Check on it and shows its report (the file's name with .rpt).
     ''' </summary>
     Private Sub RunFileCheck(ByVal Check As FileCheck, ByVal strCaption As String)
         Dim strFile As String, strRpt As String = "", ErrMsg As String = ""
@@ -877,6 +877,7 @@ Friend Class frmMain
             If .ShowDialog() <> DialogResult.OK Then Exit Sub
             strFile = .FileName
         End With
+        strRpt = Strings.Left(strFile, Len(strFile) - 4) & ".rpt"
         Check(strFile, strRpt, ErrMsg)
         ShowReport(strRpt, True, strCaption, ErrMsg)
     End Sub
@@ -1042,7 +1043,8 @@ Friend Class frmMain
         If FBD1.ShowDialog() <> DialogResult.OK Then Exit Sub
         If MsgBox("Delete the photos of " & FBD1.SelectedPath & " that are already in the IDB?", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2, "Delete Photos Loaded") <> MsgBoxResult.Yes Then Exit Sub
         strRpt = Path.Combine(FBD1.SelectedPath, "PhotosDeleted.txt")
-        DelPhotosAlreadyLoaded(strRpt, FBD1.SelectedPath & Path.DirectorySeparatorChar, gblTimeOut, ErrMsg)
+        gblPhotoDir = FBD1.SelectedPath & Path.DirectorySeparatorChar
+        DelPhotosAlreadyLoaded(strRpt, gblPhotoDir, gblTimeOut, ErrMsg)
         ShowReport(strRpt, True, "Photos Deleted", ErrMsg)
     End Sub
 #End Region
