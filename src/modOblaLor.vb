@@ -564,6 +564,7 @@ ErrorHandler:
         FileOpen(FNum, strRptFName, OpenMode.Output)
         PrintLine(FNum, "PID              PROBLEM")
         PrintLine(FNum, "")
+        Dim blnSkip As Boolean = (arrTemp1(0) <> "")     'decided before the loop blanks arrTemp1(0), as in CkkSetCode
 
         For lngLineNum = LBound(arrTemp1) To UBound(arrTemp1)      'check each line of disk file
             If Not Trim(arrTemp1(lngLineNum)) = "" And Not UBound(arrTemp1) = 0 Then
@@ -596,7 +597,7 @@ ErrorHandler:
                     lngPidNum = lngPidNum + 1
                     ReDim Preserve arrPids(lngPidNum)
                     arrPids(lngPidNum) = arrTempId(0)
-                    If arrTemp1(0) = "" Then
+                    If Not blnSkip Then
                         arrTempIdb = Split(arrTemp2(lngLineNum - 1), "|")             'split idb data line
                     Else
                         arrTempIdb = Split(arrTemp2(lngLineNum), "|")             'split idb data line

@@ -244,6 +244,7 @@ Public Class SubmitMenuTests
         Assert.Equal(Path.Combine(tmp, "LCFile.rpt"), Viewer.EditFileName)
         Assert.Contains("TT1001 IDB Values are correct - Removed.", Viewer.txtEdit.Text)
         Assert.Contains("TT1005 Logo [XYZ] not valid", Viewer.txtEdit.Text)
+        Assert.DoesNotContain("UID does not match", Viewer.txtEdit.Text)
         Viewer.Close()
         Assert.Equal({"TT1005|900105|XYZ"}, File.ReadAllLines(strFile))
     End Sub
