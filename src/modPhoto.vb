@@ -10,6 +10,8 @@ Module modPhoto
         Dim Pfname As String = "", PKey As Short, NewPicLetter As String = "", NewPicDir As String, PicNewDt As String = ""
         Dim PicFName As String = ""
         Dim PIDPath As String, RemoteFile As String, UserName As String = GetUserName() & "@noaa.gov"
+        ' This local frmImage hides the default one, which a photo job may hold hidden or open.
+        Dim frmImage As New frmImage
 
         ' Runtime errors jump to L1, which closes any FileOpen files and restores the cursor but
         ' leaves ErrMsg as it was.

@@ -179,6 +179,38 @@ Public Class SubmitMenuTests
         Assert.Equal({Fmt3("TT1001-SMITH-1-20150612.jpg", 50) & "5001", Fmt3("TT1001-SMITH-2-20150612.jpg", 50) & "5002"}, arrOffered.ToArray)
     End Sub
 
+    ''' <summary>
+    ''' J5 after J4: Submit > Photo cancelled in the photo-data dialog leaves its photo window hidden
+    ''' and disabled; the chosen IDB photo (not saved) still shows in an enabled window.
+    ''' </summary>
+    <Fact>
+    Public Sub J5_ViewIDBPhotos_AfterACancelledSubmit_ShowsThePhotoEnabled()
+        Dim strPhoto As String = Path.Combine(tmp, "TT1001-SMITH-3-20240501.jpg"), strShown As String = "", ErrMsg As String = ""
+        Dim strCwd As String = Environment.CurrentDirectory
+        MakePhoto(strPhoto, 400, 300)
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToArray
+                                       If TypeOf fm Is dlgPicData Then
+                                           CType(fm, dlgPicData).btnCancel.PerformClick()
+                                       ElseIf TypeOf fm Is frmListings Then
+                                           CType(fm, frmListings).lstChoices.SelectedIndex = 0 : CType(fm, frmListings).cmdOK.PerformClick()
+                                       ElseIf fm.Text = "Submit Photo" Then
+                                           fm.Controls.OfType(Of ComboBox).ElementAt(1).Text = strPhoto : CType(fm.AcceptButton, Button).PerformClick()   'Mono's file name box, Open
+                                       Else                                    'Save photo to hard drive? No; then the photo
+                                           If TypeOf fm Is frmImage Then strShown = fm.Text & " " & fm.Enabled
+                                           fm.DialogResult = DialogResult.No
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        frm.mnuSubPhoto.PerformClick()
+        ViewWebPhoto("TT1001", 30, ErrMsg)
+        Watch.Stop()
+        Environment.CurrentDirectory = strCwd                                   'FtpDnldFile moved it into tmp
+        Assert.Equal("TT1001-SMITH-1-20150612.jpg True", strShown)
+    End Sub
+
     <Fact>
     Public Sub J6_ComparePhotos_GridPlaceholderIsBesideTheProgram()
         Using img As Image = LoadImage(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath), "1photo.png"))
