@@ -38,7 +38,7 @@ Public Class frmDataGridView
 
             ' ans names the step in progress, so the error box says which step failed.
             ans = "LoadPic problem"
-            FrmImage3.PicFName = DGV.Rows(e.RowIndex).Cells(2).Value.ToString
+            FrmImage3.PicFName = gblPhotoDir & DGV.Rows(e.RowIndex).Cells(2).Value.ToString
             FrmImage3.LoadPic()
             With FrmImage3
                 .mnuOptions.Visible = False
