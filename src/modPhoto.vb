@@ -1036,7 +1036,6 @@ L0:
                 Next
 
             End If
-            frmDataGridView.DGV.Rows.Clear()
             If PoznanB <> "" Then
                 ' The trailing comma is removed, leaving a comma-separated list.
                 PoznanB = Left(PoznanB, Len(PoznanB) - 1)
@@ -1045,5 +1044,6 @@ L0:
             ' This message appears after OK even when deletion was declined.
             MsgBox(intFileCnt.ToString & " photos deleted locally." & vbCrLf & "IIDs of photos to delete from IDB written to clipboard.")
         End If
+        frmDataGridView.DGV.Rows.Clear()
     End Sub
 End Module

@@ -120,6 +120,32 @@ Public Class MoreJobTests
         Assert.Equal("No photos found.", ErrMsg)
     End Sub
 
+    ''' <summary>J6 from its menu item: after a run cancelled in the grid, the next run lists each row once.</summary>
+    <Fact>
+    Public Sub J6_CompareFolder_CancelledThenRunAgain_ListsEachRowOnce()
+        Dim strOldDir As String = gblPhotoDir, arrRows As New List(Of Integer)
+        File.WriteAllBytes(Path.Combine(tmp, "TT1001-SMITH-1-20150612.jpg"), {0})
+        File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "1photo.png"), Path.Combine(OblaLor.My.Application.Info.DirectoryPath, "1photo.png"), True)   'the runner's shadow copy lacks it
+        SaveSetting(OblaLor.My.Application.Info.Title, "Settings", "LastPhotoDir", tmp & "\")
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToArray
+                                       If TypeOf fm Is frmDataGridView Then
+                                           arrRows.Add(CType(fm, frmDataGridView).DGV.Rows.Count) : CType(fm, frmDataGridView).btnCancel.PerformClick()
+                                       Else
+                                           fm.DialogResult = DialogResult.Yes      'the photo folder is the right one
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        frm.mnuComparePhotos.PerformClick()
+        frm.mnuComparePhotos.PerformClick()
+        Watch.Stop()
+        DeleteSetting(OblaLor.My.Application.Info.Title, "Settings", "LastPhotoDir")
+        gblPhotoDir = strOldDir
+        Assert.Equal({2, 2}, arrRows.ToArray)
+    End Sub
+
     ''' <summary>
     ''' J18: the GEOCAC recovery of TT1001 quotes a hand-held position 0.3" from the NAD 83 line;
     ''' it is written with one decimal as HH2 of that recovery's agency.
