@@ -10,6 +10,8 @@ Module modPhoto
         Dim Pfname As String = "", PKey As Short, NewPicLetter As String = "", NewPicDir As String, PicNewDt As String = ""
         Dim PicFName As String = ""
         Dim PIDPath As String, RemoteFile As String, UserName As String = GetUserName() & "@noaa.gov"
+        ' This local frmImage hides the default one, which a photo job may hold hidden or open.
+        Dim frmImage As New frmImage
 
         ' Runtime errors jump to L1, which closes any FileOpen files and restores the cursor but
         ' leaves ErrMsg as it was.
@@ -1034,7 +1036,6 @@ L0:
                 Next
 
             End If
-            frmDataGridView.DGV.Rows.Clear()
             If PoznanB <> "" Then
                 ' The trailing comma is removed, leaving a comma-separated list.
                 PoznanB = Left(PoznanB, Len(PoznanB) - 1)
@@ -1043,5 +1044,6 @@ L0:
             ' This message appears after OK even when deletion was declined.
             MsgBox(intFileCnt.ToString & " photos deleted locally." & vbCrLf & "IIDs of photos to delete from IDB written to clipboard.")
         End If
+        frmDataGridView.DGV.Rows.Clear()
     End Sub
 End Module
