@@ -256,10 +256,11 @@ Module WebAnswers
                     Dim dist As Double, az As Double
                     Inverse(LatOf(m), LonWOf(m), LatOf(k), LonWOf(k), dist, az)
                     ' A reference mark's azimuth is given to the minute ("dddmm"), others to tenths of a second.
-                    Dim totS As Double = If(k("MARKER_TYPE") = "DR", Math.Round(az * 60) * 60, Math.Round(az * 3600, 1))
+                    Dim blnRM As Boolean = (k("MARKER_TYPE") = "DR")
+                    Dim totS As Double = If(blnRM, Math.Round(az * 60) * 60, Math.Round(az * 3600, 1))
                     Dim d As Integer = CInt(Math.Floor(totS / 3600)), mi As Integer = CInt(Math.Floor((totS - d * 3600) / 60))
                     Dim strAz As String = d.ToString("000") & mi.ToString("00") &
-                        If(k("MARKER_TYPE") = "DR", "    ", (totS - d * 3600 - mi * 60).ToString("00.0", Globalization.CultureInfo.InvariantCulture))
+                        If(blnRM, "    ", (totS - d * 3600 - mi * 60).ToString("00.0", Globalization.CultureInfo.InvariantCulture))
                     Dim strRow As String = Tb(Tb(P & "| " & k("PID"), 17, Left(k("DESIGNATION"), 30)), 52,
                                               dist.ToString("0.000", Globalization.CultureInfo.InvariantCulture).PadLeft(8) & " METERS " & strAz & " |")
                     rows.Add(New KeyValuePair(Of Double, String)(az, strRow))
