@@ -328,7 +328,7 @@ Module WebAnswers
         Next
         Dim n As Integer = 1
         Do While L.Count < 4200
-            L.Add("O" & "G" & n.ToString("00000") & "GENERATED AGENCY NUMBER " & n & " (STAND-IN LIST)")
+            L.Add("M" & "G" & n.ToString("00000") & "GENERATED AGENCY NUMBER " & n & " (STAND-IN LIST)")
             n += 1
         Loop
         L.Add("</PRE></BODY></HTML>")
