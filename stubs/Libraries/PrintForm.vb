@@ -61,7 +61,8 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
 
         ''' <summary>
         ''' The form's client area with every visible control on it. Under Mono, DrawToBitmap of a control paints
-        ''' that control alone, so each child is drawn in turn, back to front, where it sits.
+        ''' that control alone, so each child is drawn in turn, back to front, where it sits. An editable combo box keeps
+        ''' its text in an inner text box that is not among its Controls: the text is drawn over the box.
         ''' </summary>
         Private Function CaptureClientArea() As Bitmap
             Dim oImage As New Bitmap(Math.Max(Form.ClientSize.Width, 1), Math.Max(Form.ClientSize.Height, 1))
@@ -76,10 +77,12 @@ Namespace Microsoft.VisualBasic.PowerPacks.Printing
             For i As Integer = oParent.Controls.Count - 1 To 0 Step -1
                 Dim oChild As Control = oParent.Controls(i)
                 If oChild.Visible And oChild.Width > 0 And oChild.Height > 0 Then
+                    Dim rChild As New Rectangle(oParent.PointToScreen(oChild.Location) - New Size(ptClientOrigin), oChild.Size)
                     Using oPart As New Bitmap(oChild.Width, oChild.Height)
                         oChild.DrawToBitmap(oPart, New Rectangle(Point.Empty, oPart.Size))
-                        g.DrawImageUnscaled(oPart, oParent.PointToScreen(oChild.Location) - New Size(ptClientOrigin))
+                        g.DrawImageUnscaled(oPart, rChild.Location)
                     End Using
+                    If TypeOf oChild Is ComboBox AndAlso CType(oChild, ComboBox).DropDownStyle <> ComboBoxStyle.DropDownList Then TextRenderer.DrawText(g, oChild.Text, oChild.Font, rChild, oChild.ForeColor, TextFormatFlags.VerticalCenter)
                     DrawChildren(oChild, g, ptClientOrigin)
                 End If
             Next
