@@ -312,22 +312,22 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Google Earth Files") Else sbStatusBar.Items(0).Text = "Saved " & Replace(OFD1.FileName, "-Pids.txt", "") & "-GE.kml, .gpx, _SA.txt"
     End Sub
 
-    ''' <summary>J14: plot the recoveries of DesFile.</summary>
+    ''' <summary>J14: plot the recoveries of DesFile; mnuPlot_Click plots them anew in an open plot, whose Load does not run again.</summary>
     Private Sub mnuPlotRecoveries_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotRecoveries.Click
         Dim ErrMsg As String = ""
         If DesFile = "" OrElse Not File.Exists(DesFile) Then MsgBox("No saved recoveries.") : Exit Sub
         ReIndex(DesFile, ErrMsg)
         CreateUTMFile(ErrMsg)
-        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = False : frmPlot.Show()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = False : frmPlot.Show() : frmPlot.mnuPlot_Click(Nothing, Nothing)
     End Sub
 
-    ''' <summary>J14: plot the marks of the open datasheet file.</summary>
+    ''' <summary>J14: plot the marks of the open datasheet file, anew in an open plot as above.</summary>
     Private Sub mnuPlotDatasheets_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotDatasheets.Click
         Dim ErrMsg As String = ""
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
         CreateUTMFile2(ErrMsg)
         Pb.Visible = False
-        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = True : frmPlot.Show()
+        If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = True : frmPlot.Show() : frmPlot.mnuPlot_Click(Nothing, Nothing)
     End Sub
 
     ''' <summary>J15: the marks of the open datasheet file as delimited text with the fields chosen in frmCDT.</summary>

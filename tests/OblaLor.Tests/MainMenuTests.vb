@@ -1,5 +1,6 @@
 Imports System.Drawing
 Imports System.Linq
+Imports System.Reflection
 
 ''' <summary>
 ''' The recovery, datasheet, plot, conversion and tool jobs of the main window, through its menu
@@ -194,18 +195,32 @@ Public Class MainMenuTests
         Assert.DoesNotContain("TT1007", strText)
     End Sub
 
+    ''' <summary>J14: the open plot shows the kind asked for, recoveries (TT1001 alone) or datasheets, either way round.</summary>
     <Fact>
-    Public Sub PlotDatasheets_ShowsThePlotOfTheDatFile()
+    Public Sub PlotDatasheetsAndRecoveries_ShowTheKindChosenInTheOpenPlot()
+        Dim Plot As frmPlot = OblaLor.My.MyProject.Forms.frmPlot
+        Dim Pids = Function() CType(GetType(frmPlot).GetField("Pid", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(Plot), String()).Where(Function(p) p <> "").ToArray
+        Dim ErrMsg As String = ""
+        WriteTwoStationDes()
+        DeleteRecord(DesFile, 2, ErrMsg) : Compress(DesFile, ErrMsg)
+        frm.mnuPlotRecoveries.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"TT1001"}, Pids())
         OpenTwoSheetDat()
         frm.mnuPlotDatasheets.PerformClick()
         Application.DoEvents()
-        Assert.True(OblaLor.My.MyProject.Forms.frmPlot.Visible)
+        Assert.True(Plot.Visible)
         Assert.Equal(2, File.ReadAllLines(gblAppDataFolder & "UTMCoords.dat").Count(Function(l) l.Contains("TT100")))
-        DesFile = ""                                'the grid ticks take the .dat file's limits
+        Assert.Equal({"TT1001", "TT1005"}, Pids())
+        Dim strDes As String = DesFile : DesFile = ""   'the grid ticks take the .dat file's limits
         Using bmp As New Bitmap(800, 600), g As Graphics = Graphics.FromImage(bmp)
-            OblaLor.My.MyProject.Forms.frmPlot.PlotLatLonTicks(0, 0, New PaintEventArgs(g, Rectangle.Empty))
+            Plot.PlotLatLonTicks(0, 0, New PaintEventArgs(g, Rectangle.Empty))
         End Using
-        OblaLor.My.MyProject.Forms.frmPlot.Close()
+        DesFile = strDes
+        frm.mnuPlotRecoveries.PerformClick()
+        Application.DoEvents()
+        Assert.Equal({"TT1001"}, Pids())
+        Plot.Close()
     End Sub
 
     <Fact>
