@@ -675,9 +675,10 @@ Friend Class frmMain
     ''' <summary>
     ''' Submits one photo (J4). Unless mnuSupPhotoRename is checked the photo is renamed strName in
     ''' its folder (strPhoto follows). A copy named strName is made in the data folder's PhotoUpload
-    ''' folder, cut by Crop's margins (none when Crop is Nothing), scaled and cut to 1024 x 768,
-    ''' labelled with strLabel (none when "") and uploaded; PhotosSubmitted counts it once sent. A
-    ''' copy that could not be sent stays in PhotoUpload for the next submission.
+    ''' folder, cut by Crop's margins when it is set to "Other" (not at "1024x768" nor without Crop),
+    ''' scaled and cut to 1024 x 768, labelled with strLabel (none when "") and uploaded;
+    ''' PhotosSubmitted counts it once sent. A copy that could not be sent stays in PhotoUpload for
+    ''' the next submission.
     ''' </summary>
     Friend Function SubmitPhotoFile(ByRef strPhoto As String, ByVal strName As String, ByVal Crop As dlgAutoCrop, ByVal strLabel As String, ByRef ErrMsg As String) As Boolean
         Dim strCopy As String = gblAppDataFolder & "PhotoUpload" & Path.DirectorySeparatorChar & strName
@@ -694,7 +695,7 @@ Friend Class frmMain
             End If
             Directory.CreateDirectory(gblAppDataFolder & "PhotoUpload")
             File.Copy(strPhoto, strCopy, True)
-            If Crop IsNot Nothing Then CropPhoto(strCopy, CInt(Val(Crop.tbLtSide.Text)), CInt(Val(Crop.tbRtSide.Text)), CInt(Val(Crop.tbTop.Text)), CInt(Val(Crop.tbBottom.Text)), blnDone)
+            If Crop IsNot Nothing AndAlso Crop.rbOther.Checked Then CropPhoto(strCopy, CInt(Val(Crop.tbLtSide.Text)), CInt(Val(Crop.tbRtSide.Text)), CInt(Val(Crop.tbTop.Text)), CInt(Val(Crop.tbBottom.Text)), blnDone)
             ResizePhoto(strCopy, blnDone)
             ' A scaled photo can still be taller than 768 (or 1024 upright): it is cut around the centre.
             CropPhoto(strCopy, 0, 0, 0, 0, blnDone)

@@ -74,6 +74,7 @@ Public Class SubmitMenuTests
         Assert.Equal("TT1001-SMITH-3NE-20250102.jpg", strName)
 
         Using Crop As New dlgAutoCrop
+            Crop.rbOther.PerformClick()
             Crop.tbLtSide.Text = "100"
             Assert.True(frm.SubmitPhotoFile(strPhoto, strName, Crop, "TT1001 SMITH", ErrMsg), ErrMsg)
         End Using
@@ -88,6 +89,42 @@ Public Class SubmitMenuTests
         End Using
         Assert.Empty(Directory.GetFiles(Path.Combine(tmp, "PhotoUpload")))
         Assert.Contains("Photo/" & strName, File.ReadAllText(gblArrLogFName(7)))
+    End Sub
+
+    ''' <summary>J4 from its menu item, Auto Crop left at "1024x768": the whole photo arrives scaled to 1024 wide and labelled.</summary>
+    <Fact>
+    Public Sub J4_SubmitPhoto_DefaultCrop_SendsTheWholePhotoScaled()
+        Dim strPhoto As String = Path.Combine(tmp, "TT1001-SMITH-1-20240501.jpg")
+        Using bmp As New Bitmap(3000, 2000), gr As Graphics = Graphics.FromImage(bmp)
+            gr.Clear(Color.Gray) : gr.FillRectangle(Brushes.Firebrick, 0, 0, 100, 2000) : gr.FillRectangle(Brushes.RoyalBlue, 2900, 0, 100, 2000)
+            bmp.Save(strPhoto, ImageFormat.Jpeg)
+        End Using
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToArray
+                                       If TypeOf fm Is dlgPicData Then
+                                           CType(fm, dlgPicData).OKButton.PerformClick()
+                                       ElseIf TypeOf fm Is dlgAutoCrop Then
+                                           CType(fm, dlgAutoCrop).OK_Button.PerformClick()
+                                       ElseIf fm.Controls.OfType(Of ComboBox).Any Then
+                                           fm.Controls.OfType(Of ComboBox).ElementAt(1).Text = strPhoto : CType(fm.AcceptButton, Button).PerformClick()   'Mono's file name box, Open
+                                       Else                                    'the label (kept as offered), then the result
+                                           CType(fm.AcceptButton, Button).PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        frm.mnuSubPhoto.PerformClick()
+        Watch.Stop()
+        Dim arrSent() As String = Received(Path.Combine("incoming", "OblaLor", "Photo"))
+        Assert.Single(arrSent)
+        ' 3000 x 2000 scaled to 1024 x 683, both side stripes kept, a 20-row white label band below.
+        Using img As Bitmap = CType(LoadImage(arrSent(0)), Bitmap)
+            Assert.Equal({1024, 703}, {img.Width, img.Height})
+            Assert.True(img.GetPixel(10, 300).R > 140 AndAlso img.GetPixel(10, 300).B < 80)
+            Assert.True(img.GetPixel(1013, 300).B > 180 AndAlso img.GetPixel(1013, 300).R < 110)
+            Assert.True(img.GetPixel(1, 701).G > 230)
+        End Using
     End Sub
 
     <Fact>
