@@ -529,10 +529,7 @@ L0:     ErrMsg = Err.Description
         strPID
         GetIntData(strGETReq, strResult, intTimeOut, 3, ErrMsg)
         If ErrMsg <> "" Then Exit Sub
-        If InStr(1, strResult, "No images") > 0 Then
-            ErrMsg = ("No photos found.")
-            Exit Sub
-        End If
+        If InStr(1, strResult, "No images") > 0 Then Exit Sub
         strResult = Replace(strResult, vbCr, "")
         arrResult = Split(strResult, vbLf)
         For i = LBound(arrResult) To UBound(arrResult)

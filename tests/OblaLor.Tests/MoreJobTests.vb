@@ -117,7 +117,8 @@ Public Class MoreJobTests
         Assert.Equal({"TT1001-SMITH-1-20150612.jpg", "TT1001-SMITH-2-20150612.jpg"}, arrName)
         Assert.Equal({"5001", "5002"}, arrNum)
         GetIntPhotoList("TT1005", arrName, arrNum, 30, ErrMsg)
-        Assert.Equal("No photos found.", ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Null(Assert.Single(arrName))
     End Sub
 
     ''' <summary>J6 from its menu item: after a run cancelled in the grid, the next run lists each row once.</summary>

@@ -96,7 +96,8 @@ Public Class WebTests
         Assert.Equal(New Byte() {&HFF, &HD8}, New Byte() {b(0), b(1)})              'JPEG start of image
 
         modIntData.GetIntPhotoList("TT1002", arrName, arrNum, 30, ErrMsg)
-        Assert.Equal("No photos found.", ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Null(Assert.Single(arrNum))
     End Sub
 
     ''' <summary>A failed photo download (unknown IID) must not break later downloads.</summary>
