@@ -128,7 +128,7 @@ Partial Module modDsdata
                     End If
 
                     ' An empty first entry means no IIDs were returned for this PID.
-                    If arrIntPhotoList(1) = "" Then
+                    If arrIntPhotoList(0) = "" Then
                         arrPIDsInDB(i) = ""
                         PrintLine(f, arrPID(0), VB.TAB(8), "IID not found in DB - Removed.")
                     Else

@@ -255,6 +255,36 @@ Public Class SubmitMenuTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' J25 Check photo problems: a mark with two IDB photos, one with one photo and one with none;
+    ''' the photo-less mark's line is removed and the input is rewritten without it.
+    ''' </summary>
+    <Fact>
+    Public Sub J25_InHouseCheckPhotoProblems_ReportsEachLineAndRewritesTheInput()
+        Dim strFile As String = Path.Combine(tmp, "checkpr.txt")
+        File.WriteAllLines(strFile, {"TT1001|N420530.12345|W0723510.12128|5002|Poor quality",
+                                     "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark",
+                                     "TT1005|N420525.00000|W0723445.00000|5009|Poor quality"})
+        ' "Create SQL statements?" is answered No (so is a message: the check failed); the file is typed in the open dialog.
+        Dim Pick As New Timer With {.Interval = 200}
+        AddHandler Pick.Tick, Sub()
+                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
+                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                      If FileName Is Nothing Then fm.DialogResult = DialogResult.No : Continue For
+                                      FileName.Text = strFile
+                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                  Next
+                              End Sub
+        Pick.Start()
+        frm.mnuChkPhotoProblems.PerformClick()
+        Pick.Stop()
+        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Assert.Equal(Path.Combine(tmp, "checkpr.rpt"), Viewer.EditFileName)
+        Viewer.Close()
+        Assert.Equal({"PID              PROBLEM", "", "TT1005 IID not found in DB - Removed."}, File.ReadAllLines(Path.Combine(tmp, "checkpr.rpt")))
+        Assert.Equal({"TT1001|N420530.12345|W0723510.12128|5002|Poor quality", "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark", ""}, File.ReadAllLines(strFile))
+    End Sub
+
     <Fact>
     Public Sub J29_PreparePhoto_CropsAndLabelsOnTwoLinesAsJpeg()
         Dim strPhoto As String = Path.Combine(tmp, "TT1005-K_12-1-20240501.jpg"), blnCropped As Boolean
