@@ -1850,8 +1850,10 @@ ErrorHandler:
         If Len(str18) < 6 Then str18 = "0" & str18
         FilePut(FNum3, str18, 153, False)
         DegToDMS(newMaxLon, str18, 6, 0, False, True)
+        str18 = VB.Right("00" & str18, 7)
         FilePut(FNum3, str18, 166, False)
         DegToDMS(newMinLon, str18, 6, 0, False, True)
+        str18 = VB.Right("00" & str18, 7)
         FilePut(FNum3, str18, 180, False)
 
         FileClose()
