@@ -74,6 +74,7 @@ Public Class SubmitMenuTests
         Assert.Equal("TT1001-SMITH-3NE-20250102.jpg", strName)
 
         Using Crop As New dlgAutoCrop
+            Crop.rbOther.PerformClick()
             Crop.tbLtSide.Text = "100"
             Assert.True(frm.SubmitPhotoFile(strPhoto, strName, Crop, "TT1001 SMITH", ErrMsg), ErrMsg)
         End Using
@@ -88,6 +89,42 @@ Public Class SubmitMenuTests
         End Using
         Assert.Empty(Directory.GetFiles(Path.Combine(tmp, "PhotoUpload")))
         Assert.Contains("Photo/" & strName, File.ReadAllText(gblArrLogFName(7)))
+    End Sub
+
+    ''' <summary>J4 from its menu item, Auto Crop left at "1024x768": the whole photo arrives scaled to 1024 wide and labelled.</summary>
+    <Fact>
+    Public Sub J4_SubmitPhoto_DefaultCrop_SendsTheWholePhotoScaled()
+        Dim strPhoto As String = Path.Combine(tmp, "TT1001-SMITH-1-20240501.jpg")
+        Using bmp As New Bitmap(3000, 2000), gr As Graphics = Graphics.FromImage(bmp)
+            gr.Clear(Color.Gray) : gr.FillRectangle(Brushes.Firebrick, 0, 0, 100, 2000) : gr.FillRectangle(Brushes.RoyalBlue, 2900, 0, 100, 2000)
+            bmp.Save(strPhoto, ImageFormat.Jpeg)
+        End Using
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToArray
+                                       If TypeOf fm Is dlgPicData Then
+                                           CType(fm, dlgPicData).OKButton.PerformClick()
+                                       ElseIf TypeOf fm Is dlgAutoCrop Then
+                                           CType(fm, dlgAutoCrop).OK_Button.PerformClick()
+                                       ElseIf fm.Controls.OfType(Of ComboBox).Any Then
+                                           fm.Controls.OfType(Of ComboBox).ElementAt(1).Text = strPhoto : CType(fm.AcceptButton, Button).PerformClick()   'Mono's file name box, Open
+                                       Else                                    'the label (kept as offered), then the result
+                                           CType(fm.AcceptButton, Button).PerformClick()
+                                       End If
+                                   Next
+                               End Sub
+        Watch.Start()
+        frm.mnuSubPhoto.PerformClick()
+        Watch.Stop()
+        Dim arrSent() As String = Received(Path.Combine("incoming", "OblaLor", "Photo"))
+        Assert.Single(arrSent)
+        ' 3000 x 2000 scaled to 1024 x 683, both side stripes kept, a 20-row white label band below.
+        Using img As Bitmap = CType(LoadImage(arrSent(0)), Bitmap)
+            Assert.Equal({1024, 703}, {img.Width, img.Height})
+            Assert.True(img.GetPixel(10, 300).R > 140 AndAlso img.GetPixel(10, 300).B < 80)
+            Assert.True(img.GetPixel(1013, 300).B > 180 AndAlso img.GetPixel(1013, 300).R < 110)
+            Assert.True(img.GetPixel(1, 701).G > 230)
+        End Using
     End Sub
 
     <Fact>
@@ -216,6 +253,36 @@ Public Class SubmitMenuTests
         Using img As Image = LoadImage(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath), "1photo.png"))
             Assert.Equal(ImageFormat.Png.Guid, img.RawFormat.Guid)
         End Using
+    End Sub
+
+    ''' <summary>
+    ''' J25 Check photo problems: a mark with two IDB photos, one with one photo and one with none;
+    ''' the photo-less mark's line is removed and the input is rewritten without it.
+    ''' </summary>
+    <Fact>
+    Public Sub J25_InHouseCheckPhotoProblems_ReportsEachLineAndRewritesTheInput()
+        Dim strFile As String = Path.Combine(tmp, "checkpr.txt")
+        File.WriteAllLines(strFile, {"TT1001|N420530.12345|W0723510.12128|5002|Poor quality",
+                                     "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark",
+                                     "TT1005|N420525.00000|W0723445.00000|5009|Poor quality"})
+        ' "Create SQL statements?" is answered No (so is a message: the check failed); the file is typed in the open dialog.
+        Dim Pick As New Timer With {.Interval = 200}
+        AddHandler Pick.Tick, Sub()
+                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
+                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                      If FileName Is Nothing Then fm.DialogResult = DialogResult.No : Continue For
+                                      FileName.Text = strFile
+                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                  Next
+                              End Sub
+        Pick.Start()
+        frm.mnuChkPhotoProblems.PerformClick()
+        Pick.Stop()
+        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Assert.Equal(Path.Combine(tmp, "checkpr.rpt"), Viewer.EditFileName)
+        Viewer.Close()
+        Assert.Equal({"PID              PROBLEM", "", "TT1005 IID not found in DB - Removed."}, File.ReadAllLines(Path.Combine(tmp, "checkpr.rpt")))
+        Assert.Equal({"TT1001|N420530.12345|W0723510.12128|5002|Poor quality", "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark", ""}, File.ReadAllLines(strFile))
     End Sub
 
     <Fact>
