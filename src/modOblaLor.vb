@@ -1656,8 +1656,8 @@ ErrorHandler:
         frmMain.Pb.Visible = True
         frmMain.sbStatusBar.Items(0).Text = "Checking NGS IDB"
 
-        If System.IO.File.Exists(str7 & strX2) Then
-            FileIO.FileSystem.DeleteFile(str7 & strX2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
+        If System.IO.File.Exists(strX2) Then
+            FileIO.FileSystem.DeleteFile(strX2, FileIO.UIOption.OnlyErrorDialogs, FileIO.RecycleOption.DeletePermanently)
         End If
 
         FNum1 = FreeFile()
