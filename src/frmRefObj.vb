@@ -19,8 +19,8 @@ Partial Friend Class frmRefObj
 
     Private Sub btnCancel_Click(ByVal Sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click
 
-        'Return no data to calling form
-        Tag = "Canceled"
+        'Return no data to calling form (mnuInsRefObj_Click inserts nothing for an empty Tag)
+        Tag = ""
 
         'Close
         Me.Close()
@@ -272,6 +272,13 @@ cmdOkay_Click_Err:
             FileOpen(FileNo, SupportFilePath & MF, OpenMode.Input)
 
             'Load the combo boxes from the ascii file
+            cboObject_0.Items.Clear()
+            cboObject_1.Items.Clear()
+            cboObject_2.Items.Clear()
+            cboObject_3.Items.Clear()
+            cboObject_4.Items.Clear()
+            cboObject_5.Items.Clear()
+            cboObject_6.Items.Clear()
             Do Until EOF(FileNo) = True
                 ' Each trimmed line becomes one choice in all seven object lists, and blank lines
                 ' are added as empty entries.

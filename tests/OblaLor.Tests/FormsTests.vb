@@ -75,6 +75,35 @@ Public Class FormsTests
         Assert.True(Failures.Count = 0, String.Join(vbLf, Failures))
     End Sub
 
+    ''' <summary>
+    ''' Recovery text, Insert > Reference Objects twice, Cancel each time: the text stays as it was
+    ''' and the object lists hold each line of RefObj.dat once.
+    ''' </summary>
+    <Fact>
+    Public Sub ReferenceObjects_CancelInsertsNothingAndASecondOpenListsEachObjectOnce()
+        SupportFilePath = FindSupportFiles()
+        Dim Counts As New List(Of Integer)
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   With OblaLor.My.MyProject.Forms.frmRefObj
+                                       If Not .Visible Then Exit Sub
+                                       Counts.Add(.cboObject_6.Items.Count)
+                                       .btnCancel.PerformClick()
+                                   End With
+                               End Sub
+        Using f As New frmRecoveryText
+            f.Show()
+            f.txtViewFile.Text = "LOWER THAN THE STREET."
+            Watch.Start()
+            f.mnuInsRefObj.PerformClick()
+            f.mnuInsRefObj.PerformClick()
+            Watch.Stop()
+            Assert.Equal("LOWER THAN THE STREET.", f.txtViewFile.Text)
+        End Using
+        Dim n As Integer = File.ReadAllLines(SupportFilePath & "RefObj.dat").Length
+        Assert.Equal({n, n}, Counts)
+    End Sub
+
     ''' <summary>The SupportFiles folder beside the program or in src/ above the test's folder, "" if none.</summary>
     Private Shared Function FindSupportFiles() As String
         Dim d As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
