@@ -640,8 +640,8 @@ Module modMarkData
 
     ''' <summary>
     ''' Loads the mark online: LoadDescFromIDB with its history text, then the orders, heights, datum
-    ''' tag and box score, which the discrepancy service does not carry, from the mark's datasheet (ds_mark)
-    ''' through GetDsht. When the datasheet cannot be had those fields stay blank.
+    ''' tag, box score and plane-coordinate zones, which the discrepancy service does not carry, from
+    ''' the mark's datasheet (ds_mark) through GetDsht. When the datasheet cannot be had those fields stay blank.
     ''' </summary>
     Public Sub GetMkData(ByVal PID As String, ByRef ErrMsg As String)
         Dim arrPid(0) As String
@@ -671,6 +671,11 @@ Module modMarkData
                 Online.ESource = Desc.ESource
                 Online.EHt = Desc.EHt
                 Online.BoxScore = Desc.BoxScore
+                Online.SPCSZone1 = Desc.SPCSZone1
+                Online.SPCSZone2 = Desc.SPCSZone2
+                Online.SPCSZone3 = Desc.SPCSZone3
+                Online.SPCSZone4 = Desc.SPCSZone4
+                Online.SPCSZone5 = Desc.SPCSZone5
             End If
         End If
         Desc = Online

@@ -92,9 +92,12 @@ Public Class MainMenuTests
         Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
     End Sub
 
-    ''' <summary>J1 then J28: TT1001 loaded online keeps its order and box score into its preliminary datasheet.</summary>
+    ''' <summary>
+    ''' J1 then J28: TT1001 loaded online keeps its order, box score and plane-coordinate zone into its
+    ''' preliminary datasheet.
+    ''' </summary>
     <Fact>
-    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedAndTheBoxScore()
+    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedTheBoxScoreAndThePlaneCoordinates()
         Dim ErrMsg As String = "", blnPrev As Boolean
         DesFile = Path.Combine(tmp, "DesFile.des")
         ClearDescVariable()
@@ -108,6 +111,7 @@ Public Class MainMenuTests
         Dim strText As String = File.ReadAllText(strOut)
         Assert.Contains(" TT1001* NAD 83(2011) POSITION- 42 05 30.12345(N) 072 35 10.12128(W)   ADJUSTED", strText)
         Assert.Contains(" TT1001| TT1002 SMITH RM 1                           21.164 METERS 31819     |", strText)
+        Assert.Contains(" TT1001;SPC MA M     -   871,826.663   110,146.843   MT  0.99996635   -0 43 46.5", strText)
     End Sub
 
     <Fact>
