@@ -65,7 +65,7 @@ Friend Class frmSelectPoints
         End If
     End Sub
 
-    Private Sub frmSelectPoints_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub frmSelectPoints_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize, MyBase.VisibleChanged
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             If gblMonitors = 2 Then
                 ' Negative positions are not saved, so the stored value keeps its last
@@ -78,10 +78,14 @@ Friend Class frmSelectPoints
             End If
 
             ' Without Delete, Okay and Cancel are centred, e.g. Width 500 puts them at 108 and
-            ' 293.
+            ' 293; with it they go back to 305 and 401. Visible reads False until the form is
+            ' shown, so this runs again when it is.
             If Not cmdDelete.Visible Then
                 Me.cmdOkay.Left = (Me.Width / 2) - 142
                 Me.cmdCancel.Left = (Me.Width / 2) + 43
+            Else
+                Me.cmdOkay.Left = (Me.Width / 2) + 55
+                Me.cmdCancel.Left = (Me.Width / 2) + 151
             End If
         End If
     End Sub
@@ -106,5 +110,7 @@ Friend Class frmSelectPoints
         Else
             Me.Height = (pts * 18) + 130
         End If
+        ' Mono does not move hidden anchored buttons: the bottom row is put level with Okay.
+        cmdInsert.Top = cmdOkay.Top : cmdDelete.Top = cmdOkay.Top : btnSelectAll.Top = cmdOkay.Top
     End Sub
 End Class
