@@ -214,8 +214,11 @@ Partial Friend Class frmDataSet
             Case "Registry", "dsc"
                 txtAccession.Text = GetSetting(My.Application.Info.Title, "Settings", "Accession", "00000")
                 txtJobCode.Text = GetSetting(My.Application.Info.Title, "Settings", "JobCode", "")
-                cboAgency.Text = GetSetting(My.Application.Info.Title, "Settings", "Agency", "")
-                txtAgcyName.Text = GetSetting(My.Application.Info.Title, "Settings", "AgencyFullName", "")
+                ' OK saves the symbol as RcvrAgcySymbol; its name is looked up as in the "des" branch.
+                ' gblAgency is set too, as there: Load puts it into cboAgency.
+                cboAgency.Text = GetSetting(My.Application.Info.Title, "Settings", "RcvrAgcySymbol", "")
+                gblAgency = cboAgency.Text
+                txtAgcyName.Text = GetAgcyName(cboAgency.Text)
                 cboVDatum.Text = GetSetting(My.Application.Info.Title, "Settings", "VDatum", "88")
                 cboVOrder.Text = GetSetting(My.Application.Info.Title, "Settings", "Order", "")
                 cboVClass.Text = GetSetting(My.Application.Info.Title, "Settings", "Class", "")

@@ -144,6 +144,31 @@ Public Class MainMenuTests
         Assert.Equal("ACC12345", OblaLor.My.MyProject.Forms.frmDataSet.txtAccession.Text)
     End Sub
 
+    ''' <summary>J3 with no record file: the agency OKed last time comes back, symbol and name.</summary>
+    <Fact>
+    Public Sub ProjectData_WithNoRecordFileShowsTheAgencySavedLast()
+        Dim f As frmDataSet = OblaLor.My.MyProject.Forms.frmDataSet
+        Dim strSeen As String = ""
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   If Not f.Visible Then Exit Sub
+                                   If strSeen = "" Then
+                                       strSeen = "OKed"
+                                       f.cboAgency.Text = "NGS" : f.cmdOkay.PerformClick()
+                                   Else
+                                       strSeen = f.cboAgency.Text & "|" & f.txtAgcyName.Text
+                                       f.cmdCancel.PerformClick()
+                                   End If
+                               End Sub
+        DesFile = ""
+        Watch.Start()
+        frm.mnuProjData.PerformClick()
+        File.Delete(DesFile)                        'as an upload does
+        frm.mnuProjData.PerformClick()
+        Watch.Stop()
+        Assert.Equal("NGS|NATIONAL GEODETIC SURVEY", strSeen)
+    End Sub
+
     <Fact>
     Public Sub OpenDatFile_IndexesBothSheetsAndOffersWorkOffline()
         OpenTwoSheetDat()
