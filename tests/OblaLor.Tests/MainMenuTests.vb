@@ -93,9 +93,12 @@ Public Class MainMenuTests
         Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
     End Sub
 
-    ''' <summary>J1 then J28: TT1001 loaded online keeps its order and box score into its preliminary datasheet.</summary>
+    ''' <summary>
+    ''' J1 then J28: TT1001 loaded online keeps its order, box score and plane-coordinate zone into its
+    ''' preliminary datasheet.
+    ''' </summary>
     <Fact>
-    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedAndTheBoxScore()
+    Public Sub SavedOnlineRecovery_DatasheetShowsAdjustedTheBoxScoreAndThePlaneCoordinates()
         Dim ErrMsg As String = "", blnPrev As Boolean
         DesFile = Path.Combine(tmp, "DesFile.des")
         ClearDescVariable()
@@ -109,6 +112,7 @@ Public Class MainMenuTests
         Dim strText As String = File.ReadAllText(strOut)
         Assert.Contains(" TT1001* NAD 83(2011) POSITION- 42 05 30.12345(N) 072 35 10.12128(W)   ADJUSTED", strText)
         Assert.Contains(" TT1001| TT1002 SMITH RM 1                           21.164 METERS 31819     |", strText)
+        Assert.Contains(" TT1001;SPC MA M     -   871,826.663   110,146.843   MT  0.99996635   -0 43 46.5", strText)
     End Sub
 
     <Fact>
@@ -139,6 +143,31 @@ Public Class MainMenuTests
         WriteRecord(DesFile, 0, blnPrev, ErrMsg)
         OblaLor.My.MyProject.Forms.frmDataSet.SetUpForm("des")
         Assert.Equal("ACC12345", OblaLor.My.MyProject.Forms.frmDataSet.txtAccession.Text)
+    End Sub
+
+    ''' <summary>J3 with no record file: the agency OKed last time comes back, symbol and name.</summary>
+    <Fact>
+    Public Sub ProjectData_WithNoRecordFileShowsTheAgencySavedLast()
+        Dim f As frmDataSet = OblaLor.My.MyProject.Forms.frmDataSet
+        Dim strSeen As String = ""
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   If Not f.Visible Then Exit Sub
+                                   If strSeen = "" Then
+                                       strSeen = "OKed"
+                                       f.cboAgency.Text = "NGS" : f.cmdOkay.PerformClick()
+                                   Else
+                                       strSeen = f.cboAgency.Text & "|" & f.txtAgcyName.Text
+                                       f.cmdCancel.PerformClick()
+                                   End If
+                               End Sub
+        DesFile = ""
+        Watch.Start()
+        frm.mnuProjData.PerformClick()
+        File.Delete(DesFile)                        'as an upload does
+        frm.mnuProjData.PerformClick()
+        Watch.Stop()
+        Assert.Equal("NGS|NATIONAL GEODETIC SURVEY", strSeen)
     End Sub
 
     <Fact>
