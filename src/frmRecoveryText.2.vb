@@ -27,8 +27,8 @@ Partial Friend Class frmRecoveryText
             .ShowDialog()
         End With
 
-        'spell checking done
-        If frmSpellIt.Tag <> "" Then Me.txtViewFile.Text = CStr(frmSpellIt.Tag)
+        'spell checking done: Tag holds the checked text, or "Canceled" or "Okay" (closed before a scan ended)
+        If frmSpellIt.Tag <> "" And frmSpellIt.Tag <> "Canceled" And frmSpellIt.Tag <> "Okay" Then Me.txtViewFile.Text = CStr(frmSpellIt.Tag)
 
         With dlgSplashMsg
             ' This centres the message over this form.

@@ -76,15 +76,16 @@ Public Class FormsTests
     End Sub
 
     ''' <summary>
-    ''' Recovery text, Insert > Reference Objects twice, Cancel each time: the text stays as it was
+    ''' Recovery text, Insert > Reference Objects twice, then Spelling, Cancel each time: the text stays as it was
     ''' and the object lists hold each line of RefObj.dat once.
     ''' </summary>
     <Fact>
-    Public Sub ReferenceObjects_CancelInsertsNothingAndASecondOpenListsEachObjectOnce()
+    Public Sub ReferenceObjectsAndSpelling_CancelLeavesTheTextAndASecondOpenListsEachObjectOnce()
         SupportFilePath = FindSupportFiles()
         Dim Counts As New List(Of Integer)
         Dim Watch As New Timer With {.Interval = 200}
         AddHandler Watch.Tick, Sub()
+                                   If OblaLor.My.MyProject.Forms.frmSpellIt.Visible Then OblaLor.My.MyProject.Forms.frmSpellIt.cmdCancel.PerformClick() : Exit Sub
                                    With OblaLor.My.MyProject.Forms.frmRefObj
                                        If Not .Visible Then Exit Sub
                                        Counts.Add(.cboObject_6.Items.Count)
@@ -97,6 +98,7 @@ Public Class FormsTests
             Watch.Start()
             f.mnuInsRefObj.PerformClick()
             f.mnuInsRefObj.PerformClick()
+            f.cmdChkSpell.PerformClick()
             Watch.Stop()
             Assert.Equal("LOWER THAN THE STREET.", f.txtViewFile.Text)
         End Using
