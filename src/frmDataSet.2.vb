@@ -148,7 +148,7 @@ Partial Friend Class frmDataSet
 
 			'SAVE SOME VARIABLES
 			SaveSetting(My.Application.Info.Title, "Settings", "RcvrAgcySymbol", cboAgency.Text)
-			SaveSetting(My.Application.Info.Title, "Settings", "RecAgcy", txtAgcyName.Text)
+			SaveSetting(My.Application.Info.Title, "Settings", "RecAgcy", cboAgency.Text)
 			SaveSetting(My.Application.Info.Title, "Settings", "RcvrAgcyGrp", cboAgcyGrp.Text)
 			SaveSetting(My.Application.Info.Title, "Settings", "RecCOP", txtCOPInit.Text)
 			SaveSetting(My.Application.Info.Title, "Settings", "COP", txtCOPInit.Text) '1.x.7

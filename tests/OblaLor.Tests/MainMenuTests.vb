@@ -145,7 +145,7 @@ Public Class MainMenuTests
         Assert.Equal("ACC12345", OblaLor.My.MyProject.Forms.frmDataSet.txtAccession.Text)
     End Sub
 
-    ''' <summary>J3 with no record file: the agency OKed last time comes back, symbol and name.</summary>
+    ''' <summary>J3 with no record file: the agency OKed last time comes back, symbol and name; J8 offers the symbol.</summary>
     <Fact>
     Public Sub ProjectData_WithNoRecordFileShowsTheAgencySavedLast()
         Dim f As frmDataSet = OblaLor.My.MyProject.Forms.frmDataSet
@@ -168,6 +168,10 @@ Public Class MainMenuTests
         frm.mnuProjData.PerformClick()
         Watch.Stop()
         Assert.Equal("NGS|NATIONAL GEODETIC SURVEY", strSeen)
+        Using dlg As New dlgLatLonHH                'the hand-held position's agency is the symbol
+            dlg.Show()
+            Assert.Equal("NGS", dlg.cboAgcy.Text)
+        End Using
     End Sub
 
     <Fact>
