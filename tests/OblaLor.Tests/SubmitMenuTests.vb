@@ -265,20 +265,7 @@ Public Class SubmitMenuTests
         File.WriteAllLines(strFile, {"TT1001|N420530.12345|W0723510.12128|5002|Poor quality",
                                      "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark",
                                      "TT1005|N420525.00000|W0723445.00000|5009|Poor quality"})
-        ' "Create SQL statements?" is answered No (so is a message: the check failed); the file is typed in the open dialog.
-        Dim Pick As New Timer With {.Interval = 200}
-        AddHandler Pick.Tick, Sub()
-                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
-                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                      If FileName Is Nothing Then fm.DialogResult = DialogResult.No : Continue For
-                                      FileName.Text = strFile
-                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                                  Next
-                              End Sub
-        Pick.Start()
-        frm.mnuChkPhotoProblems.PerformClick()
-        Pick.Stop()
-        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Dim Viewer As frmEdit = RunInHouseCheck(frm.mnuChkPhotoProblems, strFile)     '"Create SQL statements?" is answered No
         Assert.Equal(Path.Combine(tmp, "checkpr.rpt"), Viewer.EditFileName)
         Viewer.Close()
         Assert.Equal({"PID              PROBLEM", "", "TT1005 IID not found in DB - Removed."}, File.ReadAllLines(Path.Combine(tmp, "checkpr.rpt")))
@@ -326,20 +313,7 @@ Public Class SubmitMenuTests
     Public Sub J25_InHouseCheckLogoCodes_ReportsBesideTheFileAndKeepsTheDiscrepancy()
         Dim strFile As String = Path.Combine(tmp, "LCFile.txt")
         File.WriteAllLines(strFile, {"TT1001|900101|CGS", "TT1005|900105|XYZ"})
-        ' The file is typed in the check's open dialog as a user would; a message (the check failed) is closed.
-        Dim Pick As New Timer With {.Interval = 200}
-        AddHandler Pick.Tick, Sub()
-                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
-                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
-                                      If FileName Is Nothing Then fm.Close() : Continue For
-                                      FileName.Text = strFile
-                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
-                                  Next
-                              End Sub
-        Pick.Start()
-        frm.mnuChkLogoCode.PerformClick()
-        Pick.Stop()
-        Dim Viewer As frmEdit = Application.OpenForms.OfType(Of frmEdit).Last()
+        Dim Viewer As frmEdit = RunInHouseCheck(frm.mnuChkLogoCode, strFile)
         Assert.Equal(Path.Combine(tmp, "LCFile.rpt"), Viewer.EditFileName)
         Assert.Contains("TT1001 IDB Values are correct - Removed.", Viewer.txtEdit.Text)
         Assert.Contains("TT1005 Logo [XYZ] not valid", Viewer.txtEdit.Text)
@@ -347,4 +321,24 @@ Public Class SubmitMenuTests
         Viewer.Close()
         Assert.Equal({"TT1005|900105|XYZ"}, File.ReadAllLines(strFile))
     End Sub
+
+    ''' <summary>
+    ''' Runs an in-house check from its menu item as a user would: strFile is typed in the open dialog, a question
+    ''' is answered No and a message (the check failed) is closed the same way. Returns the report's viewer.
+    ''' </summary>
+    Private Function RunInHouseCheck(mnuCheck As ToolStripMenuItem, strFile As String) As frmEdit
+        Dim Pick As New Timer With {.Interval = 200}
+        AddHandler Pick.Tick, Sub()
+                                  For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Modal).ToArray
+                                      Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                      If FileName Is Nothing Then fm.DialogResult = DialogResult.No : Continue For
+                                      FileName.Text = strFile
+                                      fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                  Next
+                              End Sub
+        Pick.Start()
+        mnuCheck.PerformClick()
+        Pick.Stop()
+        Return Application.OpenForms.OfType(Of frmEdit).Last()
+    End Function
 End Class
