@@ -89,11 +89,11 @@ err_Renamed:
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
 
             If Me.Top >= 0 Then
-                SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
+                SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), Me.Top.ToString)
             End If
 
             If Me.Left >= 0 Then
-                SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+                SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), Me.Left.ToString)
             End If
         End If
 
