@@ -153,8 +153,13 @@ ErrHandler: 'Process error
     Private Sub dlgChangeCounty_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             ' Only a non-negative position in the Normal window state is stored.
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            If gblMonitors = 2 Then
+                If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top2", Me.Top.ToString)
+                If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left2", Me.Left.ToString)
+            Else
+                If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
+                If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            End If
         End If
     End Sub
 
@@ -297,7 +302,7 @@ ErrHandler: 'Process error
         txtDesignation.Text = Trim(Desc.Designation)
         txtLatitude.Text = Desc.Hemi1 & Trim(Desc.Latitude)
         txtLongitude.Text = Desc.Hemi2 & Trim(Desc.Longitude)
-        cboCountyName.Text = Desc.Country
+        cboCountry.Text = Desc.Country
 
         ' Setting the state raises cboState_TextChanged, which reloads the county list. The county
         ' must therefore be assigned after the state.
