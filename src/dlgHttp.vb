@@ -12,6 +12,8 @@ Public Class dlgHttp
         Dim Buffer(999) As Byte
         ' Display the status form...
         Me.Show()
+        Dim OutStream As IO.FileStream = Nothing
+        Dim InStream As IO.Stream = Nothing
 
         Try
             pbrPercent.Value = 0
@@ -29,9 +31,9 @@ Public Class dlgHttp
             WriteToLog(gblArrLogFName(2), "Downloading " & strHttpFile & "...")
             Me.Refresh()
 
-            Dim OutStream As New IO.FileStream(strHttpFile, IO.FileMode.Create)
-            Dim InStream As IO.Stream = req.GetResponse.GetResponseStream
-            pbrPercent.Maximum = res.ContentLength
+            OutStream = New IO.FileStream(strHttpFile, IO.FileMode.Create)
+            InStream = req.GetResponse.GetResponseStream
+            If res.ContentLength >= 0 Then pbrPercent.Maximum = res.ContentLength
 
             Do
                 BytesRead = InStream.Read(Buffer, 0, 1000)
@@ -65,6 +67,8 @@ Public Class dlgHttp
             StartHttpDownload = True
         Catch
             WriteToLog("log.txt", "ERROR " & Err.Description & ", " & Err.Number)
+            If OutStream IsNot Nothing Then OutStream.Close()
+            If InStream IsNot Nothing Then InStream.Close()
             MsgBox(Err.Description)
             Me.Close()
             StartHttpDownload = False
