@@ -292,8 +292,8 @@ ErrorHandler:
                 If Pattern(Me.txtNewLat.Text) <> "DDDD.DDD" Then strError = "Invalid latitude." & vbNewLine & "Must be DDMM.mmm"
                 If Pattern(Me.txtNewLon.Text) <> "DDDDD.DDD" Then strError = "Invalid longitude." & vbNewLine & "Must be DDDMM.mmm"
                 If strError <> "" Then GoTo ErrorHandler
-                strLat = Trim$(Me.txtNewLat.Text)
-                strLon = Trim$(Me.txtNewLon.Text)
+                strLat = DMToDMS(Trim$(Me.txtNewLat.Text))
+                strLon = DMToDMS(Trim$(Me.txtNewLon.Text))
             Else
                 strLat = Trim$(Me.txtNewLat.Text)
                 strLon = Trim$(Me.txtNewLon.Text)
@@ -482,10 +482,15 @@ ErrorHandler:
     Private Sub dlgLatLonHH_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         'Window has a weird value for Top and Left when it is minimized which causes this form to display off the screen
         If Me.WindowState = FormWindowState.Normal Then
-            ' Negative positions are not saved. Only Top and Left are written here, while Load
-            ' reads Top2 and Left2 when gblMonitors is 2.
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            ' Negative positions are not saved. Top2 and Left2 are written when gblMonitors is 2,
+            ' matching the keys Load reads.
+            If gblMonitors = 2 Then
+                If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top2", Me.Top.ToString)
+                If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left2", Me.Left.ToString)
+            Else
+                If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
+                If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            End If
         End If
     End Sub
 
@@ -632,9 +637,10 @@ ErrorHandler:
             'Was loaded last time so call it directly
             If blnarrDShtLoaded Then
                 GetDsht(txtPid.Text, arrDSht, 1, True, True, True, True, strError)
+                If strError <> "" Then GoTo ErrorHandler
             Else
-                ' With no listing, Desc stays cleared and the fields below are filled with blanks.
                 ReDim arrDSht(0)
+                GoTo ErrorHandler
             End If
         Else
             GetMkData(txtPid.Text, strError)
