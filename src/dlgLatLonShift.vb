@@ -12,8 +12,13 @@ Friend Class dlgLatLonShift
     Private Sub dlgLatLonShift_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         If (Me.WindowState = FormWindowState.Normal) Then
             ' Negative positions and minimized or maximized states are not saved.
-            If (Me.Top >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString())
-            If (Me.Left >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString())
+            If (gblMonitors = 2) Then
+                If (Me.Top >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Top2", Me.Top.ToString())
+                If (Me.Left >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Left2", Me.Left.ToString())
+            Else
+                If (Me.Top >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString())
+                If (Me.Left >= 0) Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString())
+            End If
         End If
 
     End Sub
