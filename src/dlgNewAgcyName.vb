@@ -50,8 +50,8 @@ Friend Class dlgNewAgcyName
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             ' Only nonnegative positions in the Normal state are saved, so a dialog dragged past
             ' the top or left edge keeps the earlier value.
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), Me.Top.ToString)
+            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), Me.Left.ToString)
         End If
     End Sub
 
