@@ -79,8 +79,10 @@ Partial Friend Class dlgPicData
 
 					If blnarrDShtLoaded = True Then
 						GetDsht(txtPid.Text, arrDSht, 1, True, True, True, True, strResponse)
+						If strResponse <> "" Then GoTo LoadData_err
 					Else
 						ReDim arrDSht(0)
+						GoTo LoadData_err
 					End If
 
 				Else
@@ -165,10 +167,11 @@ Partial Friend Class dlgPicData
 					Dim strURL As String = "http://www.ngs.noaa.gov/cgi-bin/get_image.prl?PROCESSING=list&PID=" & txtPid.Text
 					Call GetIntData(strURL, strData, 60, 3, strResponse)
 					OKButton.Enabled = True
-					' If the photo list request fails, the sub returns without the coordinate lock
-					' below and without updating strLastPID.
+					' If the photo list request fails, the error is shown and the form continues with
+					' an empty photo list.
 					If strResponse <> "" Then
-						Exit Sub
+						MsgBox(strResponse)
+						strData = ""
 					End If
 
 					' Carriage returns are removed so that splitting on line feeds handles both
@@ -346,6 +349,9 @@ LoadData_err:
         ' These cases compare text, not numbers, so "7" and "07" have to be listed separately. The
         ' code is trimmed to two characters first.
         Select Case cboSetClass.Text
+            Case "5", "6"
+                lblSetPhrase.Visible = True
+                txtSetPhrase.Visible = True
             Case "7", "9", "07", "09", "15" To "17", "21", "45" To "50", "55" To "60"
                 lblSetPhrase.Visible = False
                 txtSetPhrase.Visible = False
@@ -375,6 +381,9 @@ LoadData_err:
 			Call ShowHide(False, False, False)
 		Else
 			Select Case cboSetClass.Text
+				Case "5", "6"
+					blnSSPEnb = True
+					blnSetClassEnb = False
 				Case "7", "9", "07", "09", "15" To "17", "45" To "50", "55" To "60"
 					blnSSPEnb = False
 					blnSetClassEnb = True
