@@ -49,14 +49,13 @@ Partial Friend Class dlgPicData
 
       b = Split(m, "<TR>")
       For p = LBound(b) To UBound(b)  ' cycle through lines of data
-         kseq = kseq + 1 ' increment counter, it's a new mark
-         ReDim Preserve plname(kseq), pnam(kseq), order(kseq), east(kseq), north(kseq), Ellhgt(kseq), collection(kseq), acc1(kseq), acc2(kseq), directions(kseq), Dist(kseq)
-         ReDim Preserve Hup(kseq), orderdist(kseq), Hdown(kseq)
-
          c = Split(b(p), "<TD>")
          ' Only rows that split into exactly 17 pieces (16 cells plus the text before the first
-         ' cell) are read. Rows with any other count keep empty array entries.
+         ' cell) are read. Rows with any other count are skipped.
          If UBound(c) = 16 Then ' We want data lines not header lines
+            kseq = kseq + 1 ' increment counter, it's a new mark
+            ReDim Preserve plname(kseq), pnam(kseq), order(kseq), east(kseq), north(kseq), Ellhgt(kseq), collection(kseq), acc1(kseq), acc2(kseq), directions(kseq), Dist(kseq)
+            ReDim Preserve Hup(kseq), orderdist(kseq), Hdown(kseq)
             plname(kseq) = RemoveHtmlCodes(c(1))
             Hdown(kseq) = RemoveHtmlCodes(c(2))
             Dist(kseq) = RemoveHtmlCodes(c(4))
@@ -97,7 +96,7 @@ Partial Friend Class dlgPicData
       GoogleLookAt(prefixl, blat1, bloo1, Padding, 0, 0)
 
       If myerror <> "" Then GoTo BadWebData
-      For jseq = LBound(plname) To UBound(plname)
+      For jseq = 1 To kseq
          ' Entries whose PID is "X" or whose name starts with "TBM" are left off the map.
          If Not pnam(jseq) = "X" And Not Strings.Left(Dist(jseq), 3) = "TBM" Then
             GooglePlacePt(prefixl, Dist(jseq), plname(jseq), Dist(jseq), directions(jseq), east(jseq), north(jseq), Ellhgt(jseq), "", order(jseq), "", "", "Web", "", place_name, collection(jseq), acc1(jseq), Hup(jseq), "", pnam(jseq), "", "", Hdown(jseq), myerror)
