@@ -213,15 +213,15 @@ L1:
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             ' Negative coordinates are not saved, so the next load does not start off the top or
             ' left edge. The same save runs on Deactivate and FormClosing.
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", CStr(Me.Top))
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", CStr(Me.Left))
+            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), CStr(Me.Top))
+            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), CStr(Me.Left))
         End If
     End Sub
     Private Sub dlgPicData_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         On Error Resume Next
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", CStr(Me.Top))
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", CStr(Me.Left))
+            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), CStr(Me.Top))
+            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), CStr(Me.Left))
         End If
     End Sub
     Private Sub dlgPicData_KeyDown(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyEventArgs) Handles Me.KeyDown
@@ -379,7 +379,7 @@ L1:
             .Text = ""
         End With
         strError = "Set frmImage3 topmost problem"
-        TopMost = True
+        frmImage3.TopMost = True
         strError = "Window show problem"
         Call frmImage3.ShowDialog()
         strError = "frmImage3 unload problem"
