@@ -13,7 +13,7 @@ Partial Friend Class dlgPicData
             Case "", "0"
             ' These ranges compare text, not numbers, so any entry that sorts between "15" and
             ' "17" as text, such as "160", also matches.
-            Case "7", "9", "07", "09", "15" To "17", "21", "46" To "50", "56" To "60", "66", "80" 'No setting phrase required
+            Case "7", "9", "07", "09", "15" To "17", "21", "46" To "49", "50", "56" To "59", "60", "66", "80" 'No setting phrase required
                 txtSetPhrase.Text = ""
             Case Else
                 ' A setting phrase is required only when photo 2 is selected.
@@ -28,23 +28,27 @@ Partial Friend Class dlgPicData
         Dim intOutf As Short = FreeFile()
 
 
-        ' Only a changed latitude triggers this block; a longitude changed on its own is not saved
-        ' or written.
-        If Trim(txtLat.Text) <> "" And Trim(txtLat.Text) <> Trim(RemNull(Desc.Latitude)) Then
-            Desc.Latitude = txtLat.Text
-            Desc.Longitude = txtLon.Text
+        ' A changed latitude or a changed longitude triggers this block.
+        If Trim(txtLat.Text) <> "" And (Trim(txtLat.Text) <> Trim(RemNull(Desc.Latitude)) Or Trim(txtLon.Text) <> Trim(RemNull(Desc.Longitude))) Then
+            ' LoadData puts a space before the latitude, which IsValidDMS refuses.
+            txtLat.Text = Trim(txtLat.Text)
             'If dms then pd else decimal
             'determine coord display
             If NumDec(txtLat.Text, True) = 1 Then strHHCode = "HH2"
             If NumDec(txtLat.Text, True) = 2 Then strHHCode = "HH1"
-            ' Desc is updated above even when this check fails, but then nothing is written to
-            ' HHFile.
+            ' Desc is updated only when this check passes; otherwise the user is asked to correct
+            ' the coordinates.
             If IsValidDMS(txtLat.Text, 90) And IsValidDMS(txtLon.Text, 360) Then
+                Desc.Latitude = txtLat.Text
+                Desc.Longitude = txtLon.Text
                 strHHText = Desc.Pid & "|" & Desc.Designation & "|" & Desc.Hemi1 & txtLat.Text & "|" & Desc.Hemi2 & txtLon.Text & "|" & strHHCode & "|" & Fmt3(gblAgency, 6)
                 intOutf = FreeFile()
                 FileOpen(intOutf, gblAppDataFolder & "HHFile.txt", OpenMode.Append)
                 PrintLine(intOutf, strHHText)
                 FileClose(intOutf)
+            Else
+                MsgBox("Invalid Coordinates!")
+                Exit Sub
             End If
 
         End If
