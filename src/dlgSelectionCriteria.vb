@@ -54,8 +54,8 @@ Friend Class dlgSelectionCriteria
 
         ' Position is saved only when not minimised or maximised and not at negative coordinates.
         If Me.WindowState = FormWindowState.Normal Then
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), Me.Top.ToString)
+            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), Me.Left.ToString)
         End If
 
     End Sub
@@ -254,7 +254,6 @@ LoadError:
         ' Only the first two characters are kept, and the county list is filtered by them.
         cboState.Text = Strings.Left(cboState.Text, 2)
         LoadComboRegion(cboCounty, "County", Strings.Left(cboState.Text, 2))
-        cboCountry.Text = ""
     End Sub
 
     ''' <summary>
