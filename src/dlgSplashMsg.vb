@@ -9,15 +9,20 @@ Friend Class dlgSplashMsg
 	
 	Private Sub dlgSplashMsg_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
 		Dim Start_time as single
+		Dim Begin_time As Double
+		Dim Now_time As Double
 		' The window always stays at least 1.5 seconds.
 		If ViewTime < 1.5 Then ViewTime = 1.5
-		Start_time = VB.Timer() + ViewTime
+		Begin_time = VB.Timer()
+		Start_time = Begin_time + ViewTime
 		' Paint now, because the wait loop below blocks message handling and the message would
 		' otherwise never be drawn.
 		Me.Refresh()
 		Do
-			
-		Loop While (Start_time > VB.Timer())
+			Now_time = VB.Timer()
+			' Timer restarts at zero at midnight; count on from the previous day.
+			If Now_time < Begin_time Then Now_time = Now_time + 86400
+		Loop While (Start_time > Now_time)
 		Me.Close()
 	End Sub
 	
