@@ -146,8 +146,8 @@ LError:
         'SaveMe
         If Me.WindowState = FormWindowState.Normal Then
             ' Positions are saved only in the Normal state, and negative values are never stored.
-            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
-            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+            If Me.Top >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Top2", "Top"), Me.Top.ToString)
+            If Me.Left >= 0 Then SaveSetting(My.Application.Info.Title, Me.Name, If(gblMonitors = 2, "Left2", "Left"), Me.Left.ToString)
             If Me.Width > 0 And Me.Height > 0 Then
                 SaveSetting(My.Application.Info.Title, Me.Name, "Width", Me.Width.ToString)
                 SaveSetting(My.Application.Info.Title, Me.Name, "Height", Me.Height.ToString)
