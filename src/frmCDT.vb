@@ -9,12 +9,13 @@ Friend Class frmCDT
 	Private Sub cmdChkAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdChkAll.Click
 		
 		Dim C As System.Windows.Forms.Control
-        ' Only top-level controls are visited, so the boxes inside fraSPC, fraUTM and fraSuper are
-        ' left unchanged; chkItem_40 and chkItem_44 sit on the form and are checked.
+        ' Top-level controls and the controls inside them, such as fraSPC, fraUTM and fraSuper,
+        ' are visited; chkItem_40 and chkItem_44 sit on the form and are checked.
         For Each C In Me.Controls
 			If TypeOf C Is System.Windows.Forms.CheckBox Then
                 CType(C, System.Windows.Forms.CheckBox).Checked = True
 			End If
+			SetChildChecks(C, True)
 		Next C
 		optBoth.Checked = True
 	End Sub
@@ -26,6 +27,17 @@ Friend Class frmCDT
 			If TypeOf C Is System.Windows.Forms.CheckBox Then
                 CType(C, System.Windows.Forms.CheckBox).Checked = False
 			End If
+			SetChildChecks(C, False)
+		Next C
+	End Sub
+	
+	Private Sub SetChildChecks(ByVal Parent As System.Windows.Forms.Control, ByVal Value As Boolean)
+		Dim C As System.Windows.Forms.Control
+		For Each C In Parent.Controls
+			If TypeOf C Is System.Windows.Forms.CheckBox Then
+				CType(C, System.Windows.Forms.CheckBox).Checked = Value
+			End If
+			SetChildChecks(C, Value)
 		Next C
 	End Sub
 	
@@ -43,14 +55,22 @@ Friend Class frmCDT
     End Sub
 	
 	Private Sub frmCDT_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Only a normal-state window with non-negative coordinates is stored, and only under Top
-        ' and Left.
+        ' Only a normal-state window with non-negative coordinates is stored, under Top2 and
+        ' Left2 with two monitors, else under Top and Left.
         If Me.WindowState = System.Windows.Forms.FormWindowState.Normal Then
             If Me.Top >= 0 Then
-                SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
+                If gblMonitors = 2 Then
+                    SaveSetting(My.Application.Info.Title, Me.Name, "Top2", Me.Top.ToString)
+                Else
+                    SaveSetting(My.Application.Info.Title, Me.Name, "Top", Me.Top.ToString)
+                End If
             End If
             If Me.Left >= 0 Then
-                SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+                If gblMonitors = 2 Then
+                    SaveSetting(My.Application.Info.Title, Me.Name, "Left2", Me.Left.ToString)
+                Else
+                    SaveSetting(My.Application.Info.Title, Me.Name, "Left", Me.Left.ToString)
+                End If
             End If
         End If
 
