@@ -164,8 +164,8 @@ Partial Friend Class frmDataSet
 			gblPhotoDir = txtPhotoDir.Text 'initialize Comment and 219 Record Comment (Month/Year) with Photo directory 1.x.5
 			' Tag "Okay" is set only on this path, so a failed or cancelled save leaves it
 			' unchanged.
-			Me.Close()
 			Me.Tag = "Okay"
+			Me.Close()
 		Else
 
 IsAError: 
@@ -257,6 +257,8 @@ IsAError: MsgBox(Err.Description)
 		sVDatum = ""
 
 		Me.Icon = frmMain.Icon
+		' Tag is set again by this showing's save or cancel.
+		Me.Tag = ""
 
 		'-------initialize state and sheet width
 		'THE FOLLOWING SETS THE SCALE MAP SIZE AND STATE
@@ -385,8 +387,8 @@ IsAError: MsgBox(Err.Description)
 			End If
 		End If
 
-		' Only a close with reason None asks for confirmation. Answering No cancels the close.
-		If UnloadMode = System.Windows.Forms.CloseReason.None Then
+		' Only a close by the close box or Esc, or after a failed save, asks for confirmation. Answering No cancels the close.
+		If UnloadMode = System.Windows.Forms.CloseReason.UserClosing And CStr(Me.Tag) = "" Then
 			Response = MsgBox("Any changes made to project data will not be saved." & vbCrLf & "Continue?", MsgBoxStyle.Exclamation + MsgBoxStyle.YesNo, "Unload Project Data Form")
 			If Response = MsgBoxResult.No Then
                 Cancel = True

@@ -392,6 +392,7 @@ ErrorHandler:
     End Sub
 
     Private Sub cmdCancel_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdCancel.Click
+        Me.Tag = "Canceled"
         Me.Close()
     End Sub
 
