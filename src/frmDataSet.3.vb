@@ -283,6 +283,7 @@ ErrorHandler:
         Dim sEll As String = ""
 
         sEll = Trim(cboEllipsoid.Text)
+        If sEll = "" Then Exit Sub
         On Error GoTo ErrorHandler
         I = FreeFile()
 
