@@ -70,7 +70,12 @@ Friend Class frmEdit
         ' 0-based position into InStr's start. Both strings are upper-cased so the match ignores
         ' case. Example: in "ABCAB", searching "AB" from lngStart 0 finds 1, giving SelectionStart
         ' 0 and lngStart 2; the next search then finds 4, giving SelectionStart 3.
-        txtEdit.SelectionStart = InStr(lngStart + 1, UCase(txtEdit.Text), UCase(strFind))
+        Dim lngFound As Integer = InStr(lngStart + 1, UCase(txtEdit.Text), UCase(strFind))
+        If lngFound = 0 Then
+            txtEdit.SelectionLength = 0
+            Exit Sub
+        End If
+        txtEdit.SelectionStart = lngFound
 
         If txtEdit.SelectionStart > 0 Then
             txtEdit.SelectionStart = txtEdit.SelectionStart - 1
@@ -90,9 +95,10 @@ Friend Class frmEdit
     Private Sub cmdReplace_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles cmdReplace.Click
 
         'replace next instance of search string with replacement string
-        txtEdit.SelectedText = txtReplace.Text
-        ' The search continues from lngStart, which was set from the previous match and its
-        ' length.
+        If txtEdit.SelectionLength > 0 Then txtEdit.SelectedText = txtReplace.Text
+        ' The search continues from lngStart, set to the caret just past the inserted
+        ' replacement.
+        lngStart = txtEdit.SelectionStart
         Call cmdFindNext_Click(cmdFindNext, New System.EventArgs())
     End Sub
 
@@ -110,6 +116,7 @@ Friend Class frmEdit
         ' Unlike Find Next, this Replace uses its default comparison and so matches case exactly.
         ' The old text is kept in strLastDTxt for Undo.
         txtEdit.Text = Replace(txtEdit.Text, txtFind.Text, txtReplace.Text)
+        ChangesNotSaved = True
     End Sub
 
     Private Sub frmEdit_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Activated
@@ -378,7 +385,7 @@ L0:
                 blnCancel = True
             ElseIf intAns = MsgBoxResult.Yes Then
                 mnuSaveFile_Click(mnuSaveFile, New System.EventArgs())
-                ChangesNotSaved = False
+                blnCancel = ChangesNotSaved
             End If
         End If
         e.Cancel = blnCancel
@@ -451,6 +458,7 @@ L0:
     End Sub
 
     Sub mnuCopy_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCopy.Click, CopyToolStripMenuItem.Click
+        If txtEdit.SelectionLength = 0 Then Exit Sub
         My.Computer.Clipboard.Clear()
         My.Computer.Clipboard.SetText(txtEdit.SelectedText)
         mnuCut.Enabled = False
@@ -460,6 +468,7 @@ L0:
 
     Sub mnuCut_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuCut.Click, CutToolStripMenuItem.Click
         Dim lngSelStart As Integer
+        If txtEdit.SelectionLength = 0 Then Exit Sub
         My.Computer.Clipboard.Clear()
 
         ' store current text
@@ -485,7 +494,7 @@ L0:
         strCopy = txtEdit.SelectedText
         ' CR+LF pairs are stripped from the deleted text before it goes to the clipboard.
         strCopy = Replace(strCopy, vbCrLf, "")
-        My.Computer.Clipboard.SetText(strCopy)
+        If strCopy <> "" Then My.Computer.Clipboard.SetText(strCopy)
         IntPos = txtEdit.SelectionStart
         txtEdit.SelectedText = ""
         ChangesNotSaved = True
@@ -552,6 +561,7 @@ L0:
 
         ' paste text
         txtEdit.SelectedText = My.Computer.Clipboard.GetText()
+        ChangesNotSaved = True
         mnuCut.Enabled = True
         mnuCopy.Enabled = True
         mnuPaste.Enabled = False
@@ -1021,6 +1031,7 @@ L0:
                 If Len(txtEdit.SelectedText) > 0 Then
                     txtEdit.SelectedText = ""
                     KeyCode = 0
+                    e.Handled = True
                 End If
             Case Windows.Forms.Keys.V
 
@@ -1103,6 +1114,7 @@ L0:
         Dim P As Integer
         If lines.Length >= newLine Then
             For linenum = 0 To newLine - 1
+                If linenum > 0 AndAlso Mid(txtEdit.Text, P, 2) = vbCrLf Then P = P + 1
                 P = P + lines(linenum).Length + 1
             Next
             ' Scrolling to the end of the line first and then moving the caret to its start brings
