@@ -360,6 +360,7 @@ ErrHandler:
                 If Success <> "" Then GoTo ErrHandler
             Else
                 ReDim arrDSht(0)
+                GoTo ErrHandler
             End If
         Else
             GetMkData(FromPid, Success)
@@ -429,6 +430,7 @@ ErrHandler:
                 End If
             Else
                 ReDim arrDsht(0)
+                GoTo ErrHandler
             End If
         Else
             GetMkData(ToPid, Success)
