@@ -354,7 +354,11 @@ PROC_ERR:
             .txtLongitude.Text = Me.txtLongitude.Text
             .GeoFwdDec = 1
             If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                Exit Sub
+                If Me.blnOnTop Then
+                    If IsFormLoaded(frmGeoInvOblaLor.Name) Then frmGeoInvOblaLor.TopMost = False
+                    Me.TopMost = True
+                End If
+                GoTo PROC_EXIT
             Else
                 ' transfer point to likely field
                 If Val(MsgBox("Transfer position from geo fwd window?", MsgBoxStyle.YesNo, "Geo Fwd")) = vbYes Then
