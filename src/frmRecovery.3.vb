@@ -13,10 +13,10 @@ Partial Friend Class frmRecovery
 		Dim strRtn, strInstruct, strMsg As String
 		Dim rc As Integer
 		
-		On Error Resume Next
+		On Error GoTo bErrorHandler
 		
 		' Reset so blnErrors reflects only this attempt. It is set True when the heading check
-		' fails or the user declines the description warning.
+		' fails, the user declines the description warning or the save fails.
 		blnErrors = False
 		
 		' Logo and FPR reminders apply only to condition G. Answering No lets the save continue.
@@ -139,10 +139,14 @@ bLSTakeCare:
 			End If
 		End If
 		
+		blnSaved = False
 		SaveData()
 		
-		' Set only after SaveData returns. The form and the Tags are cleared after that.
-		blnSaved = True
+		' SaveData sets blnSaved only when the record is written; else the form keeps its data.
+		If Not blnSaved Then
+			blnErrors = True
+			Exit Sub
+		End If
 		
 		Clearform()
 		Me.Tag = ""
@@ -153,6 +157,7 @@ bLSTakeCare:
 		
 bErrorHandler: 
 		FileClose()
+		blnErrors = True
 		MsgBox(Err.Description)
 		Exit Sub
 		
@@ -289,8 +294,8 @@ bErrorHandler:
 		' Position is stored only in Normal state, so minimized or maximized bounds are not saved.
 		' Negative coordinates are skipped too.
 		If WindowState = System.Windows.Forms.FormWindowState.Normal Then
-			If Top >= 0 Then SaveSetting(My.Application.Info.Title, Name, "Top", Top.ToString)
-			If Left >= 0 Then SaveSetting(My.Application.Info.Title, Name, "Left", Left.ToString)
+			If Top >= 0 Then SaveSetting(My.Application.Info.Title, Name, If(gblMonitors = 2, "Top2", "Top"), Top.ToString)
+			If Left >= 0 Then SaveSetting(My.Application.Info.Title, Name, If(gblMonitors = 2, "Left2", "Left"), Left.ToString)
 		End If
 		
 		' Closing this form brings the main window back.
