@@ -460,7 +460,8 @@ ErrorHandler:
 
 
 ErrorHandler:
-        MsgBox("Monument.dat file not found!" & vbNewLine & Err.Description, MsgBoxStyle.Critical)
+        FileClose(Mfile)
+        MsgBox("Error reading Monument.dat file!" & vbNewLine & Err.Description, MsgBoxStyle.Critical)
     End Sub
     Private Sub cboSurfMag_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboSurfMag.Enter
         cboSurfMag.ForeColor = System.Drawing.Color.Black
