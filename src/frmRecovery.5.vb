@@ -106,7 +106,10 @@ Partial Friend Class frmRecovery
                 Rename("DesFile.des", RecDesFile)
                 GetStationList(RecDesFile, ArrStn, StnNum)             '-Get station list for ftp file naming
                 ' A non-empty StnNum is the error signal from GetStationList and from FtpUpldFile.
-                If StnNum <> "" Then GoTo LogError
+                If StnNum <> "" Then
+                    If My.Computer.FileSystem.FileExists(RecDesFile) Then Rename(RecDesFile, "DesFile.des")
+                    GoTo LogError
+                End If
 
                 Me.Cursor = System.Windows.Forms.Cursors.WaitCursor
                 ' Once the primary upload fails, blnNOSOL stays set, so the backup is tried on
