@@ -29,12 +29,6 @@ Partial Friend Class frmRecovery
 		NowDt = VB.DateAndTime.Now
 		FoundOne = False
 		'Validate header entries
-		If VB.Trim(cboPid.Text) <> "" Then
-			If Not modCalcs.isValidPID(cboPid.Text) Then
-				cboPid.BackColor = System.Drawing.ColorTranslator.FromOle(&H80FFFF)
-				Em = Em & "Invalid PID!" & VB.Chr(13) & VB.Chr(10)
-			End If
-		End If
 		cboCountry.Text = VB.Trim(cboCountry.Text)
 		Select Case RecType
 			Case 1, 3, 4, 5
