@@ -441,6 +441,7 @@ PROC_ERR:
         Exit Sub
 
 PROC_ERR:
+        FileClose(intFN)
         MsgBox("Could not open 'CustomTemp.txt' File!")
 
     End Sub
