@@ -59,6 +59,7 @@ Partial Friend Class frmRecoveryText
         InsertTextString(temptext)
         Exit Sub
 Err_Renamed_Renamed:
+        FileClose(lng)
         MsgBox("Could not open 'OwnershipTemp.txt' File!")
     End Sub
     Public Sub mnuInsRefObj_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuInsRefObj.Click
@@ -106,7 +107,7 @@ Err_Renamed_Renamed:
 
         'The program originally only handled West Longitude.
         'We convert all East Longitudes to West Longitude.
-        If frmRecovery.txtHemi2.Text = "E" Then
+        If frmRecovery.txtHemi2.Text = "E" And Trim(strLong) <> "" Then
             ' The decimal count is taken from the original text before strLong is overwritten, so
             ' RadToDMS writes the converted value with the same number of decimals.
             dec = NumDec(strLong, True)
@@ -116,8 +117,8 @@ Err_Renamed_Renamed:
             sglLongitude = (6.283185307179586 - sglLongitude)
             RadToDMS(sglLongitude, strLong, 4, dec, False, True)
         End If
-        ' This check runs after the east conversion, so the conversion sees the raw entry even
-        ' when it is blank.
+        ' This check runs after the east conversion, which skips a blank entry so that it still
+        ' fails here.
         If Trim(strLat) = "" Or Trim(strLong) = "" Then
             MsgBox("No position has been entered for this mark!", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, My.Application.Info.Title)
             Exit Sub
@@ -209,9 +210,11 @@ Err_Renamed_Renamed:
     End Sub
     Public Sub mnuNumTowns_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuNumTowns.Click
         Dim intTowns As Short
-        ' A cancelled box returns an empty string, which Val turns into 0. That 0 is then stored
-        ' as the town count.
-        intTowns = CShort(Val(InputBox("Enter number of Towns:", "", "3")))
+        Dim strTowns As String
+        ' A cancelled box returns an empty string, and then the stored town count is kept.
+        strTowns = InputBox("Enter number of Towns:", "", "3")
+        If strTowns = "" Then Exit Sub
+        intTowns = CShort(Val(strTowns))
         SaveSetting(My.Application.Info.Title, "Settings", "NumTowns", intTowns.ToString)
     End Sub
     Public Sub mnuOnLeft_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuOnLeft.Click
@@ -342,7 +345,10 @@ Err_Renamed_Renamed:
             strLastDTxt = txtViewFile.Text
             mnuUndo.Enabled = True
             FTA(FileName, temp2, strData, ErrMsg)
-            If ErrMsg <> "" Then GoTo Err_Renamed_Renamed
+            If ErrMsg <> "" Then
+                MsgBox(ErrMsg)
+                Exit Sub
+            End If
             ParseGoogleRoute(frmRecovery.txtDesignation.Text, temp2, tmpStr, ErrMsg)
             If ErrMsg <> "" Then
                 MsgBox(ErrMsg)
@@ -377,6 +383,7 @@ Err_Renamed_Renamed:
         latitude = DMSToRad(frmRecovery.txtLatitude.Text)
         If frmRecovery.txtHemi1.Text = "S" Then latitude = -latitude
         longitude = DMSToRad(frmRecovery.txtLongitude.Text)
+        If frmRecovery.txtHemi2.Text = "E" And longitude <> 0 Then longitude = 6.283185307179586 - longitude
         ApproxLocation(latitude, longitude, str, numtowns, Desc.County, Desc.State)
         ' In this command "No towns" is replaced with nothing, so the rest of the standard block
         ' is still inserted.
