@@ -425,7 +425,7 @@ errhand:
         i = txtViewFile.SelectionStart
         ' The right part's length is the trimmed text length minus the caret position, so trailing
         ' spaces are dropped. It is held at 0 when the caret is past the trimmed text.
-        j = Len(Trim(txtViewFile.Text)) - i
+        j = Len(RTrim(txtViewFile.Text)) - i
         If j < 0 Then j = 0
         LeftText = Microsoft.VisualBasic.Left(txtViewFile.Text, i)
         RightText = Mid(txtViewFile.Text, i + 1, j)
