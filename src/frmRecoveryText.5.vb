@@ -2,9 +2,8 @@ Partial Friend Class frmRecoveryText
     Inherits System.Windows.Forms.Form
 
     Sub SSTab1_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSTab1.SelectedIndexChanged
-        ' Being Static, bs is set once, from the index at the first change. After that it changes
-        ' only in the error path.
-        Static bs As Short = SSTab1.SelectedIndex
+        ' bs is the tab being left: 0 (history) when the edit tab (1) is chosen, and the other way round.
+        Dim bs As Short = 1 - SSTab1.SelectedIndex
 
         Dim strDbValue As String
         Dim strIntHtText As String
@@ -280,9 +279,14 @@ ErrorHandler:
                     Else
                         Phrase = Phrase & Format(varDistArray(Index), "#####0.0") & " MI (" & Format(varDistArray(Index) * 1.61, "#####0.0") & " KM) " & varStArray(Index) & Trim(varTownArray(Index))
                     End If
-                    Phrase = Phrase & ", "
-                    ' Blanking the name keeps the distance wording from repeating this town below.
-                    varTownArray(Index) = ""
+                    Phrase = Phrase & If(UBound(varTownArray) > 1, ", ", ".  ")
+                    ' The seat is taken out of the list, so the towns below do not repeat it.
+                    For Index2 = Index To UBound(varTownArray) - 1
+                        varDistArray(Index2) = varDistArray(Index2 + 1)
+                        varStArray(Index2) = varStArray(Index2 + 1)
+                        varTownArray(Index2) = varTownArray(Index2 + 1)
+                    Next
+                    ReDim Preserve varTownArray(UBound(varTownArray) - 1)
                     Exit For
 
                 End If
@@ -468,7 +472,7 @@ ErrorHandler:
             Else
                 GoTo ErrorHandler
             End If
-        ElseIf KeyCode > 47 And KeyCode < 123 Then
+        ElseIf (KeyCode > 47 And KeyCode < 58) Or (KeyCode > 64 And KeyCode < 91) Then
             SSTab1.SelectedIndex = 1
             txtViewFile.Focus()
             txtViewFile.Text = txtViewFile.Text & Chr(KeyCode)
