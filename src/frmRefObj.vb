@@ -174,7 +174,9 @@ Partial Friend Class frmRefObj
         Next a
 
         'Trim the extra comma and space
-        ReqForObj = VB.Left(ReqForObj, Len(ReqForObj) - 2)
+        If VB.Right(ReqForObj, 2) = ", " Then
+            ReqForObj = VB.Left(ReqForObj, Len(ReqForObj) - 2)
+        End If
 
         ' A post size takes precedence, so the vertical face entry is dropped when both are
         ' filled. " AND" is added here only when no height clause follows, because that clause
