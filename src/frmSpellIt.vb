@@ -52,6 +52,7 @@ Friend Class frmSpellIt
 			End If
 			If lPeriod > 0 And lPeriod < lSpcSpot Then
 				lSpcSpot = lPeriod
+				lEndHere = False
 			End If
 			
 			If lSpcSpot > lStart Then
@@ -425,6 +426,7 @@ ErrorHandler:
 
         On Error Resume Next
 
+        If sAlready IsNot Nothing AndAlso UBound(sAlready) > lngOriginal Then
         iFile1 = FreeFile()
         FileOpen(iFile1, SupportFilePath & "UserDictionary.txt", OpenMode.Output)
         ' Output mode rewrites the whole file, so every user word loaded at startup must still be
@@ -433,6 +435,7 @@ ErrorHandler:
             PrintLine(iFile1, sAlready(I))
         Next I
         FileClose(iFile1)
+        End If
 
 
         ' The stored setting is a string such as "True" or "False", converted to Boolean under
