@@ -693,7 +693,7 @@ DMSConversion:
         Dim i As Int16
         ' if the lbound - ubound = 0 then don't try to sort
         i = UBound(arrItems) - LBound(arrItems)
-        If i < 2 Then Exit Sub  ' no need to sort a 1 or 0 item array
+        If i < 1 Then Exit Sub  ' no need to sort a 1 or 0 item array
 
         ' set the beginning increment point  arbitrarily
         ' at n=1 because we will compare the element below
@@ -746,7 +746,7 @@ DMSConversion:
 
         ' if the lbound - ubound = 0 then don't try to sort
         On Error Resume Next
-        If UBound(arrItems) - LBound(arrItems) < 2 Then Exit Sub  ' no need to sort a 1 or 0 item array
+        If UBound(arrItems) - LBound(arrItems) < 1 Then Exit Sub  ' no need to sort a 1 or 0 item array
 
         ' set the beginning increment point  arbitrarily
         ' at n=1 because we will compare the element below
@@ -822,7 +822,7 @@ DMSConversion:
 
         ' if the lbound - ubound = 0 then don't try to sort
         On Error Resume Next
-        If UBound(arrItems) - LBound(arrItems) < 2 Then Exit Sub  ' no need to sort a 1 or 0 item array
+        If UBound(arrItems) - LBound(arrItems) < 1 Then Exit Sub  ' no need to sort a 1 or 0 item array
 
         ' set the beginning increment point  arbitrarily
         ' at n=1 because we will compare the element below
@@ -934,7 +934,7 @@ DMSConversion:
     End Function
 
     Public Function Acot(ByRef X As Double) As Double
-        Acot = Atan(X) + 2 * Atan(1)
+        Acot = 2 * Atan(1) - Atan(X)
     End Function
 
     Public Function fabs(ByRef X As Double) As Double
@@ -1780,6 +1780,7 @@ DMSConversion:
         Decpl = InStr(1, strVm, ".")
         Select Case Decpl
             Case 0
+                If Len(strVm) < 3 Then strVm = Right$("00" & strVm, 3)
                 varTemp = Left$(strVm, Len(strVm) - 2) & "+" & Mid$(strVm, Len(strVm) - 1)
             Case 2
                 varTemp = "0+0" & strVm
@@ -2249,10 +2250,10 @@ DMSConversion:
         Next
 
         If dblSumSq <> 0 Then
-            ' The result is 0.6745 × sqrt(sum of squared residuals / (n·n − 1)), with n counting
+            ' The result is 0.6745 × sqrt(sum of squared residuals / (n·(n − 1))), with n counting
             ' non-blank entries; non-numeric text counts as 0. For 10.0, 10.2 and 10.4 the sum is
-            ' 0.08 and the divisor 8, so the square root is 0.1 and the result 0.06745.
-            Return 0.6745 * Sqrt(dblSumSq / (intNum * intNum - 1))
+            ' 0.08 and the divisor 6, so the square root is about 0.1155 and the result about 0.0779.
+            Return 0.6745 * Sqrt(dblSumSq / (intNum * (intNum - 1)))
         End If
 
         Return 0
