@@ -30,7 +30,9 @@ Partial Module modDsdata
             End If
             .FileName = ""
             .DefaultExt = "txt"
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
             sGarminFileName = .FileName
         End With
         sHHCoorFileName = GetPathFNameWOExt(sGarminFileName) & "-hh.txt"
