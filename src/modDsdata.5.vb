@@ -274,6 +274,7 @@ L0:
         GridAzRad = GeoAzRad - GConRad
 
         If GridAzRad < 0.0# Then GridAzRad = GridAzRad + 6.283185307179586
+        If GridAzRad >= 6.283185307179586 Then GridAzRad = GridAzRad - 6.283185307179586
 
         RadToDMS(GridAzRad, ddd_ddmmss, 2, 1, True, False)
 
