@@ -237,6 +237,7 @@ Partial Module modDsdata
         FileOpen(OutHHFile, HHFile, OpenMode.Output)
         OutPIDFile = FreeFile()
         FileOpen(OutPIDFile, IndexFile, OpenMode.Output)
+        Try
         ' Do once for every line of the dsdata file
         Do Until EOF(InFile)
             ' On the last line, a trailing comment has to be added to strNGS before the flush
@@ -327,7 +328,7 @@ Partial Module modDsdata
             ElseIf Mid(LineFromFile, 34, 19) = "STATION DESCRIPTION" Then
                 ' Within block following history block.
                 ' Is the desc of the station.
-                Line = 1
+                Line = 0
             ElseIf Mid(LineFromFile, 34, 16) = "STATION RECOVERY" Then
                 ' Each recovery moves to the next history entry. It skips one more if the field at
                 ' columns 52-55 does not match that entry.
@@ -339,9 +340,11 @@ Partial Module modDsdata
                 strNGS = strNGS + " " + Mid(LineFromFile, 9)
             End If 'Left(LineFromFile, 1) = "1" Or EOF(InFile) Then
         Loop 'EOF(InFile) Then
+        Finally
         ' With no arguments this closes every file opened with FileOpen, not just the three opened
         ' here.
         FileClose()
+        End Try
         ' Sort the PID index file
         If FileLen(IndexFile) > 0 Then SortFile(IndexFile, ErrMsg)
     End Sub
