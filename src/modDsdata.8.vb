@@ -74,14 +74,14 @@ Partial Module modDsdata
 
 
                 'make sure no duplicate or triplicate lines are returned
-                If i > 1 Then
+                If i > 0 Then
                     If arrOut(i) = arrOut(i - 1) Then
                         arrOut(i) = ""
                         PrintLine(intRptFNum, TAB(8), "Duplicate line found & removed.")
                     End If
                 End If
 
-                If i > 2 Then
+                If i > 1 Then
                     If arrOut(i) = arrOut(i - 2) Then
                         arrOut(i) = ""
                         PrintLine(intRptFNum, TAB(8), "Triplicate line found & removed.")
@@ -198,6 +198,8 @@ Partial Module modDsdata
                         arrSinPt = Split(arrAllPIDData(i), "|")         'Place current line data from database into temporary array, arrSinPT()
                         If strPID <> arrSinPt(4) Then
                             ErrMsg = "Trouble with HHDiscrep procedure" & vbCrLf & "strPID$ <> arrDBData(4)"
+                            FileClose(intRptFNum)
+                            frmMain.Pb.Visible = False
                             GoTo Quit
                         End If
                         ' The spaces around CORS limit the match to the separate word in the DB
@@ -286,7 +288,7 @@ Partial Module modDsdata
                         ' Trailing spaces are trimmed so the saved line does not keep them.
                         If Right(arrOut(i), 1) = " " Then arrOut(i) = RTrim(arrOut(i))
                     End If
-                Else
+                ElseIf arrOut(i) <> "" Then
                     ' Only lines whose arrOut(i) is set to "" are dropped from the saved file.
                     ' Blanking arrTemp(0) changes the report text but keeps the line.
                     arrOut(i) = ""                                      'flags for deletion if flawed HH line
