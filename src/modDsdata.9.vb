@@ -120,7 +120,7 @@ Partial Module modDsdata
                         ' One retry. A second failure goes to the error handler with ErrMsg set.
                         If ErrMsg <> "" Then
                             LP = VB.Timer + 10
-                            Do While LP < VB.Timer
+                            Do While VB.Timer < LP And VB.Timer >= LP - 11 'Timer restarts at midnight
                             Loop
                             GetIntPhotoList(strPP, arrCmts, arrIntPhotoList, intTimeOut, ErrMsg)
                             If ErrMsg <> "" Then GoTo Err_Renamed
@@ -135,7 +135,7 @@ Partial Module modDsdata
                         blnMatch = False
 
                         For j = LBound(arrIntPhotoList) To UBound(arrIntPhotoList)
-                            If strIID = arrIntPhotoList(j) Then
+                            If arrPID(3) = arrIntPhotoList(j) Then
                                 blnMatch = True
                                 Exit For
                             End If
@@ -152,7 +152,7 @@ Partial Module modDsdata
                         If arrPIDsInDB(i) <> "" And blnCreateSQL Then
                             ReDim Preserve arrSqlOut(UBound(arrSqlOut) + 1)
                             ' The IID is appended unquoted, one statement per kept line.
-                            arrSqlOut(UBound(arrSqlOut)) = "delete from IMAGES where IID = " & strIID
+                            arrSqlOut(UBound(arrSqlOut)) = "delete from IMAGES where IID = " & arrPID(3)
 
                         End If
                     End If
@@ -306,7 +306,7 @@ Err_Renamed:
                         If Right(strDescLine, 3) = strTempCom Then
                             strDescLine = Replace(strDescLine, strTempCom, strTempDot)
                         Else
-                            strDescLine = Replace(strDescLine, vbCrLf, strTempDot)
+                            strDescLine = Replace(Replace(strDescLine, strTempDot, vbCrLf), vbCrLf, strTempDot)
                         End If
                     End If
                 End If
@@ -361,8 +361,14 @@ Err_Renamed:
                     If strTemp <> Chr(10) Then
                         ' A paragraph end writes the line, a blank TEXT= line and the next TEXT=
                         ' prefix into one element, with LF as separator.
-                        arrUpDtFile(XA) = " TEXT=" & Trim(strLineBuf) & Chr(10) & Chr(10) & " TEXT="
-                        XA = XA + 2
+                        If XA < intEndLn Then
+                            arrUpDtFile(XA) = " TEXT=" & Trim(strLineBuf) & Chr(10) & Chr(10) & " TEXT="
+                            XA = XA + 2
+                        ElseIf arrUpDtFile(XA) = "" Then
+                            arrUpDtFile(XA) = " TEXT=" & Trim(strLineBuf) & Chr(10) & Chr(10) & " TEXT="
+                        Else
+                            arrUpDtFile(XA) = arrUpDtFile(XA) & vbLf & vbLf & " TEXT=" & Trim(strLineBuf) & Chr(10) & Chr(10) & " TEXT="
+                        End If
                         strLineBuf = ""
                         intSpaceLoc = 0
                         intParLoc = 0
@@ -436,7 +442,7 @@ Err_Renamed:
                         ElseIf intSpaceLoc > 0 Then
                             arrUpDtFile(XA) = arrUpDtFile(XA) & vbLf & vbLf & " TEXT=" & Trim(Left(strLineBuf, intSpaceLoc - 1))
 
-                            XDes = XDes - Len(Trim(Left(strLineBuf, intSpaceLoc + 1)))
+                            XDes = XDes - Len(Trim(Left(strLineBuf, intSpaceLoc - 1)))
                             XB = XB - XDes
                         Else
                             MsgBox("")
