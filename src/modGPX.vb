@@ -37,13 +37,13 @@ Module modGPX
 
         Select Case OutputFileType
             Case "HH"
-                ' Replace is case-sensitive and changes every ".gpx" in the path, e.g.
+                ' Replace ignores case and changes every ".gpx" in the path, e.g.
                 ' "C:\a\pts.gpx" becomes "C:\a\pts-hh.txt".
-                strOutputFileName = Replace(strInputFileName, ".gpx", "-hh.txt")
+                strOutputFileName = Replace(strInputFileName, ".gpx", "-hh.txt", , , CompareMethod.Text)
             Case "Delimited"
-                strOutputFileName = Replace(strInputFileName, ".gpx", "_Delim.txt")
+                strOutputFileName = Replace(strInputFileName, ".gpx", "_Delim.txt", , , CompareMethod.Text)
             Case Else
-                strOutputFileName = Replace(strInputFileName, ".gpx", ".txt")
+                strOutputFileName = Replace(strInputFileName, ".gpx", ".txt", , , CompareMethod.Text)
         End Select
         If My.Computer.FileSystem.FileExists(strOutputFileName) Then
             ' Only No stops here. On Yes, FileOpen in Output mode truncates the existing file.
@@ -61,6 +61,10 @@ Module modGPX
 
         'Get file with attribute set
         FTA(strInputFileName, arrLine, VOrder, LineIn)
+        If LineIn <> "" Then
+            MsgBox(LineIn)
+            Exit Sub
+        End If
 
         'Open output file
         FileNum1 = FreeFile()
@@ -250,9 +254,9 @@ ErrorHandler:
         Print(F, "  <wpt lat=""" & Format(Lat, "##0.0000000") & """")
         Print(F, " lon=""" & Format(Lon, "###0.0000000") & """>" & vbLf)
         Print(F, "    <ele>" & Format(Elev, "###0.000") & "</ele>" & vbLf)
-        Print(F, "    <name>" & strName & "</name>" & vbLf)
-        Print(F, "    <cmt>" & strComment & "</cmt>" & vbLf)
-        Print(F, "    <desc>" & strDesc & "</desc>" & vbLf)
+        Print(F, "    <name>" & System.Security.SecurityElement.Escape(strName) & "</name>" & vbLf)
+        Print(F, "    <cmt>" & System.Security.SecurityElement.Escape(strComment) & "</cmt>" & vbLf)
+        Print(F, "    <desc>" & System.Security.SecurityElement.Escape(strDesc) & "</desc>" & vbLf)
         Print(F, "    <sym>" & Symbol & "</sym>" & vbLf)
         Print(F, "    <extensions>" & vbLf)
         Print(F, "      <gpxx:WaypointExtension xmlns:gpxx=""")
@@ -294,7 +298,7 @@ ErrorHandler:
     Public Sub ChkGPXFile(ByRef strGPXFileName As String, ByRef ErrMsg As String)
         Dim strSym1 As String = ""
         Dim strPID As String = ""
-        Dim i As Short
+        Dim i As Integer
         Dim arrLine() As String
         Dim blnHasWaypoints As Boolean, blnHasNamedWaypoints As Boolean, blnHasPIDInName As Boolean, blnHasComment As Boolean, blnHasDesc As Boolean
 
@@ -333,7 +337,7 @@ ErrorHandler:
         If blnHasWaypoints = False Then ErrMsg = "No way point positions were found in the file."
         ' Each later message is appended after a line break, so when waypoints exist ErrMsg begins
         ' with vbCrLf.
-        If blnHasNamedWaypoints = False Then ErrMsg = ErrMsg & vbCrLf & "No PIDs were found in file within <name></name>."
+        If blnHasPIDInName = False Then ErrMsg = ErrMsg & vbCrLf & "No PIDs were found in file within <name></name>."
         If blnHasComment = False And blnHasDesc = False Then
             ErrMsg = ErrMsg & vbCrLf & "No designations were found in the file within <desc></desc> or <cmt></cmt>."
             Exit Sub
@@ -373,10 +377,10 @@ ErrorHandler:
             End If
 
             If InStr(1, arrWpt(i), "lon =") > 0 Then
-                LonStart = InStr(7, arrWpt(i), "lon =") + 6
+                LonStart = InStr(1, arrWpt(i), "lon =") + 6
                 LonChars = InStr(LonStart, arrWpt(i), "<") - LonStart
             ElseIf InStr(1, arrWpt(i), "lon=") > 0 Then
-                LonStart = InStr(7, arrWpt(i), "lon=") + 5
+                LonStart = InStr(1, arrWpt(i), "lon=") + 5
                 LonChars = InStr(LonStart, arrWpt(i), """") - LonStart
             End If
 
