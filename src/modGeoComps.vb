@@ -166,7 +166,7 @@ Module modGeoComps
         n1 = 0
         b2 = ea * (1 - e2) * Math.Sin(LatRad1)
 
-        dLon = ea / (1 + ep2 * Math.Pow(Math.Cos(LatRad1), 2) * AzRad)
+        dLon = ea / (1 + ep2 * Math.Pow(Math.Cos(LatRad1), 2) * Math.Pow(Math.Cos(AzRad), 2))
 
         ' Converts the arc length to a chord on a sphere of radius dLon (s - s³/24R²). da2 is then
         ' half the central angle.
@@ -183,7 +183,7 @@ Module modGeoComps
 
         LatRad2 = Math.Atan(b2 * (1 + ep2) / Math.Sqrt(Math.Pow(a2, 2) + Math.Pow(b1, 2)))
 
-        db1 = -b1 / a2
+        db1 = Math.Atan2(-b1, a2)
         LonRad2 = LonRad1 + db1
 
         dbk = -1 * (db * Math.Sin(db1) + daz * Math.Cos(db1))
