@@ -410,6 +410,7 @@ Module modGoogle
         PrintLine(F, "  </Placemark>")
         Exit Sub
 L0:
+        ErrMsg = Err.Description
         FileClose()
     End Sub
     '=========================================================================================
@@ -610,7 +611,7 @@ L0:
                         Else 'There is more than one tide VM, NGS wants one line per link so the link color differentiates each link
                             Print(F, "      <a href=" & Chr(34) & "http://www.ngs.noaa.gov/cgi-bin/OPSD_ret.prl?PID=")
                             Print(F, strPID & "&VM=" & Left(strVMNum, InStr(1, strVMNum, ",") - 1))
-                            Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Left(strVMNum, InStr(1, strVMNum, ",") - 1))
+                            Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Left(strVMNum, InStr(1, strVMNum, ",") - 1) & "</a><br>")
                             Print(F, "      <a href=" & Chr(34) & "http://www.ngs.noaa.gov/cgi-bin/OPSD_ret.prl?PID=")
                             Print(F, strPID & "&VM=" & Mid(strVMNum, InStr(1, strVMNum, ",") + 2))
                             Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Mid(strVMNum, InStr(1, strVMNum, ",") + 2))
@@ -712,7 +713,7 @@ L0:
                         Else 'There is more than one tide VM, NGS wants one line per link so the link color differentiates each link
                             Print(F, "      <a href=" & Chr(34) & "http://www.ngs.noaa.gov/cgi-bin/OPSD_ret.prl?PID=")
                             Print(F, strPID & "&VM=" & Left(strVMNum, InStr(1, strVMNum, ",") - 1))
-                            Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Left(strVMNum, InStr(1, strVMNum, ",") - 1))
+                            Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Left(strVMNum, InStr(1, strVMNum, ",") - 1) & "</a><br>")
                             Print(F, "      <a href=" & Chr(34) & "http://www.ngs.noaa.gov/cgi-bin/OPSD_ret.prl?PID=")
                             Print(F, strPID & "&VM=" & Mid(strVMNum, InStr(1, strVMNum, ",") + 2))
                             Print(F, Chr(34) & "  >WATER LEVEL DATA - " & Mid(strVMNum, InStr(1, strVMNum, ",") + 2))
@@ -971,14 +972,14 @@ L0:     ErrMsg = Err.Description
                                         strLat = "N" & Left(strLat, 2) & Mid(strLat, 4, 4) & "." & Mid(strLat, 8, 2) & "..."
                                 End Select
                             Else
-                                DegToDMS(-Lat, strLat, 1, 2, False, False)
+                                DegToDMS(-Lat, strLat, 1, 5, False, False)
                                 Select Case InStr(1, strLat, ".")
                                     Case 1
                                         strLat = "S00" & Mid(strLat, 2, 4) & "." & Mid(strLat, 6, 2) & "..."
                                     Case 2
-                                        strLat = "S0" & Mid(strLat, 3, 4) & "." & Mid(strLat, 7, 2) & "..."
+                                        strLat = "S0" & Left(strLat, 1) & Mid(strLat, 3, 4) & "." & Mid(strLat, 7, 2) & "..."
                                     Case 3
-                                        strLat = "S" & Mid(strLat, 4, 4) & "." & Mid(strLat, 8, 2) & "..."
+                                        strLat = "S" & Left(strLat, 2) & Mid(strLat, 4, 4) & "." & Mid(strLat, 8, 2) & "..."
                                 End Select
                             End If
                             ' The longitude is negated and wrapped into 0 to 360 measured
@@ -1338,9 +1339,9 @@ L0:     ErrMsg = Err.Description
             Exit Sub
         End If
         arrPlacemarks = Split(strAllLines, "<Placemark>")
-        ' Element 0 is everything before the first placemark. A file with fewer than two
-        ' placemarks is reported as having no points.
-        If UBound(arrPlacemarks) < 2 Then
+        ' Element 0 is everything before the first placemark. A file with no placemark is
+        ' reported as having no points.
+        If UBound(arrPlacemarks) < 1 Then
             ErrMsg = "No points found!"
             Exit Sub
         End If
@@ -1455,7 +1456,7 @@ L0:     ErrMsg = Err.Description
             ' Every row naming the county starts its own line string, and the extents accumulate
             ' across all of them.
             If InStr(1, arrBdyFile(i), "<td>" & strCoName & "</td>") > 0 Then
-                GoogleStartLineString(F, "CountyBdy", "WhtLin")
+                GoogleStartLineString(F, "CountyBdy", "#WhtLin")
                 ' The coordinates are expected exactly five lines below the matching row.
                 ' "<coordinates>" is 13 characters long, so Mid from 14 strips it, provided the
                 ' line has no leading whitespace.
