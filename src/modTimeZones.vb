@@ -111,6 +111,7 @@ Module modTimeZones
             LowEndDate = ""
             HighStartDate = ""
             HighEndDate = ""
+            WECCRuleSystem = ""
 
             ' Time Zones File consist of three types of data:  Timezone rules for a country (RA),
             ' timezone rules for a State (RB) and timezone rules for a County (RC)
@@ -167,6 +168,8 @@ Module modTimeZones
                     End If
                     'If the state follows the country rules then look for a county exception.
                     If strCurrentState = strState Then
+                        ' The next state's record ends this state's county records.
+                        If Left(strBuf, 2) = "RB" And Mid(strBuf, 5, 2) <> strState Then Exit While
                         If Left(strBuf, 2) = "RC" And Trim(Mid(strBuf, 9, 60)) = strCounty Then
                             strCurrentCounty = strCounty
                             LowStartDate = Mid(strBuf, 70, 1)
@@ -332,7 +335,7 @@ NextTimeZoneRecord:
         End Select
 
         'If dates are between the spring DST date and the fall date they are DST
-        If dtObs >= CDate(LowDSTStart) And dtObs <= CDate(LowDSTEnd) Then
+        If InDST(dtObs, LowDSTStart, LowDSTEnd) Then
             ' LowEndDate and HighEndDate hold the letters reported during DST, and LowStartDate
             ' and HighStartDate those for standard time.
             TZ1 = LowEndDate
@@ -350,7 +353,7 @@ NextTimeZoneRecord:
             Select Case strCounty
 
                 Case "CLARK", "DEARBORN", "FLOYD", "HARRISON", "OHIO"
-                    If dtObs >= CDate(LowDSTStart) And dtObs <= CDate(LowDSTEnd) Then
+                    If InDST(dtObs, LowDSTStart, LowDSTEnd) Then
                         TZ1 = "Q"
                         TZ2 = "Q"
                         blnDST = True
@@ -361,7 +364,7 @@ NextTimeZoneRecord:
                     End If
                 Case "JASPER", "LAKE", "LAPORTE", "NEWTON", "PORTER", "STARKE", "GIBSON", "POSEY", _
                   "SPENCER", "VANDERBURGH", "WARRICK"
-                    If dtObs >= CDate(LowDSTStart) And dtObs <= CDate(LowDSTEnd) Then
+                    If InDST(dtObs, LowDSTStart, LowDSTEnd) Then
                         TZ1 = "R"
                         TZ2 = "R"
                         blnDST = True
@@ -385,6 +388,15 @@ NextTimeZoneRecord:
         End If
 
     End Sub
+
+    Private Function InDST(ByVal dtObs As Date, ByVal strStart As String, ByVal strEnd As String) As Boolean
+        ' Dates are built month first, so they are read that way whatever the regional settings.
+        ' A rule system without DST dates gives no DST.
+        If strStart = "" Then Return False
+        Dim fmt As String = "MM/dd/yyyy"
+        Dim ci As System.Globalization.CultureInfo = System.Globalization.CultureInfo.InvariantCulture
+        Return dtObs >= Date.ParseExact(strStart, fmt, ci) And dtObs <= Date.ParseExact(strEnd, fmt, ci)
+    End Function
 
     Function tzCode() As String  'Use local machine's clock to determine the value of the local time zone.
         Dim tz As System.TimeZone = System.TimeZone.CurrentTimeZone
@@ -491,7 +503,7 @@ NextTimeZoneRecord:
             Case "X"
                 TZName = "Samoa Sandard Time"
             Case "Y"
-                TZName = "Wake Standard Time"
+                TZName = "Dateline Standard Time"
             Case "Z"
                 TZName = "UTC"
             Case Else
