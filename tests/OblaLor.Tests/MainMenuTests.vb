@@ -359,6 +359,25 @@ Public Class MainMenuTests
         Assert.Equal(strFile, ed.EditFileName)
         ed.Close()
     End Sub
+
+    ''' <summary>Editor Find Next / Replace: a word not in the text replaces nothing; a replacement that holds the word is not searched again.</summary>
+    <Fact>
+    Public Sub Editor_ReplaceChangesOnlyTheMatches()
+        Using ed As New frmEdit
+            ed.Show()
+            ed.txtEdit.Text = "STATION 2 AND 2A"
+            ed.mnuFind_Click(Nothing, EventArgs.Empty)
+            ed.txtFind.Text = "DISK" : ed.txtReplace.Text = "TABLET"
+            ed.cmdFindNext.PerformClick()
+            ed.cmdReplace.PerformClick()
+            Assert.Equal("STATION 2 AND 2A", ed.txtEdit.Text)
+            ed.txtFind.Text = "2" : ed.txtReplace.Text = "12"
+            ed.cmdFindNext.PerformClick()
+            ed.cmdReplace.PerformClick()
+            ed.cmdReplace.PerformClick()
+            Assert.Equal("STATION 12 AND 12A", ed.txtEdit.Text)
+        End Using
+    End Sub
     ''' <summary>J19: the inverse form gives the azimuths and distance between two typed positions.</summary>
     <Fact>
     Public Sub GeodeticInverse_GivesAzimuthsAndDistance()
