@@ -422,4 +422,31 @@ Public Class MainMenuTests
         Assert.Equal("0.99995219", f.txtScale.Text)
         f.Close()
     End Sub
+
+    ''' <summary>J16: a .GPX file (upper-case extension) is converted beside itself and kept; every question is answered Yes.</summary>
+    <Fact>
+    Public Sub ConvertGPXToHH_UpperCaseExtension_KeepsTheInputFile()
+        Dim strIn As String = Path.Combine(tmp, "PTS.GPX")
+        File.WriteAllText(strIn, "<wpt lat=""42.0917"" lon=""-72.5862"">" & vbLf & "<name>TT1001</name>" & vbLf & "<cmt>SMITH</cmt>" & vbLf)
+        Dim strGPX As String = File.ReadAllText(strIn)
+        Dim Answer As New Timer With {.Interval = 200}
+        AddHandler Answer.Tick, Sub()
+                                    For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(f) f.Visible AndAlso f.Modal).ToArray
+                                        Dim FileName As ComboBox = fm.Controls.OfType(Of ComboBox).FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                                        If FileName IsNot Nothing Then
+                                            FileName.Text = strIn
+                                            fm.Controls.OfType(Of Button).First(Function(b) b.Text = "Open").PerformClick()
+                                        ElseIf fm.Controls.OfType(Of TextBox).Any AndAlso fm.AcceptButton IsNot Nothing Then
+                                            fm.AcceptButton.PerformClick()  'the agency symbol as offered
+                                        Else
+                                            fm.DialogResult = DialogResult.Yes
+                                        End If
+                                    Next
+                                End Sub
+        Answer.Start()
+        frm.mnuGPXToHH.PerformClick()
+        Answer.Stop()
+        Assert.Equal(strGPX, File.ReadAllText(strIn))
+        Assert.StartsWith("TT1001|SMITH|N420530.1|W0723510.3|HH2|", File.ReadAllText(Path.Combine(tmp, "PTS-hh.txt")))
+    End Sub
 End Class
