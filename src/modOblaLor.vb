@@ -1631,7 +1631,7 @@ ErrorHandler:
         Dim str07 As String = ""
 
 
-        strX2 = Replace(strTXFName, ".txt", ".dsc")
+        strX2 = Replace(strTXFName, ".txt", ".dsc", , , CompareMethod.Text)
         strY2 = 0
         str14 = ""
         str15 = ""
