@@ -106,6 +106,21 @@ Public Class FormsTests
         Assert.Equal({n, n}, Counts)
     End Sub
 
+    ''' <summary>Recovery text: the history tab shows the stored history and locks editing; the edit tab unlocks it again.</summary>
+    <Fact>
+    Public Sub RecoveryText_HistoryTabShowsHistoryAndEditTabEdits()
+        blnWorkOffline = True
+        Desc.HistoricalText = "MARK IS 3 FT N OF FENCE."
+        Using f As New frmRecoveryText
+            f.Show()
+            f.SSTab1.SelectedIndex = 0
+            Assert.Equal("MARK IS 3 FT N OF FENCE.", f.txtViewHist.Text)
+            Assert.False(f.mnuEdit.Enabled)
+            f.SSTab1.SelectedIndex = 1
+            Assert.True(f.mnuEdit.Enabled And f.cmdClear.Visible)
+        End Using
+    End Sub
+
     ''' <summary>The SupportFiles folder beside the program or in src/ above the test's folder, "" if none.</summary>
     Private Shared Function FindSupportFiles() As String
         Dim d As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
