@@ -127,6 +127,21 @@ Public Class SubmitMenuTests
         End Using
     End Sub
 
+    ''' <summary>J4's photo data: a hand-held mark whose longitude alone is corrected gets its HH line.</summary>
+    <Fact>
+    Public Sub J4_PhotoData_ChangedLongitudeAloneIsWritten()
+        Using dlg As New dlgPicData
+            dlg.Show()
+            dlg.txtPid.Text = "TT1002"
+            dlg.LoadData()
+            Assert.Equal(" 420530.63579", dlg.txtLat.Text)
+            dlg.txtLon.Text = "0723510.83362"
+            dlg.optPhotoNum1.Checked = True
+            dlg.OKButton.PerformClick()
+        End Using
+        Assert.Contains("|N420530.63579|W0723510.83362|", File.ReadAllText(gblAppDataFolder & "HHFile.txt"))
+    End Sub
+
     <Fact>
     Public Sub J7_PhotoTrouble_WritesThePrLineAndSendsIt()
         Dim ErrMsg As String = ""
