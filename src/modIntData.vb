@@ -314,7 +314,7 @@ NextItemInForLoop:
             ' Busy-waits 5 seconds on the seconds-since-midnight Timer; the UI does not respond
             ' meanwhile.
             strStartTime = Microsoft.VisualBasic.Timer + 5
-            Do Until Microsoft.VisualBasic.Timer >= strStartTime
+            Do Until Microsoft.VisualBasic.Timer >= strStartTime Or Microsoft.VisualBasic.Timer < strStartTime - 6 'Timer restarts at midnight
             Loop
         Next
         If i = 5 Then GoTo L1
@@ -885,7 +885,7 @@ L0:     ErrMsg = Err.Description
                             ' CInt rounds the target to a whole second, so a wait can be up to
                             ' half a second shorter or longer.
                             Dim intStartTime As Integer = CInt(Microsoft.VisualBasic.Timer + iRetryCnt)
-                            Do Until Microsoft.VisualBasic.Timer >= intStartTime
+                            Do Until Microsoft.VisualBasic.Timer >= intStartTime Or Microsoft.VisualBasic.Timer < intStartTime - iRetryCnt - 1 'Timer restarts at midnight
                             Loop
                             frmMain.sbStatusBar.Items(0).Text = ("Retrying...")
                             GetIntData(strGETReq, strPartialResult, intTimeOut, 3, ErrMsg)          'Get the data from the IDB for this chunk - if it contains no null, break the loop.
@@ -2025,7 +2025,7 @@ FoundTroubleExit:
                         'It is not meant to run for a long time.
                         frmMain.sbStatusBar.Items(0).Text = ("Unable to connect.  Retrying in " & iRetryCnt.ToString & " secs.")
                         dblStartTime = Microsoft.VisualBasic.Timer + iRetryCnt
-                        Do Until Microsoft.VisualBasic.Timer >= dblStartTime
+                        Do Until Microsoft.VisualBasic.Timer >= dblStartTime Or Microsoft.VisualBasic.Timer < dblStartTime - iRetryCnt - 1 'Timer restarts at midnight
                         Loop
                         GetIntData(strGETReq, strResult, gblTimeOut, 0, ErrMsg)          'Get the data from the IDB for this chunk - if it contains no null, break the loop.
                         If ErrMsg = "" Then
@@ -2230,7 +2230,7 @@ FoundTroubleExit:
             frmMain.Refresh()
             k = k + 100                                               'Increment as a position above is incremented in blocks of 100
             dblStartTime = Microsoft.VisualBasic.Timer + 2
-            Do Until Microsoft.VisualBasic.Timer >= dblStartTime
+            Do Until Microsoft.VisualBasic.Timer >= dblStartTime Or Microsoft.VisualBasic.Timer < dblStartTime - 3 'Timer restarts at midnight
             Loop
             j = j + 1                                               'j is the count of pages retrieved
         Loop Until j > 50                                        'We could increase this loop limit in the event we have to download more than 5000 PIDs.
