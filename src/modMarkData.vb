@@ -15,7 +15,7 @@ Module modMarkData
     Private strAbbrevFile As String = ""
     Private dtAbbrevStamp As Date
 
-    ' Sentences a recovery may repeat word for word from the history (frmRecovery.7.vb:65-71).
+    ' Sentences a recovery may repeat word for word from the history (frmRecovery CheckDescText).
     Private ReadOnly arrStockText() As String = {"RECOVERED AS DESCRIBED.", "RECOVERED IN GOOD CONDITION AS DESCRIBED.", _
         "MARK NOT FOUND.", "THE STRUCTURE INTO WHICH THE MARK WAS SET HAS BEEN REPLACED.", _
         "THE STRUCTURE INTO WHICH THE MARK WAS SET HAS BEEN REMOVED.", "STATION NOT FOUND.", _

@@ -127,7 +127,7 @@ Partial Module modWriteDesc
         <VBFixedString(60)> Public SubmitEmail As String
         <VBFixedString(1120)> Public BoxScore As String          '20 rows of 56; header: LastSSN in 1-4
         <VBFixedString(900)> Public RecHistory As String         '50 rows of 18 (date 8, condition 1, agency 6, 3 spare); header: photo folder
-        <VBFixedString(4900)> Public DescriptiveText As String   'Header: project columns (frmDataSet.3 SetUpForm)
+        <VBFixedString(4900)> Public DescriptiveText As String   'Header: project columns (frmDataSet SetUpForm)
         <VBFixedString(4900)> Public HistoricalText As String
     End Structure
 

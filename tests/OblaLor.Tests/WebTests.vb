@@ -113,7 +113,7 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
-    ''' The recovery upload of frmRecovery's close path (frmRecovery.5.vb), through FtpUpldFile, the
+    ''' The recovery upload of frmRecovery's close path (frmRecovery.StampAndCancel.vb), through FtpUpldFile, the
     ''' routine it calls (the close event itself needs message boxes): the primary path, and the backup
     ''' path when the primary host refuses.
     ''' </summary>
