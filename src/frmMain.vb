@@ -84,13 +84,13 @@ Friend Class frmMain
     End Sub
 
 #Region "Recovery, datasheet, plot, conversion and tool jobs"
-    ''' <summary>J1: the main window hides while frmRecovery is open; frmRecovery shows it again on close.</summary>
+    ''' <summary>The main window hides while frmRecovery is open; frmRecovery shows it again on close.</summary>
     Private Sub mnuNewRecovery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuNewRecovery.Click
         Me.Hide()
         frmRecovery.Show()
     End Sub
 
-    ''' <summary>J2: pick a saved station of DesFile and open it through EditDescription.</summary>
+    ''' <summary>Pick a saved station of DesFile and open it through EditDescription.</summary>
     Private Sub mnuEditRecovery_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuEditRecovery.Click
         If Not PickRecoveries("Select the Station to Edit", False) Then Exit Sub
         If frmSelectPoints.Tag = "Okay" AndAlso frmSelectPoints.lstPoints.SelectedIndex >= 0 Then
@@ -99,7 +99,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' J28: Okay shows the preliminary datasheets of the selected stations, Delete removes them
+    ''' Okay shows the preliminary datasheets of the selected stations, Delete removes them
     ''' from DesFile, Insert starts a new recovery.
     ''' </summary>
     Private Sub mnuDsOfRecoveries_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDsOfRecoveries.Click
@@ -187,14 +187,14 @@ Friend Class frmMain
         End Try
     End Sub
 
-    ''' <summary>J3: the project data of DesFile ("Registry" settings when there is none).</summary>
+    ''' <summary>The project data of DesFile ("Registry" settings when there is none).</summary>
     Private Sub mnuProjData_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuProjData.Click
         frmDataSet.SetUpForm(If(DesFile <> "" AndAlso File.Exists(DesFile), "des", "Registry"))
         frmDataSet.ShowDialog()
         If frmDataSet.Tag = "Okay" Then sbStatusBar.Items(0).Text = "Project data saved in " & DesFile
     End Sub
 
-    ''' <summary>J12: open a datasheet file for offline work.</summary>
+    ''' <summary>Open a datasheet file for offline work.</summary>
     Private Sub mnuOpenDat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOpenDat.Click
         With OFD1
             .Filter = "Datasheet files (*.dat)|*.dat"
@@ -218,7 +218,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' J13: marks around a position (neighbour service) or of a county, their datasheets saved as
+    ''' Marks around a position (neighbour service) or of a county, their datasheets saved as
     ''' a .dat file and opened; for a position also the Google Earth, GPX and Street Atlas files.
     ''' </summary>
     Private Sub mnuGetMarks_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGetMarks.Click
@@ -251,7 +251,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' The retrieval of J13 by arrCriteria: a latitude and longitude (2, 3: "N420530", "W0723510")
+    ''' The retrieval of the marks by arrCriteria: a latitude and longitude (2, 3: "N420530", "W0723510")
     ''' give the marks of the neighbour service (E3) and their KML/GPX/_SA.txt/-Pids.txt files;
     ''' otherwise state and county (0, 1; the county name or its 3-digit number) give the marks of
     ''' the county. The datasheets (E4) are saved
@@ -294,7 +294,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' J13: Google Earth (.kml), GPX and Street Atlas (_SA.txt) files for a list of marks saved by
+    ''' Google Earth (.kml), GPX and Street Atlas (_SA.txt) files for a list of marks saved by
     ''' Get marks (a -Pids.txt file of list lines).
     ''' </summary>
     Private Sub mnuGEFiles_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGEFiles.Click
@@ -312,7 +312,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Google Earth Files") Else sbStatusBar.Items(0).Text = "Saved " & Replace(OFD1.FileName, "-Pids.txt", "") & "-GE.kml, .gpx, _SA.txt"
     End Sub
 
-    ''' <summary>J14: plot the recoveries of DesFile; mnuPlot_Click plots them anew in an open plot, whose Load does not run again.</summary>
+    ''' <summary>Plot the recoveries of DesFile; mnuPlot_Click plots them anew in an open plot, whose Load does not run again.</summary>
     Private Sub mnuPlotRecoveries_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotRecoveries.Click
         Dim ErrMsg As String = ""
         If DesFile = "" OrElse Not File.Exists(DesFile) Then MsgBox("No saved recoveries.") : Exit Sub
@@ -321,7 +321,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = False : frmPlot.Show() : frmPlot.mnuPlot_Click(Nothing, Nothing)
     End Sub
 
-    ''' <summary>J14: plot the marks of the open datasheet file, anew in an open plot as above.</summary>
+    ''' <summary>Plot the marks of the open datasheet file, anew in an open plot as above.</summary>
     Private Sub mnuPlotDatasheets_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPlotDatasheets.Click
         Dim ErrMsg As String = ""
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
@@ -330,7 +330,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else frmPlot.blnDatasheets = True : frmPlot.Show() : frmPlot.mnuPlot_Click(Nothing, Nothing)
     End Sub
 
-    ''' <summary>J15: the marks of the open datasheet file as delimited text with the fields chosen in frmCDT.</summary>
+    ''' <summary>The marks of the open datasheet file as delimited text with the fields chosen in frmCDT.</summary>
     Private Sub mnuExportDelim_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuExportDelim.Click
         Dim ErrMsg As String = ""
         Dim strOut As String
@@ -342,7 +342,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation) Else ViewFile(strOut, True, 0, strOut)
     End Sub
 
-    ''' <summary>J16, J17: GPX and Garmin text conversions (each asks for its file).</summary>
+    ''' <summary>GPX and Garmin text conversions (each asks for its file).</summary>
     Private Sub mnuGPXToHH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPXToHH.Click
         ConvertGPXToHH("HH")
     End Sub
@@ -359,7 +359,7 @@ Friend Class frmMain
         ConvertGarminHH()
     End Sub
 
-    ''' <summary>J18: hand-held positions quoted in the datasheet text, to &lt;dat name&gt;-hh.txt.</summary>
+    ''' <summary>Hand-held positions quoted in the datasheet text, to &lt;dat name&gt;-hh.txt.</summary>
     Private Sub mnuHHFromText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHHFromText.Click
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
         Dim strHHFile As String = Strings.Left(DatFile, Len(DatFile) - 4) & "-hh.txt"
@@ -367,7 +367,7 @@ Friend Class frmMain
         ViewFile(strHHFile, True, 0, strHHFile)
     End Sub
 
-    ''' <summary>J18: reference mark positions from the box scores of the datasheet file, to &lt;dat name&gt;-bx.txt.</summary>
+    ''' <summary>Reference mark positions from the box scores of the datasheet file, to &lt;dat name&gt;-bx.txt.</summary>
     Private Sub mnuHHFromBoxScores_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuHHFromBoxScores.Click
         Dim strHH As String = "", ErrMsg As String = ""
         If DatFile = "" Then MsgBox("No dat file loaded!") : Exit Sub
@@ -379,7 +379,7 @@ Friend Class frmMain
         ViewFile(strHHFile, True, 0, strHHFile)
     End Sub
 
-    ''' <summary>J19, J20: geodetic forward/inverse and GP-PC conversion.</summary>
+    ''' <summary>Geodetic forward/inverse and GP-PC conversion.</summary>
     Private Sub mnuGeoInv_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGeoInv.Click
         frmGeoInvOblaLor.Show()
     End Sub
@@ -388,13 +388,13 @@ Friend Class frmMain
         frmGPPC.Show()
     End Sub
 
-    ''' <summary>J21: the system time zones in a viewer.</summary>
+    ''' <summary>The system time zones in a viewer.</summary>
     Private Sub mnuTimeZones_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuTimeZones.Click
         GetTimeZoneInfo(gblAppDataFolder & "TimeZones.txt")
         ViewFile(gblAppDataFolder & "TimeZones.txt", True, 0, "Time Zones")
     End Sub
 
-    ''' <summary>J22: new Contrib.dat and Country.dat from the agency.</summary>
+    ''' <summary>New Contrib.dat and Country.dat from the agency.</summary>
     Private Sub mnuUpdateSupport_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuUpdateSupport.Click
         Dim strResult As String = "", strResult2 As String = "", ErrMsg As String = ""
         UpdateContribDatFile(strResult, gblTimeOut, ErrMsg)
@@ -403,7 +403,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "Update Support Files") Else MsgBox("Update of Contrib.dat: " & strResult & vbCrLf & "Update of Country.dat: " & strResult2, MsgBoxStyle.Information, "Update Support Files")
     End Sub
 
-    ''' <summary>J23: download a file by its http URL into gblAppDataFolder; a .zip is extracted there.</summary>
+    ''' <summary>Download a file by its http URL into gblAppDataFolder; a .zip is extracted there.</summary>
     Private Sub mnuDownload_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuDownload.Click
         Dim strURL As String = Trim(InputBox("URL of the file to download (http://...):", "Download File"))
         If strURL = "" Then Exit Sub
@@ -418,7 +418,7 @@ Friend Class frmMain
         End If
     End Sub
 
-    ''' <summary>J23: the census county boundaries (KML) of a state into gblAppDataFolder.</summary>
+    ''' <summary>The census county boundaries (KML) of a state into gblAppDataFolder.</summary>
     Private Sub mnuCoBdy_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuCoBdy.Click
         Dim ErrMsg As String = ""
         Dim strState As String = UCase(Trim(InputBox("State (2 letters):", "County Boundaries", GetSetting(My.Application.Info.Title, "Settings", "State", ""))))
@@ -427,7 +427,7 @@ Friend Class frmMain
         If ErrMsg <> "" Then MsgBox(ErrMsg, MsgBoxStyle.Exclamation, "County Boundaries") Else sbStatusBar.Items(0).Text = "County boundaries saved in " & gblAppDataFolder
     End Sub
 
-    ''' <summary>J24: view or print a text file.</summary>
+    ''' <summary>View or print a text file.</summary>
     Private Sub mnuViewText_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuViewText.Click
         If PickTextFile("View Text File") Then ViewFile(OFD1.FileName, True, 0, Path.GetFileName(OFD1.FileName))
     End Sub
@@ -557,7 +557,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' Submits photos (J4). PhotosSubmitted counts the photos sent; frmRecovery reads it after
+    ''' Submits photos. PhotosSubmitted counts the photos sent; frmRecovery reads it after
     ''' the call. Each chosen photo is shown (frmImage) and described (dlgPicData); it gets the
     ''' standard name, is cropped (dlgAutoCrop), scaled, labelled and uploaded (SubmitPhotoFile).
     ''' Photos kept from a failed upload are sent first.
@@ -673,7 +673,7 @@ Friend Class frmMain
     End Function
 
     ''' <summary>
-    ''' Submits one photo (J4). Unless mnuSupPhotoRename is checked the photo is renamed strName in
+    ''' Submits one photo. Unless mnuSupPhotoRename is checked the photo is renamed strName in
     ''' its folder (strPhoto follows). A copy named strName is made in the data folder's PhotoUpload
     ''' folder, cut by Crop's margins when it is set to "Other" (not at "1024x768" nor without Crop),
     ''' scaled and cut to 1024 x 768, labelled with strLabel (none when "") and uploaded;
@@ -845,7 +845,7 @@ Friend Class frmMain
     End Sub
 
     ''' <summary>
-    ''' J29: the photo is shown in frmImage, whose Edit menu resizes, crops and labels it.
+    ''' The photo is shown in frmImage, whose Edit menu resizes, crops and labels it.
     ''' </summary>
     Private Sub mnuPreparePhoto_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuPreparePhoto.Click
         Dim strDir As String = "", strDate As String = ""

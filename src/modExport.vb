@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Export of the open datasheet file to delimited text (J15), with the choices of frmCDT: a first
+''' Export of the open datasheet file to delimited text, with the choices of frmCDT: a first
 ''' line naming the checked items (chkItem_0..50), then one line per mark with their values in the
 ''' same order, separated by the chosen delimiter. Grid values come from the projection routines of
 ''' modProj; an item the datasheet does not carry stays empty.

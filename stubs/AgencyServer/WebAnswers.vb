@@ -1,6 +1,6 @@
 ' Part of the stand-in for the agency's web services (see Program.vb): the HTTP proxy side. It answers
 ' the www.ngs.noaa.gov, www.google.com and www2.census.gov URLs OblaLor calls, computing every page from
-' the marks of MarkData in the layout the program's parsers cut at (GAPS.md, "Web services & upload").
+' the marks of MarkData in the layout the program's parsers cut at.
 Imports System.Net
 Imports System.Text
 

@@ -25,7 +25,7 @@ Public Class MainMenuTests
         gblTimeOut = 30
     End Sub
 
-    ''' <summary>A .dat file of the stand-in's datasheets of TT1001 and TT1005, opened as J12 does.</summary>
+    ''' <summary>A .dat file of the stand-in's datasheets of TT1001 and TT1005, opened as File > Open datasheet file does.</summary>
     Private Function OpenTwoSheetDat() As String
         Dim strData As String = "", strVer As String = "", ErrMsg As String = ""
         modIntData.GetIntDsdata1({"TT1001", "TT1005"}, strData, strVer, 30, ErrMsg)
@@ -69,7 +69,7 @@ Public Class MainMenuTests
         WriteTwoStationDes()
         Assert.Equal({"0001 TT1001 SMITH", "0002 TT1005 K 12"}, frm.RecoveryList())
 
-        ' J28 Okay: the preliminary datasheets of both stations in one file.
+        ' Okay: the preliminary datasheets of both stations in one file.
         Dim ErrMsg As String = ""
         Dim strOut As String = Path.Combine(tmp, "prelim.txt")
         frm.ExportRecoveryDatasheets(New Short() {1, 2}, strOut, ErrMsg)
@@ -80,21 +80,21 @@ Public Class MainMenuTests
         frm.ExportRecoveryDatasheets(New Short() {7}, strOut, ErrMsg)
         Assert.Contains("Station 7 was not found", ErrMsg)
 
-        ' J2: station 2 opens in the recovery form.
+        ' Station 2 opens in the recovery form.
         frm.EditDescription(2)
         Application.DoEvents()
         Assert.Equal("TT1005", OblaLor.My.MyProject.Forms.frmRecovery.cboPid.Text)
         OblaLor.My.MyProject.Forms.frmRecovery.Close()
         Application.DoEvents()
 
-        ' J28 Delete: DeleteRecord + Compress leave station 1.
+        ' Delete: DeleteRecord + Compress leave station 1.
         DeleteRecord(DesFile, 2, ErrMsg)
         Compress(DesFile, ErrMsg)
         Assert.Equal({"0001 TT1001 SMITH"}, frm.RecoveryList())
     End Sub
 
     ''' <summary>
-    ''' J1 then J28: TT1001 loaded online keeps its order, box score and plane-coordinate zone into its
+    ''' A new recovery, then the saved stations: TT1001 loaded online keeps its order, box score and plane-coordinate zone into its
     ''' preliminary datasheet.
     ''' </summary>
     <Fact>
@@ -124,7 +124,7 @@ Public Class MainMenuTests
         f.SaveData()
         Assert.Equal({"0001 TT1005 K 12"}, frm.RecoveryList())
 
-        ' J2: leaving the PID box keeps the saved values; the mark is not loaded again.
+        ' Leaving the PID box keeps the saved values; the mark is not loaded again.
         frm.EditDescription(1)
         Application.DoEvents()
         f.cboPid.Focus() : f.txtDesignation.Focus()
@@ -145,7 +145,7 @@ Public Class MainMenuTests
         Assert.Equal("ACC12345", OblaLor.My.MyProject.Forms.frmDataSet.txtAccession.Text)
     End Sub
 
-    ''' <summary>J3 with no record file: the agency OKed last time comes back, symbol and name; J8 offers the symbol.</summary>
+    ''' <summary>Project data with no record file: the agency OKed last time comes back, symbol and name; the hand-held position offers the symbol.</summary>
     <Fact>
     Public Sub ProjectData_WithNoRecordFileShowsTheAgencySavedLast()
         Dim f As frmDataSet = OblaLor.My.MyProject.Forms.frmDataSet
@@ -228,7 +228,7 @@ Public Class MainMenuTests
         Assert.DoesNotContain("TT1007", strText)
     End Sub
 
-    ''' <summary>J14: the open plot shows the kind asked for, recoveries (TT1001 alone) or datasheets, either way round.</summary>
+    ''' <summary>The open plot shows the kind asked for, recoveries (TT1001 alone) or datasheets, either way round.</summary>
     <Fact>
     Public Sub PlotDatasheetsAndRecoveries_ShowTheKindChosenInTheOpenPlot()
         Dim Plot As frmPlot = OblaLor.My.MyProject.Forms.frmPlot
@@ -378,7 +378,7 @@ Public Class MainMenuTests
             Assert.Equal("STATION 12 AND 12A", ed.txtEdit.Text)
         End Using
     End Sub
-    ''' <summary>J19: the inverse form gives the azimuths and distance between two typed positions.</summary>
+    ''' <summary>The inverse form gives the azimuths and distance between two typed positions.</summary>
     <Fact>
     Public Sub GeodeticInverse_GivesAzimuthsAndDistance()
         Dim f As New frmGeoInvOblaLor
@@ -393,7 +393,7 @@ Public Class MainMenuTests
         f.Close()
     End Sub
 
-    ''' <summary>J19: Send to NGS appends the computed To position, as the box shows it, to HHFile.txt.</summary>
+    ''' <summary>Send to NGS appends the computed To position, as the box shows it, to HHFile.txt.</summary>
     <Fact>
     Public Sub GeodeticForward_SendToNGSAppendsTheToPosition()
         Dim f As New frmGeoInvOblaLor
@@ -408,7 +408,7 @@ Public Class MainMenuTests
         f.Close()
     End Sub
 
-    ''' <summary>J20: the GP-PC form turns a typed position into Maryland plane coordinates.</summary>
+    ''' <summary>The GP-PC form turns a typed position into Maryland plane coordinates.</summary>
     <Fact>
     Public Sub PlaneCoordinates_FromATypedPosition()
         Dim f As New frmGPPC
@@ -423,7 +423,7 @@ Public Class MainMenuTests
         f.Close()
     End Sub
 
-    ''' <summary>J16: a .GPX file (upper-case extension) is converted beside itself and kept; every question is answered Yes.</summary>
+    ''' <summary>A .GPX file (upper-case extension) is converted beside itself and kept; every question is answered Yes.</summary>
     <Fact>
     Public Sub ConvertGPXToHH_UpperCaseExtension_KeepsTheInputFile()
         Dim strIn As String = Path.Combine(tmp, "PTS.GPX")

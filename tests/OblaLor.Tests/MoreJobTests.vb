@@ -3,7 +3,7 @@ Imports System.Reflection
 
 ''' <summary>
 ''' The state/county change, text problem, photo folder comparison, HH from datasheet text, time
-''' zone report and browser view jobs (J9, J10, J6, J18, J21, J27) against the stand-in of
+''' zone report and browser view jobs against the stand-in of
 ''' stubs/AgencyServer, through the dialogs' own handlers or the routines a prompt stands before.
 ''' </summary>
 Public Class MoreJobTests
@@ -52,7 +52,7 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
-    Public Sub J9_CountyChange_LoadsTheMarkAndAppendsTheNewCounty()
+    Public Sub CountyChange_LoadsTheMarkAndAppendsTheNewCounty()
         AssertMarkLoads("TT1001")
         Assert.True(isValidCounty("MA", "HAMPSHIRE"))
         Using dlg As New dlgChangeCounty
@@ -72,7 +72,7 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
-    Public Sub J10_TextProblem_LoadsTheMarkAndAppendsTheReport()
+    Public Sub TextProblem_LoadsTheMarkAndAppendsTheReport()
         AssertMarkLoads("TT1001")
         Using dlg As New dlgTextProblem
             dlg.Show()
@@ -95,11 +95,11 @@ Public Class MoreJobTests
     End Sub
 
     ''' <summary>
-    ''' J6: ListPhotosHDIDB asks for the folder (MsgBox, FBD1) first, so the routines it runs on the
+    ''' ListPhotosHDIDB asks for the folder (MsgBox, FBD1) first, so the routines it runs on the
     ''' folder are driven here: the local photos and the database photos of each PID.
     ''' </summary>
     <Fact>
-    Public Sub J6_CompareFolder_LocalAndDatabasePhotosOfEachPid()
+    Public Sub CompareFolder_LocalAndDatabasePhotosOfEachPid()
         Dim strDir As String = tmp & ""
         For Each strName As String In {"TT1001-SMITH-1-20150612.jpg", "TT1001-SMITH-3-20240101.jpg", "TT1005-K_12-1-20240501.jpg"}
             File.WriteAllBytes(Path.Combine(tmp, strName), {0})
@@ -121,9 +121,9 @@ Public Class MoreJobTests
         Assert.Null(Assert.Single(arrName))
     End Sub
 
-    ''' <summary>J6 from its menu item: after a run cancelled in the grid, the next run lists each row once.</summary>
+    ''' <summary>Compare photos from its menu item: after a run cancelled in the grid, the next run lists each row once.</summary>
     <Fact>
-    Public Sub J6_CompareFolder_CancelledThenRunAgain_ListsEachRowOnce()
+    Public Sub CompareFolder_CancelledThenRunAgain_ListsEachRowOnce()
         Dim strOldDir As String = gblPhotoDir, arrRows As New List(Of Integer)
         File.WriteAllBytes(Path.Combine(tmp, "TT1001-SMITH-1-20150612.jpg"), {0})
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "1photo.png"), Path.Combine(OblaLor.My.Application.Info.DirectoryPath, "1photo.png"), True)   'the runner's shadow copy lacks it
@@ -148,11 +148,11 @@ Public Class MoreJobTests
     End Sub
 
     ''' <summary>
-    ''' J18: the GEOCAC recovery of TT1001 quotes a hand-held position 0.3" from the NAD 83 line;
+    ''' The GEOCAC recovery of TT1001 quotes a hand-held position 0.3" from the NAD 83 line;
     ''' it is written with one decimal as HH2 of that recovery's agency.
     ''' </summary>
     <Fact>
-    Public Sub J18_HHFromText_WritesThePositionQuotedInTheRecovery()
+    Public Sub HHFromText_WritesThePositionQuotedInTheRecovery()
         Dim strData As String = "", strVer As String = "", ErrMsg As String = ""
         modIntData.GetIntDsdata1({"TT1001"}, strData, strVer, 30, ErrMsg)
         Assert.Equal("", ErrMsg)
@@ -165,7 +165,7 @@ Public Class MoreJobTests
     End Sub
 
     <Fact>
-    Public Sub J21_TimeZoneReport_ListsEverySystemZone()
+    Public Sub TimeZoneReport_ListsEverySystemZone()
         Dim strFile As String = Path.Combine(tmp, "TimeZones.txt")
         GetTimeZoneInfo(strFile)
         Dim arrLines() As String = File.ReadAllLines(strFile)
@@ -175,9 +175,9 @@ Public Class MoreJobTests
         Assert.Contains(arrLines, Function(l) l.StartsWith("   Offset from UTC: "))
     End Sub
 
-    ''' <summary>J27: the plot's right-click Text and Mark Data items open the agency pages of the selected PID.</summary>
+    ''' <summary>The plot's right-click Text and Mark Data items open the agency pages of the selected PID.</summary>
     <Fact>
-    Public Sub J27_PlotTextAndMarkData_PointTheBrowserAtThePid()
+    Public Sub PlotTextAndMarkData_PointTheBrowserAtThePid()
         Assert.True(IsWebConnected())
         Dim Plot As New frmPlot
         GetType(frmPlot).GetField("SnapPt", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(Plot, 1S)

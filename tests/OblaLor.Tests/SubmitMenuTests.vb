@@ -3,7 +3,7 @@ Imports System.Drawing.Imaging
 Imports System.Linq
 
 ''' <summary>
-''' The main window's submit, photo and in-house jobs (J4-J11, J25, J29) against the stand-in of
+''' The main window's submit, photo and in-house jobs against the stand-in of
 ''' stubs/AgencyServer, whose FTP receiver is saved as both upload hosts.
 ''' </summary>
 Public Class SubmitMenuTests
@@ -64,7 +64,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J4_SubmitPhoto_RenamesCropsScalesLabelsAndUploads()
+    Public Sub SubmitPhoto_RenamesCropsScalesLabelsAndUploads()
         Directory.CreateDirectory(Path.Combine(tmp, "photos"))
         Dim strPhoto As String = Path.Combine(tmp, "photos", "IMG_0001.jpg"), ErrMsg As String = ""
         MakePhoto(strPhoto, 2000, 1500)
@@ -91,9 +91,9 @@ Public Class SubmitMenuTests
         Assert.Contains("Photo/" & strName, File.ReadAllText(gblArrLogFName(7)))
     End Sub
 
-    ''' <summary>J4 from its menu item, Auto Crop left at "1024x768": the whole photo arrives scaled to 1024 wide and labelled.</summary>
+    ''' <summary>Submit > Photo from its menu item, Auto Crop left at "1024x768": the whole photo arrives scaled to 1024 wide and labelled.</summary>
     <Fact>
-    Public Sub J4_SubmitPhoto_DefaultCrop_SendsTheWholePhotoScaled()
+    Public Sub SubmitPhoto_DefaultCrop_SendsTheWholePhotoScaled()
         Dim strPhoto As String = Path.Combine(tmp, "TT1001-SMITH-1-20240501.jpg")
         Using bmp As New Bitmap(3000, 2000), gr As Graphics = Graphics.FromImage(bmp)
             gr.Clear(Color.Gray) : gr.FillRectangle(Brushes.Firebrick, 0, 0, 100, 2000) : gr.FillRectangle(Brushes.RoyalBlue, 2900, 0, 100, 2000)
@@ -127,9 +127,9 @@ Public Class SubmitMenuTests
         End Using
     End Sub
 
-    ''' <summary>J4's photo data: a hand-held mark whose longitude alone is corrected gets its HH line.</summary>
+    ''' <summary>The photo data dialog: a hand-held mark whose longitude alone is corrected gets its HH line.</summary>
     <Fact>
-    Public Sub J4_PhotoData_ChangedLongitudeAloneIsWritten()
+    Public Sub PhotoData_ChangedLongitudeAloneIsWritten()
         Using dlg As New dlgPicData
             dlg.Show()
             dlg.txtPid.Text = "TT1002"
@@ -143,7 +143,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J7_PhotoTrouble_WritesThePrLineAndSendsIt()
+    Public Sub PhotoTrouble_WritesThePrLineAndSendsIt()
         Dim ErrMsg As String = ""
         modMarkData.GetMkData("TT1001", ErrMsg)
         Assert.Equal("", ErrMsg)
@@ -164,11 +164,11 @@ Public Class SubmitMenuTests
     End Sub
 
     ''' <summary>
-    ''' J8 (J9 and J10 send their CT/TX files the same way): the saved HH record is kept while no
+    ''' Hand-held position (the county change and text problem send their CT/TX files the same way): the saved HH record is kept while no
     ''' upload host answers, and sent (then deleted and logged) once one does.
     ''' </summary>
     <Fact>
-    Public Sub J8_HandHeldPosition_IsSavedKeptOnFailureAndSent()
+    Public Sub HandHeldPosition_IsSavedKeptOnFailureAndSent()
         Using dlg As New dlgLatLonHH
             dlg.rbDDMMSSs.Checked = True
             dlg.cboAgcy.Text = "TESTAG"
@@ -197,7 +197,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J11_NewAgencyName_RequestIsWrittenAndSent()
+    Public Sub NewAgencyName_RequestIsWrittenAndSent()
         With OblaLor.My.MyProject.Forms.dlgNewAgcyName
             .txtAgcyName.Text = "TEST COUNTY SURVEYOR"
             .cboAgcyType.Text = "COUNTY"
@@ -212,7 +212,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J5_ViewIDBPhotos_OffersTheMarksPhotos()
+    Public Sub ViewIDBPhotos_OffersTheMarksPhotos()
         Dim arrOffered As New List(Of String), ErrMsg As String = ""
         ' The list is read and cancelled as soon as it shows, so no photo is fetched.
         Dim Watch As New Timer With {.Interval = 200}
@@ -232,11 +232,11 @@ Public Class SubmitMenuTests
     End Sub
 
     ''' <summary>
-    ''' J5 after J4: Submit > Photo cancelled in the photo-data dialog leaves its photo window hidden
+    ''' View IDB photos after Submit > Photo was cancelled in the photo-data dialog leaves its photo window hidden
     ''' and disabled; the chosen IDB photo (not saved) still shows in an enabled window.
     ''' </summary>
     <Fact>
-    Public Sub J5_ViewIDBPhotos_AfterACancelledSubmit_ShowsThePhotoEnabled()
+    Public Sub ViewIDBPhotos_AfterACancelledSubmit_ShowsThePhotoEnabled()
         Dim strPhoto As String = Path.Combine(tmp, "TT1001-SMITH-3-20240501.jpg"), strShown As String = "", ErrMsg As String = ""
         Dim strCwd As String = Environment.CurrentDirectory
         MakePhoto(strPhoto, 400, 300)
@@ -264,18 +264,18 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J6_ComparePhotos_GridPlaceholderIsBesideTheProgram()
+    Public Sub ComparePhotos_GridPlaceholderIsBesideTheProgram()
         Using img As Image = LoadImage(Path.Combine(Path.GetDirectoryName(New Uri(GetType(frmMain).Assembly.CodeBase).LocalPath), "1photo.png"))
             Assert.Equal(ImageFormat.Png.Guid, img.RawFormat.Guid)
         End Using
     End Sub
 
     ''' <summary>
-    ''' J25 Check photo problems: a mark with two IDB photos, one with one photo and one with none;
+    ''' Check photo problems: a mark with two IDB photos, one with one photo and one with none;
     ''' the photo-less mark's line is removed and the input is rewritten without it.
     ''' </summary>
     <Fact>
-    Public Sub J25_InHouseCheckPhotoProblems_ReportsEachLineAndRewritesTheInput()
+    Public Sub InHouseCheckPhotoProblems_ReportsEachLineAndRewritesTheInput()
         Dim strFile As String = Path.Combine(tmp, "checkpr.txt")
         File.WriteAllLines(strFile, {"TT1001|N420530.12345|W0723510.12128|5002|Poor quality",
                                      "TT1006|N420600.00000|W0723530.00000|5003|Wrong mark",
@@ -288,7 +288,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J29_PreparePhoto_CropsAndLabelsOnTwoLinesAsJpeg()
+    Public Sub PreparePhoto_CropsAndLabelsOnTwoLinesAsJpeg()
         Dim strPhoto As String = Path.Combine(tmp, "TT1005-K_12-1-20240501.jpg"), blnCropped As Boolean
         MakePhoto(strPhoto, 1100, 700)
         CropPhoto(strPhoto, 50, 50, 0, 0, blnCropped)
@@ -302,7 +302,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J25_InHouseFindBadChar_ReportsTheBadStationOnly()
+    Public Sub InHouseFindBadChar_ReportsTheBadStationOnly()
         Dim strDat As String = Path.Combine(tmp, "sheets.dat")
         File.WriteAllLines(strDat, {"1        SHEET 1",
                                     "TT1001 " & "  PID  " & Space(10) & "TT1001",
@@ -325,7 +325,7 @@ Public Class SubmitMenuTests
     End Sub
 
     <Fact>
-    Public Sub J25_InHouseCheckLogoCodes_ReportsBesideTheFileAndKeepsTheDiscrepancy()
+    Public Sub InHouseCheckLogoCodes_ReportsBesideTheFileAndKeepsTheDiscrepancy()
         Dim strFile As String = Path.Combine(tmp, "LCFile.txt")
         File.WriteAllLines(strFile, {"TT1001|900101|CGS", "TT1005|900105|XYZ"})
         Dim Viewer As frmEdit = RunInHouseCheck(frm.mnuChkLogoCode, strFile)
