@@ -51,7 +51,7 @@ Friend Class dlgBadPhoto
         FName = ""
         pic = New frmImage
 
-        On Error GoTo err_Renamed
+        On Error GoTo ErrHandler
 
         ' Columns 1 to 50 hold the padded designation and column 51 onward holds the IID, as built
         ' in txtPid_Leave.
@@ -65,7 +65,7 @@ Friend Class dlgBadPhoto
         GetIntPhotoFile(iName, gblAppDataFolder, pid, FName)
 
         ' A non-empty FName after the fetch is treated as a failure and shown in the message.
-        If FName <> "" Then GoTo err_Renamed
+        If FName <> "" Then GoTo ErrHandler
 
         pic.PicFName = gblAppDataFolder & pid
         ParsePhotoName(pid, pic.PicPid, pic.picDesig, pic.PicDirection, pic.PicDate)
@@ -76,7 +76,7 @@ Friend Class dlgBadPhoto
         pic.Show()
         Exit Sub
 
-err_Renamed:
+ErrHandler:
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         Me.Close()
         MsgBox(Err.Description & vbCrLf & FName, MsgBoxStyle.Critical)

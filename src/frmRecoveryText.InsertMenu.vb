@@ -50,7 +50,7 @@ Partial Friend Class frmRecoveryText
         Dim lng As Integer
         Dim temptext As String = ""
 
-        On Error GoTo Err_Renamed_Renamed
+        On Error GoTo ErrHandler
         lng = FreeFile()
         FileOpen(lng, SupportFilePath & "OwnershipTemp.txt", OpenMode.Input)
         ' LOF gives the file length, so the whole template is read in one call.
@@ -58,7 +58,7 @@ Partial Friend Class frmRecoveryText
         FileClose(lng)
         InsertTextString(temptext)
         Exit Sub
-Err_Renamed_Renamed:
+ErrHandler:
         FileClose(lng)
         MsgBox("Could not open 'OwnershipTemp.txt' File!")
     End Sub
@@ -148,7 +148,7 @@ Err_Renamed_Renamed:
     Public Sub mnuMakeCustom_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMakeCustom.Click
         Dim lng As Short
 
-        On Error GoTo Err_Renamed_Renamed
+        On Error GoTo ErrHandler
         lng = CShort(FreeFile())
         FileOpen(lng, SupportFilePath & "CustomTemp.txt", OpenMode.Output)
         ' PrintLine adds a line break after the text, so the saved template ends with one extra
@@ -157,7 +157,7 @@ Err_Renamed_Renamed:
         FileClose(lng)
         MsgBox("Custom template made!")
         Exit Sub
-Err_Renamed_Renamed:
+ErrHandler:
         ' FileClose with no argument closes every open file, which releases a handle left open
         ' when an error struck between open and close.
         FileClose()
@@ -166,14 +166,14 @@ Err_Renamed_Renamed:
     End Sub
     Public Sub mnuMkOwnTemp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuMkOwnTemp.Click
         Dim lng As Short
-        On Error GoTo Err_Renamed_Renamed
+        On Error GoTo ErrHandler
         lng = CShort(FreeFile())
         FileOpen(lng, SupportFilePath & "OwnershipTemp.txt", OpenMode.Output)
         PrintLine(lng, txtViewFile.Text)
         FileClose(lng)
         MsgBox("Ownership template made!")
         Exit Sub
-Err_Renamed_Renamed:
+ErrHandler:
         FileClose()
         MsgBox("Unable to make ownership template!")
     End Sub
@@ -254,14 +254,14 @@ Err_Renamed_Renamed:
     Public Sub mnuRecentLoc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuRecentLoc.Click
         Dim strTempBuffer As String = ""
         Dim strContents As String = ""
-        On Error GoTo Err_Renamed_Renamed
+        On Error GoTo ErrHandler
         ' If Locations.txt does not exist, nothing is inserted and no message is shown.
         If System.IO.File.Exists(gblAppDataFolder & "Locations.txt") Then
             FTS(gblAppDataFolder & "Locations.txt", strContents, strTempBuffer)
             InsertTextString(strContents)
         End If
         Exit Sub
-Err_Renamed_Renamed:
+ErrHandler:
         FileClose()
         MsgBox(Err.Description)
     End Sub
@@ -321,7 +321,7 @@ Err_Renamed_Renamed:
         ReDim tmpStr(0)
         ReDim temp2(0)
         'Locate and load Google My places.kml file
-        On Error GoTo Err_Renamed_Renamed
+        On Error GoTo ErrHandler
         strList = My.Computer.FileSystem.SpecialDirectories.CurrentUserApplicationData
         'File location changed 07/06/2008
         If System.IO.File.Exists(strList & "Google\GoogleEarth\myplaces.kml") = True Then
@@ -362,7 +362,7 @@ Err_Renamed_Renamed:
             MsgBox(FileName & " - file not found!")
         End If
         Exit Sub
-Err_Renamed_Renamed:
+ErrHandler:
         FileClose()
         MsgBox(Err.Description)
     End Sub

@@ -34,20 +34,20 @@ Partial Friend Class frmRefObj
 
     Private Sub cboObj_KeyPress(ByVal Sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles cboHigher.KeyPress, cboHighway.KeyPress, cboObject_0.KeyPress, cboObject_1.KeyPress, cboObject_2.KeyPress, cboObject_3.KeyPress, cboObject_4.KeyPress, cboObject_5.KeyPress, cboObject_6.KeyPress, cboStructure.KeyPress
 
-        Dim KeyAscii_Renamed As Integer
+        Dim KeyAscii As Integer
 
-        KeyAscii_Renamed = Asc(e.KeyChar)
+        KeyAscii = Asc(e.KeyChar)
 
         'Force upper case
         'Ignore invalid characters
-        Select Case KeyAscii_Renamed
+        Select Case KeyAscii
             Case 0
             Case 8 'backspace
             Case 32 'spacebar
             ' Enter moves focus to the next control, and the key itself is then swallowed.
             Case 13
                 System.Windows.Forms.SendKeys.Send("{tab}")
-                KeyAscii_Renamed = 0
+                KeyAscii = 0
             Case 42 '*
             Case 43 '+
             Case 44 ',
@@ -60,16 +60,16 @@ Partial Friend Class frmRefObj
             Case 97 To 122 'lower case alpha
                 ' Lower case letters become upper case by subtracting 32, so "a" (97) becomes "A"
                 ' (65).
-                KeyAscii_Renamed = KeyAscii_Renamed - 32
+                KeyAscii = KeyAscii - 32
             Case Else
                 ' Any other character beeps and is dropped.
                 Beep()
-                KeyAscii_Renamed = 0
+                KeyAscii = 0
         End Select
 
         ' Setting Handled for a zero key stops a Chr(0) from reaching the box.
-        e.KeyChar = Chr(KeyAscii_Renamed)
-        If KeyAscii_Renamed = 0 Then
+        e.KeyChar = Chr(KeyAscii)
+        If KeyAscii = 0 Then
             e.Handled = True
         End If
 

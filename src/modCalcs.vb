@@ -2041,13 +2041,13 @@ DMSConversion:
 
     End Function
 
-    Public Function GetFirstLetters(ByRef InputString_Renamed As String) As String
+    Public Function GetFirstLetters(ByRef strInput As String) As String
 
         Dim arrWords() As String
         Dim i As Int16
         Dim strWork As String = ""
 
-        arrWords = Split(InputString_Renamed, " ")
+        arrWords = Split(strInput, " ")
         For i = LBound(arrWords) To UBound(arrWords)
             arrWords(i) = Left(arrWords(i), 1)
         Next

@@ -35,7 +35,7 @@ Partial Module modDsdata
         ReDim arrNewHH(0)
         ReDim arrAllPIDData$(0)
 
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         FTA(strHHFName, arrOut, , ErrMsg)               'Load HH file into array, arrOut$()
         If ErrMsg <> "" Then GoTo Quit
@@ -321,7 +321,7 @@ Partial Module modDsdata
 
 ' FileClose() with no argument closes every open file, including the report. The error text is put
 ' in front of any message already in ErrMsg.
-Err_Renamed:
+ErrHandler:
         'General error handler
         FileClose()
         frmMain.Pb.Value = 0

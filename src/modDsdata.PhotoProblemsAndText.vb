@@ -28,7 +28,7 @@ Partial Module modDsdata
         ReDim arrCmts(0)
         ReDim arrIntPhotoList(0)
 
-        On Error GoTo Err_Renamed
+        On Error GoTo ErrHandler
 
         If MsgBox("Create SQL statements?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             blnCreateSQL = True
@@ -123,7 +123,7 @@ Partial Module modDsdata
                             Do While VB.Timer < LP And VB.Timer >= LP - 11 'Timer restarts at midnight
                             Loop
                             GetIntPhotoList(strPP, arrCmts, arrIntPhotoList, intTimeOut, ErrMsg)
-                            If ErrMsg <> "" Then GoTo Err_Renamed
+                            If ErrMsg <> "" Then GoTo ErrHandler
                         End If
                     End If
 
@@ -181,7 +181,7 @@ Partial Module modDsdata
         End If
         Exit Sub
 ' Closes every open file and puts the error text ahead of any message already in ErrMsg.
-Err_Renamed:
+ErrHandler:
         FileClose()
         frmMain.Pb.Visible = False
         frmMain.ToolStripStatusLabel1.Text = ""

@@ -442,7 +442,7 @@ L0:
     Sub GooglePlacePt(ByRef F As Integer, ByRef strLabel As String, ByRef strPID As String, ByRef strDesig As String, ByRef strHemi1 As String, ByRef strLat As String, ByRef strHemi2 As String, ByRef strLon As String, ByRef strElMt As String, ByRef strHOrder As String, ByRef strVOrder As String, ByRef strVSource As String, ByRef strSource As String, ByRef PointID As String, ByRef ImgSrc() As String, ByRef strMkType As String, ByRef strSetting As String, ByRef strStamp As String, ByRef strStabil As String, ByRef strCond As String, ByRef strProjects As String, ByRef strDirName As String, ByRef strVMNum As String, ByRef ErrMsg As String)
         '=========================================================================================
         ' This subroutine writes a point for one designation.
-        Dim i, Len_Renamed As Short
+        Dim i, intDecimals As Short
         Dim strLocation As String
         Dim Lat, LatSec, Lon, LonSec As Double
         On Error GoTo L13
@@ -453,9 +453,9 @@ L0:
         strLocation = Replace(strLocation, ">", "")
         strLocation = Replace(strLocation, "&", "")
         LatSec = DMSToRad(strLat)
-        Len_Renamed = Len(strLat) - InStr(6, strLat, ".")
-        If Len_Renamed = 6 Then 'if integer seconds, make latsec "precision" zero
-            Len_Renamed = 0
+        intDecimals = Len(strLat) - InStr(6, strLat, ".")
+        If intDecimals = 6 Then 'if integer seconds, make latsec "precision" zero
+            intDecimals = 0
         End If
         LonSec = DMSToRad(strLon)
         If ErrMsg = "" Then
@@ -1015,7 +1015,7 @@ L0:     ErrMsg = Err.Description
         Dim strLine As String = ""
         Dim strLon, strLat As String
         Dim arrParts() As String
-        Dim Len_Renamed As Short
+        Dim intDashPos As Short
         For i = LBound(arrPLineKml) To UBound(arrPLineKml)
             strLine = Replace(arrPLineKml(i), Chr(9), "") 'strip tab
             strLine = Trim(strLine)
@@ -1042,15 +1042,15 @@ L0:     ErrMsg = Err.Description
                         ' A "-" at position 2 means a one-digit degree value, so a zero is
                         ' prepended to make it two digits. Longitude is padded to three digits in
                         ' the same way, e.g. "7-30" becomes "007-30".
-                        Len_Renamed = InStr(1, strLat, "-")
-                        If Len_Renamed = 2 Then
+                        intDashPos = InStr(1, strLat, "-")
+                        If intDashPos = 2 Then
                             strLat = "0" & strLat
                         End If
                         DegToDMS(LonNeg, strLon, 3, 1, False, False)
-                        Len_Renamed = InStr(1, strLon, "-")
-                        If Len_Renamed = 2 Then
+                        intDashPos = InStr(1, strLon, "-")
+                        If intDashPos = 2 Then
                             strLon = "00" & strLon
-                        ElseIf Len_Renamed = 3 Then
+                        ElseIf intDashPos = 3 Then
                             strLon = "0" & strLon
                         End If
                         ' Each entry is latitude, space, longitude, space, then a marker letter: J
@@ -1075,7 +1075,7 @@ L0:     ErrMsg = Err.Description
         '=========================================================================================
         Dim blFoundDesig As Boolean
         Dim arrParts() As String
-        Dim j, Len_Renamed As Short
+        Dim j, intDashPos As Short
         Dim i As Integer
         Dim strPLine As String = ""
         Dim Lat As Double
@@ -1109,15 +1109,15 @@ L0:     ErrMsg = Err.Description
                         ' first in each entry. The value converted from LonNeg is padded to three
                         ' digits and goes second. The second pass below depends on that order.
                         DegToDMS(Lat, strLon, 3, 1, False, False)
-                        Len_Renamed = InStr(1, strLon, "-")
-                        If Len_Renamed = 2 Then
+                        intDashPos = InStr(1, strLon, "-")
+                        If intDashPos = 2 Then
                             strLon = "0" & strLon
                         End If
                         DegToDMS(LonNeg, strLat, 3, 1, False, False)
-                        Len_Renamed = InStr(1, strLat, "-")
-                        If Len_Renamed = 2 Then
+                        intDashPos = InStr(1, strLat, "-")
+                        If intDashPos = 2 Then
                             strLat = "00" & strLat
-                        ElseIf Len_Renamed = 3 Then
+                        ElseIf intDashPos = 3 Then
                             strLat = "0" & strLat
                         End If
                         arrLatLon(j) = strLon & " " & strLat & " "

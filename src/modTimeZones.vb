@@ -37,11 +37,11 @@ Module modTimeZones
                 objWriter.WriteLine("   Adjustment Rules:")
                 Dim rule As TimeZoneInfo.AdjustmentRule
                 For Each rule In rules
-                    Dim end_Renamed As System.TimeZoneInfo.TransitionTime
+                    Dim finish As System.TimeZoneInfo.TransitionTime
                     Dim start As System.TimeZoneInfo.TransitionTime
 
                     start = rule.DaylightTransitionStart
-                    end_Renamed = rule.DaylightTransitionEnd
+                    finish = rule.DaylightTransitionEnd
 
                     objWriter.WriteLine("      From {0} to {1}", rule.DateStart, rule.DateEnd)
                     objWriter.WriteLine("      Delta: {0}", rule.DaylightDelta)
@@ -54,10 +54,10 @@ Module modTimeZones
                                           start.Week, _
                                           MonthName(start.Month, False))
                         objWriter.WriteLine("      Ends at {0:t} on {1} of week {2} of {3}", _
-                                          end_Renamed.TimeOfDay, _
-                                          end_Renamed.DayOfWeek, _
-                                          end_Renamed.Week, _
-                                          MonthName(end_Renamed.Month, False))
+                                          finish.TimeOfDay, _
+                                          finish.DayOfWeek, _
+                                          finish.Week, _
+                                          MonthName(finish.Month, False))
 
                     Else
                         objWriter.WriteLine("      Begins at {0:t} on {1} {2}", _
@@ -65,9 +65,9 @@ Module modTimeZones
                                           start.Day, _
                                           MonthName(start.Month, False))
                         objWriter.WriteLine("      Ends at {0:t} on {1} {2}", _
-                                          end_Renamed.TimeOfDay, _
-                                          end_Renamed.Day, _
-                                          MonthName(end_Renamed.Month, False))
+                                          finish.TimeOfDay, _
+                                          finish.Day, _
+                                          MonthName(finish.Month, False))
                     End If
                 Next
             End If
