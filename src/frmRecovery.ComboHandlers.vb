@@ -353,13 +353,8 @@ PROC_ERR:
             .txtLatitude.Text = Me.txtLatitude.Text
             .txtLongitude.Text = Me.txtLongitude.Text
             .GeoFwdDec = 1
-            If .ShowDialog() = Windows.Forms.DialogResult.Cancel Then
-                If Me.blnOnTop Then
-                    If IsFormLoaded(frmGeoInvOblaLor.Name) Then frmGeoInvOblaLor.TopMost = False
-                    Me.TopMost = True
-                End If
-                GoTo PROC_EXIT
-            Else
+            ' A cancelled dialog goes on to restore the on-top state and close the geo form, as below.
+            If .ShowDialog() <> Windows.Forms.DialogResult.Cancel Then
                 ' transfer point to likely field
                 If Val(MsgBox("Transfer position from geo fwd window?", MsgBoxStyle.YesNo, "Geo Fwd")) = vbYes Then
                     Me.txtLatitude.Text = frmGeoInvOblaLor.txtToLat.Text
