@@ -269,8 +269,8 @@ PROC_ERR:
         Me.Width = CSng(GetSetting(My.Application.Info.Title, Me.Name, "Width", "617"))
         ' The default centres the form on the primary screen using the height just loaded. For
         ' example, a 768-pixel screen and a height of 503 give (768-503)\2 = 132.
-        Me.Top = CSng(GetSetting(My.Application.Info.Title, Me.Name, "Top", CStr(CLng(CStr(Screen.PrimaryScreen.Bounds.Height - Me.Height)) \ 2)))
-        Me.Left = CSng(GetSetting(My.Application.Info.Title, Me.Name, "Left", CStr(CLng(CStr(Screen.PrimaryScreen.Bounds.Width - Me.Width)) \ 2)))
+        Me.Top = CSng(GetSetting(My.Application.Info.Title, Me.Name, "Top", CStr((Screen.PrimaryScreen.Bounds.Height - Me.Height) \ 2)))
+        Me.Left = CSng(GetSetting(My.Application.Info.Title, Me.Name, "Left", CStr((Screen.PrimaryScreen.Bounds.Width - Me.Width) \ 2)))
 
         ' Only positions past the bottom or right edge are reset. Negative positions are kept.
         If Me.Top > Screen.PrimaryScreen.Bounds.Height Then Me.Top = 0
