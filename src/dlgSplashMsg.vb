@@ -8,13 +8,13 @@ Friend Class dlgSplashMsg
 	Public ViewTime As single
 	
 	Private Sub dlgSplashMsg_Activated(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Activated
-		Dim Start_time as single
+		Dim End_time as single
 		Dim Begin_time As Double
 		Dim Now_time As Double
 		' The window always stays at least 1.5 seconds.
 		If ViewTime < 1.5 Then ViewTime = 1.5
 		Begin_time = VB.Timer()
-		Start_time = Begin_time + ViewTime
+		End_time = Begin_time + ViewTime
 		' Paint now, because the wait loop below blocks message handling and the message would
 		' otherwise never be drawn.
 		Me.Refresh()
@@ -22,7 +22,7 @@ Friend Class dlgSplashMsg
 			Now_time = VB.Timer()
 			' Timer restarts at zero at midnight; count on from the previous day.
 			If Now_time < Begin_time Then Now_time = Now_time + 86400
-		Loop While (Start_time > Now_time)
+		Loop While (End_time > Now_time)
 		Me.Close()
 	End Sub
 	
