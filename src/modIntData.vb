@@ -211,7 +211,7 @@ Module modIntData
     Public Sub GetIntData(ByRef strTXD As String, ByRef strRXD As String, intTimeOut As Integer, _
     intRetrys As Integer, ByRef ErrMsg As String)
         Dim strStatusBar As String = ""
-        Dim strStartTime As Single, intStartPos As Integer
+        Dim sngEndTime As Single, intStartPos As Integer
         Dim i As Short, intEndPos As Short
 
         On Error GoTo L1
@@ -313,8 +313,8 @@ Module modIntData
 NextItemInForLoop:
             ' Busy-waits 5 seconds on the seconds-since-midnight Timer; the UI does not respond
             ' meanwhile.
-            strStartTime = Microsoft.VisualBasic.Timer + 5
-            Do Until Microsoft.VisualBasic.Timer >= strStartTime Or Microsoft.VisualBasic.Timer < strStartTime - 6 'Timer restarts at midnight
+            sngEndTime = Microsoft.VisualBasic.Timer + 5
+            Do Until Microsoft.VisualBasic.Timer >= sngEndTime Or Microsoft.VisualBasic.Timer < sngEndTime - 6 'Timer restarts at midnight
             Loop
         Next
         If i = 5 Then GoTo L1
@@ -884,8 +884,8 @@ L0:     ErrMsg = Err.Description
                             frmMain.sbStatusBar.Items(0).Text = ("Unable to connect.  Retrying in " & iRetryCnt.ToString & " seconds.")
                             ' CInt rounds the target to a whole second, so a wait can be up to
                             ' half a second shorter or longer.
-                            Dim intStartTime As Integer = CInt(Microsoft.VisualBasic.Timer + iRetryCnt)
-                            Do Until Microsoft.VisualBasic.Timer >= intStartTime Or Microsoft.VisualBasic.Timer < intStartTime - iRetryCnt - 1 'Timer restarts at midnight
+                            Dim intEndTime As Integer = CInt(Microsoft.VisualBasic.Timer + iRetryCnt)
+                            Do Until Microsoft.VisualBasic.Timer >= intEndTime Or Microsoft.VisualBasic.Timer < intEndTime - iRetryCnt - 1 'Timer restarts at midnight
                             Loop
                             frmMain.sbStatusBar.Items(0).Text = ("Retrying...")
                             GetIntData(strGETReq, strPartialResult, intTimeOut, 3, ErrMsg)          'Get the data from the IDB for this chunk - if it contains no null, break the loop.
@@ -1995,7 +1995,7 @@ FoundTroubleExit:
         Dim strLatList As String = "", strLonList As String = ""
         Dim strNbrData As String = "", strGETReq As String = "", strResult As String = ""
         Dim iRetryCnt As Integer = 0
-        Dim dblStartTime As Double
+        Dim dblEndTime As Double
 
         j = 1
         Do
@@ -2024,8 +2024,8 @@ FoundTroubleExit:
                         iRetryCnt = iRetryCnt + 10                  'This routine attempts to confirm whether the site is down.
                         'It is not meant to run for a long time.
                         frmMain.sbStatusBar.Items(0).Text = ("Unable to connect.  Retrying in " & iRetryCnt.ToString & " secs.")
-                        dblStartTime = Microsoft.VisualBasic.Timer + iRetryCnt
-                        Do Until Microsoft.VisualBasic.Timer >= dblStartTime Or Microsoft.VisualBasic.Timer < dblStartTime - iRetryCnt - 1 'Timer restarts at midnight
+                        dblEndTime = Microsoft.VisualBasic.Timer + iRetryCnt
+                        Do Until Microsoft.VisualBasic.Timer >= dblEndTime Or Microsoft.VisualBasic.Timer < dblEndTime - iRetryCnt - 1 'Timer restarts at midnight
                         Loop
                         GetIntData(strGETReq, strResult, gblTimeOut, 0, ErrMsg)          'Get the data from the IDB for this chunk - if it contains no null, break the loop.
                         If ErrMsg = "" Then
@@ -2206,7 +2206,7 @@ FoundTroubleExit:
     Public Sub GetPosEllipHts(ByRef arrPids() As String, ByRef strPosData As String, intTimeOut As Integer, ByRef ErrMsg As String)
         Dim i As Short, j As Short, k As Short
         Dim strGETReq As String = "", strPartialResult As String = ""
-        Dim strLatLine As String = "", dblStartTime As Double
+        Dim strLatLine As String = "", dblEndTime As Double
 
         ErrMsg = ""
         If UBound(arrPids) <= 0 Then Exit Sub
@@ -2229,8 +2229,8 @@ FoundTroubleExit:
             If i + k < frmMain.Pb.Maximum Then frmMain.Pb.Value = i + k           'Set the progress bar value in the event we do more than 1 dl
             frmMain.Refresh()
             k = k + 100                                               'Increment as a position above is incremented in blocks of 100
-            dblStartTime = Microsoft.VisualBasic.Timer + 2
-            Do Until Microsoft.VisualBasic.Timer >= dblStartTime Or Microsoft.VisualBasic.Timer < dblStartTime - 3 'Timer restarts at midnight
+            dblEndTime = Microsoft.VisualBasic.Timer + 2
+            Do Until Microsoft.VisualBasic.Timer >= dblEndTime Or Microsoft.VisualBasic.Timer < dblEndTime - 3 'Timer restarts at midnight
             Loop
             j = j + 1                                               'j is the count of pages retrieved
         Loop Until j > 50                                        'We could increase this loop limit in the event we have to download more than 5000 PIDs.
