@@ -56,7 +56,6 @@ ErrorHandler:
         FileClose()
 
         MsgBox(Err.Description & vbCrLf & strDbValue)
-        bs = SSTab1.SelectedIndex
 
     End Sub
 
