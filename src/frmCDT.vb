@@ -8,27 +8,15 @@ Friend Class frmCDT
 	
 	Private Sub cmdChkAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdChkAll.Click
 		
-		Dim C As System.Windows.Forms.Control
         ' Top-level controls and the controls inside them, such as fraSPC, fraUTM and fraSuper,
         ' are visited; chkItem_40 and chkItem_44 sit on the form and are checked.
-        For Each C In Me.Controls
-			If TypeOf C Is System.Windows.Forms.CheckBox Then
-                CType(C, System.Windows.Forms.CheckBox).Checked = True
-			End If
-			SetChildChecks(C, True)
-		Next C
+		SetChildChecks(Me, True)
 		optBoth.Checked = True
 	End Sub
 	
 	Private Sub cmdChkNone_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdChkNone.Click
 		
-		Dim C As System.Windows.Forms.Control
-        For Each C In Me.Controls
-			If TypeOf C Is System.Windows.Forms.CheckBox Then
-                CType(C, System.Windows.Forms.CheckBox).Checked = False
-			End If
-			SetChildChecks(C, False)
-		Next C
+		SetChildChecks(Me, False)
 	End Sub
 	
 	Private Sub SetChildChecks(ByVal Parent As System.Windows.Forms.Control, ByVal Value As Boolean)
