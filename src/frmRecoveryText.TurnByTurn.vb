@@ -203,6 +203,20 @@ Partial Friend Class frmRecoveryText
                                     strTextOut = AddDistMIKM(sngTotDist, strTextOut) & " TO AN INTERSECTION.  "
                                 End If
                                 sngTotDist = 0
+                            Case "J" 'at a junction
+                                If gblUnits = "METERS" Then
+                                    strTextOut = AddDistKMMI(sngTotDist, strTextOut) & " TO A JUNCTION.  "
+                                Else
+                                    strTextOut = AddDistMIKM(sngTotDist, strTextOut) & " TO A JUNCTION.  "
+                                End If
+                                sngTotDist = 0
+                            Case "A" 'at an airport
+                                If gblUnits = "METERS" Then
+                                    strTextOut = AddDistKMMI(sngTotDist, strTextOut) & " TO AN AIRPORT.  "
+                                Else
+                                    strTextOut = AddDistMIKM(sngTotDist, strTextOut) & " TO AN AIRPORT.  "
+                                End If
+                                sngTotDist = 0
                             ' The mark comes from the latitude and longitude on frmRecovery. This
                             ' extra leg is used only to tell whether the mark lies straight ahead
                             ' or to one side. Its length is not added to the distance written.

@@ -121,6 +121,27 @@ Public Class FormsTests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' Recovery text, Insert > Turn by turn: a junction and an airport met along the way each close their leg with its
+    ''' distance, and the next leg counts its own distance only.
+    ''' </summary>
+    <Fact>
+    Public Sub TurnByTurn_JunctionAndAirportAlongTheWayCloseTheirLegs()
+        gblAppDataFolder = Path.GetTempPath()
+        gblUnits = "METERS"
+        Using f As New frmRecoveryText
+            f.Show()
+            f.txtViewFile.Text = "38-45-00.0 077-15-00.0 J ROUTE 1 AND MAIN ST" & vbCrLf &
+                "38-46-00.0 077-15-00.0 J OAK RD" & vbCrLf &
+                "38-46-00.0 077-16-00.0 A AIRPORT RD" & vbCrLf &
+                "38-47-00.0 077-16-00.0 T"
+            f.mnuTurnByTurn.PerformClick()
+            Assert.Equal("TO REACH FROM THE JUNCTION OF ROUTE 1 AND MAIN ST, GO NORTH ON MAIN ST FOR 1.85 KM (1.15 MI) TO A JUNCTION.  " &
+                "TURN LEFT AND GO WEST ON OAK RD FOR 1.45 KM (0.90 MI) TO AN AIRPORT.  " &
+                "TURN RIGHT AND GO NORTH ON AIRPORT RD FOR 1.85 KM (1.15 MI) TO A T-INTERSECTION.  ", f.txtViewFile.Text)
+        End Using
+    End Sub
+
     ''' <summary>The SupportFiles folder beside the program or in src/ above the test's folder, "" if none.</summary>
     Private Shared Function FindSupportFiles() As String
         Dim d As DirectoryInfo = New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
