@@ -6,9 +6,9 @@ Partial Friend Class dlgPicData
         Dim strHHText As String = ""
         Dim strHHCode As String = ""
 
-        ' Any runtime error skips to the next statement, so a failed file write does not stop the
-        ' later writes or the closing steps.
-        On Error Resume Next
+        ' A failed file write goes to OKButton_err: the dialog stays open with its entries, and the
+        ' Desc field of that write keeps its old value, so a second OK writes it again.
+        On Error GoTo OKButton_err
         Select Case cboSetClass.Text
             Case "", "0"
             ' These ranges compare text, not numbers, so any entry that sorts between "15" and
@@ -39,13 +39,13 @@ Partial Friend Class dlgPicData
             ' Desc is updated only when this check passes; otherwise the user is asked to correct
             ' the coordinates.
             If IsValidDMS(txtLat.Text, 90) And IsValidDMS(txtLon.Text, 360) Then
-                Desc.Latitude = txtLat.Text
-                Desc.Longitude = txtLon.Text
                 strHHText = Desc.Pid & "|" & Desc.Designation & "|" & Desc.Hemi1 & txtLat.Text & "|" & Desc.Hemi2 & txtLon.Text & "|" & strHHCode & "|" & Fmt3(gblAgency, 6)
                 intOutf = FreeFile()
                 FileOpen(intOutf, gblAppDataFolder & "HHFile.txt", OpenMode.Append)
                 PrintLine(intOutf, strHHText)
                 FileClose(intOutf)
+                Desc.Latitude = txtLat.Text
+                Desc.Longitude = txtLon.Text
             Else
                 MsgBox("Invalid Coordinates!")
                 Exit Sub
@@ -54,56 +54,55 @@ Partial Friend Class dlgPicData
         End If
 
 
-        ' Each Desc field is updated before its file is appended. If OK is pressed again after a
+        ' Each Desc field is updated once its file is appended. If OK is pressed again after a
         ' failed check below, unchanged values are not written twice.
         If Trim(txtStamping.Text) <> "" And Trim(txtStamping.Text) <> Trim(RemNull(Desc.Stamping)) Then
-            Desc.Stamping = Trim(txtStamping.Text)
-
             FileOpen(intOutf, gblAppDataFolder & "STFile.txt", OpenMode.Append)
             ' The UID is zero-padded to eight digits, e.g. "123" becomes "00000123".
             PrintLine(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|" & Trim(txtStamping.Text))
             FileClose(intOutf)
+            Desc.Stamping = Trim(txtStamping.Text)
         End If
 
         If Trim(cboAgcyInsc.Text) <> "" And Trim(cboAgcyInsc.Text) <> Trim(RemNull(Desc.LogoAgcyCode)) Then
-            Desc.LogoAgcyCode = Trim(cboAgcyInsc.Text)
             FileOpen(intOutf, gblAppDataFolder & "LCFile.txt", OpenMode.Append)
             PrintLine(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|" & Trim(cboAgcyInsc.Text))
             FileClose(intOutf)
+            Desc.LogoAgcyCode = Trim(cboAgcyInsc.Text)
         End If
 
         If Trim(cboSurfType.Text) <> "" And Trim(cboSurfType.Text) <> Trim(RemNull(Desc.SurfMkr)) Then
-            Desc.SurfMkr = Trim(cboSurfType.Text)
             FileOpen(intOutf, gblAppDataFolder & "MTFile.txt", OpenMode.Append)
             PrintLine(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|" & Trim(cboSurfType.Text))
             FileClose(intOutf)
+            Desc.SurfMkr = Trim(cboSurfType.Text)
         End If
 
         ' A changed class writes the class and the current phrase together.
         If Trim(cboSetClass.Text) <> "" And Trim(cboSetClass.Text) <> Trim(RemNull(Desc.SurfSet)) Then
-            Desc.SurfSet = Trim(cboSetClass.Text)
-            Desc.SurfSetPhrase = Trim(txtSetPhrase.Text)
             FileOpen(intOutf, gblAppDataFolder & "SCFile.txt", OpenMode.Append)
             Print(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|")
             PrintLine(intOutf, Trim(cboSetClass.Text) & "|" & Trim(txtSetPhrase.Text))
             FileClose(intOutf)
+            Desc.SurfSet = Trim(cboSetClass.Text)
+            Desc.SurfSetPhrase = Trim(txtSetPhrase.Text)
         Else
             ' If only the phrase changed, the same record is written with the unchanged class.
             If Trim(txtSetPhrase.Text) <> "" And Trim(txtSetPhrase.Text) <> Trim(Desc.SurfSetPhrase) Then
-                Desc.SurfSetPhrase = Trim(txtSetPhrase.Text)
                 FileOpen(intOutf, gblAppDataFolder & "SCFile.txt", OpenMode.Append)
                 Print(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|")
                 PrintLine(intOutf, Trim(cboSetClass.Text) & "|" & Trim(txtSetPhrase.Text))
                 FileClose(intOutf)
+                Desc.SurfSetPhrase = Trim(txtSetPhrase.Text)
             End If
         End If
 
 
         If Trim(txtDesignation.Text) <> "" And Trim(txtDesignation.Text) <> Trim(RemNull(Desc.Designation)) Then
-            Desc.Designation = Trim(txtDesignation.Text)
             FileOpen(intOutf, gblAppDataFolder & "DNFile.txt", OpenMode.Append)
             PrintLine(intOutf, Desc.Pid & "|" & Format(Val(Desc.UID), "00000000") & "|" & Trim(txtDesignation.Text))
             FileClose(intOutf)
+            Desc.Designation = Trim(txtDesignation.Text)
         End If
 
         ' The date is kept as eight digits: year, month, day.
@@ -128,10 +127,15 @@ Partial Friend Class dlgPicData
         ' can still be read.
         Me.Tag = "Okay"
         ' If no image is loaded this raises an error, which On Error Resume Next skips.
+        On Error Resume Next
         Image1.Image.Dispose()
         Image1.Image = Nothing
         Me.Hide()
+        Exit Sub
 
+OKButton_err:
+        FileClose(intOutf)
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
     End Sub
 
     Private Sub optPhotoNum1_CheckedChanged(sender As System.Object, e As System.EventArgs) Handles optPhotoNum1.CheckedChanged

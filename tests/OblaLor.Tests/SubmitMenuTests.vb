@@ -142,6 +142,36 @@ Public Class SubmitMenuTests
         Assert.Contains("|N420530.63579|W0723510.83362|", File.ReadAllText(gblAppDataFolder & "HHFile.txt"))
     End Sub
 
+    ''' <summary>The photo data dialog: a designation that cannot be appended (data folder missing) is reported, the dialog stays open, and the next OK writes it.</summary>
+    <Fact>
+    Public Sub PhotoData_FailedWriteStaysOpenAndIsWrittenOnTheNextOK()
+        Dim strFolder As String = gblAppDataFolder, strShown As String = ""
+        Dim Watch As New Timer With {.Interval = 200}
+        AddHandler Watch.Tick, Sub()
+                                   For Each fm As Form In Application.OpenForms.Cast(Of Form).Where(Function(x) x.Visible AndAlso x.Modal).ToArray
+                                       strShown = fm.Text : fm.DialogResult = DialogResult.OK
+                                   Next
+                               End Sub
+        Using dlg As New dlgPicData
+            dlg.Show()
+            dlg.txtPid.Text = "TT1002"
+            dlg.LoadData()
+            dlg.optPhotoNum1.Checked = True
+            dlg.txtDesignation.Text = "SMITH RESET"
+            gblAppDataFolder = Path.Combine(tmp, "missing") & Path.DirectorySeparatorChar
+            Watch.Start()
+            dlg.OKButton.PerformClick()
+            Watch.Stop()
+            gblAppDataFolder = strFolder
+            Assert.NotEqual("Okay", CStr(dlg.Tag))
+            Assert.True(dlg.Visible)
+            Assert.NotEqual("", strShown)
+            dlg.OKButton.PerformClick()
+            Assert.Equal("Okay", CStr(dlg.Tag))
+        End Using
+        Assert.Contains("|SMITH RESET", File.ReadAllText(gblAppDataFolder & "DNFile.txt"))
+    End Sub
+
     <Fact>
     Public Sub PhotoTrouble_WritesThePrLineAndSendsIt()
         Dim ErrMsg As String = ""
