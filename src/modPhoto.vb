@@ -723,13 +723,15 @@ L0:
         End If
         ' Labels longer than 8% of the width in characters are drawn on two lines, split at the
         ' first comma. For example, a 1024-wide image allows 81 characters on one line. A long
-        ' label therefore needs a comma to split on. A 20-row band becomes 40 rows and the image
-        ' grows by another 20 rows.
+        ' label without a comma is kept whole and wraps in the 40-row band where it must. A 20-row
+        ' band becomes 40 rows and the image grows by another 20 rows.
         If Len(strLabel) > (intDWd * 0.08) Then
             If newLabelHt = 20 Then intDHt += 20
             newLabelHt = 40
-            strLabel2 = Mid(strLabel, InStr(1, strLabel, ",") + 1)
-            strLabel = Left(strLabel, InStr(1, strLabel, ",") - 1)
+            If InStr(1, strLabel, ",") > 0 Then
+                strLabel2 = Mid(strLabel, InStr(1, strLabel, ",") + 1)
+                strLabel = Left(strLabel, InStr(1, strLabel, ",") - 1)
+            End If
         End If
 
         TgtBmp = New Drawing.Bitmap(intDWd, intDHt)
@@ -838,6 +840,7 @@ L0:
         If (intLtSide = 0 And intRtSide = 0 And intTop = 0 And intBottom = 0) Then 'if this is the same as the file, stop processing, file didn't need anything
             If ar < 1 Then
                 If intBmpHt <= 768 And intBmpWd <= 1024 Then 'HDIDB maximum size is 1024x768
+                    img.Dispose()
                     blnCropped = False
                     Exit Sub ' No need to crop, don't resave pic
                 End If
@@ -866,6 +869,7 @@ L0:
                 blnCropped = True
             Else
                 If intBmpHt <= 1024 And intBmpWd <= 768 Then
+                    img.Dispose()
                     blnCropped = False
                     Exit Sub
                 End If

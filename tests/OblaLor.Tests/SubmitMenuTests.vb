@@ -331,6 +331,20 @@ Public Class SubmitMenuTests
         End Using
     End Sub
 
+    ''' <summary>A photo within 1024 x 768: Crop at its defaults leaves it as it is and lets it go; a long label without a comma is kept whole.</summary>
+    <Fact>
+    Public Sub PreparePhoto_WithinLimits_LongLabelWithoutComma()
+        Dim strPhoto As String = Path.Combine(tmp, "TT1005-K_12-1-20240502.jpg"), blnCropped As Boolean = True
+        MakePhoto(strPhoto, 1000, 700)
+        CropPhoto(strPhoto, 0, 0, 0, 0, blnCropped)
+        Assert.False(blnCropped)
+        File.Open(strPhoto, FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
+        Assert.True(InsertLabel(strPhoto, "TT1005 K 12 BENCH MARK DISK SET IN THE TOP OF A CONCRETE POST LOOKING NORTH FROM THE ROAD"))
+        Using img As Image = LoadImage(strPhoto)
+            Assert.Equal({1000, 740}, {img.Width, img.Height})
+        End Using
+    End Sub
+
     <Fact>
     Public Sub InHouseFindBadChar_ReportsTheBadStationOnly()
         Dim strDat As String = Path.Combine(tmp, "sheets.dat")
