@@ -228,14 +228,14 @@ Module modIntData
         Application.DoEvents()
         Cursor.Current = Cursors.WaitCursor
 
-        Dim WR As HttpWebRequest = WebRequest.Create(strTXD)
-        WR.Proxy.Credentials = CredentialCache.DefaultCredentials          'Required if hide behind a proxy server
-        WR.UserAgent = "Mozilla/5.0 (Windows; U; MSIE 9.0; Windows NT 9.0; en-US)"
-        ' Seconds to milliseconds, e.g. 30 gives 30000; 0 gives the 100-second fallback below.
-        WR.Timeout = (intTimeOut * 1000)
-        If WR.Timeout = 0 Then WR.Timeout = 100000
-        Dim WebResp As HttpWebResponse
         For i = 0 To intRetrys
+            Dim WR As HttpWebRequest = WebRequest.Create(strTXD)
+            WR.Proxy.Credentials = CredentialCache.DefaultCredentials          'Required if hide behind a proxy server
+            WR.UserAgent = "Mozilla/5.0 (Windows; U; MSIE 9.0; Windows NT 9.0; en-US)"
+            ' Seconds to milliseconds, e.g. 30 gives 30000; 0 gives the 100-second fallback below.
+            WR.Timeout = (intTimeOut * 1000)
+            If WR.Timeout = 0 Then WR.Timeout = 100000
+            Dim WebResp As HttpWebResponse
             ' Cleared on every attempt, so only the last attempt's result is reported.
             ErrMsg = ""
             WebResp = WR.GetResponse                                                'Get an HTTP response object
