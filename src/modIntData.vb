@@ -317,12 +317,12 @@ NextItemInForLoop:
             Do Until Microsoft.VisualBasic.Timer >= sngEndTime Or Microsoft.VisualBasic.Timer < sngEndTime - 6 'Timer restarts at midnight
             Loop
         Next
-        If i = 5 Then GoTo L1
+        If i > intRetrys Then ErrMsg = "No complete reply from the server!" : GoTo L1
         Cursor.Current = Cursors.Default
         frmMain.sbStatusBar.Items(0).Text = (strStatusBar)
         Exit Sub
-' Reached through On Error. The status bar is cleared rather than restored, and Err.Description is
-' added after any message already built.
+' Reached through On Error, and when the tries run out. The status bar is cleared rather than restored,
+' and Err.Description is added after any message already built.
 L1:
         Cursor.Current = Cursors.Default
         frmMain.sbStatusBar.Items(0).Text = ""

@@ -83,6 +83,54 @@ Public Class WebTests
         Next
     End Sub
 
+    ''' <summary>
+    ''' GetIntData against a small proxy that answers the given bodies in turn (then empty ones): an empty
+    ''' first reply is asked for again with a new request, and empty replies on every try are an error.
+    ''' </summary>
+    <Fact>
+    Public Sub GetIntData_RetriesAnEmptyReplyAnew_AndReportsWhenAllAreEmpty()
+        Dim bodies As New Queue(Of String), intAsked As Integer = 0
+        Dim tl As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        tl.Start()
+        Dim intPort As Integer = CType(tl.LocalEndpoint, Net.IPEndPoint).Port
+        tl.Stop()
+        Dim l As New Net.HttpListener
+        l.Prefixes.Add("http://*:" & intPort & "/")                 'any host: proxied requests name the agency's host
+        l.Start()
+        Dim t As New Threading.Thread(Sub()
+                                          Try
+                                              Do
+                                                  Dim c As Net.HttpListenerContext = l.GetContext()
+                                                  intAsked += 1
+                                                  Dim b() As Byte = Text.Encoding.ASCII.GetBytes(If(bodies.Count > 0, bodies.Dequeue(), ""))
+                                                  c.Response.ContentLength64 = b.Length
+                                                  c.Response.OutputStream.Write(b, 0, b.Length)
+                                                  c.Response.Close()
+                                              Loop
+                                          Catch
+                                          End Try
+                                      End Sub)
+        t.IsBackground = True
+        t.Start()
+        Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & intPort)
+        Try
+            Dim strURL As String = "http://www.ngs.noaa.gov/cgi-bin/ds_mark.prl?PidBox=TT1001", strRXD As String = "", ErrMsg As String = ""
+            bodies.Enqueue("")
+            bodies.Enqueue("TT1001 SMITH")
+            modIntData.GetIntData(strURL, strRXD, 10, 1, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Assert.Equal("TT1001 SMITH", strRXD)
+            Assert.Equal(2, intAsked)
+
+            modIntData.GetIntData(strURL, strRXD, 10, 0, ErrMsg)
+            Assert.Equal("", strRXD)
+            Assert.StartsWith("No complete reply from the server!", ErrMsg)
+        Finally
+            srv.UseAsProxy()
+            l.Close()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub GetIntPhotoList_AndGetIntPhotoFile_FetchAPhoto()
         Dim arrName(0) As String, arrNum(0) As String, ErrMsg As String = ""
