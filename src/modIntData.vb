@@ -382,6 +382,7 @@ L1:
         Dim ftpResp As FtpWebResponse = ftpReq.GetResponse
         ' For a SIZE request the reply's ContentLength carries the file size in bytes.
         lngFileSize = ftpResp.ContentLength
+        ftpResp.Close()
         Exit Sub
 L0:     ErrMsg = Err.Description
     End Sub
