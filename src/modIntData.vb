@@ -498,6 +498,7 @@ L0:     ErrMsg = Err.Description
             dirFiles.Add(line)
             line = inFpDir.ReadLine()
         End While
+        inFpDir.Close()
         arrLines = dirFiles.ToArray()
         Exit Sub
 L0:     ErrMsg = Err.Description
