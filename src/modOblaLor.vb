@@ -255,7 +255,7 @@ Module modOblaLor
                 GooglePlacePt(FNum, Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 7, 6), _
                     Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), _
                     Trim(Mid(arrPidList(i), 57, 13)), "", "", Mid(arrPidList(i), 28, 1), "", "Web", Mid(arrPidList(i), 7, 6), arrTemp, _
-                    Trim(Mid(arrPidList(i), 129, 2)), Trim(Mid(arrPidList(i), 116, 2)), Trim(Mid(arrPidList(i), 135, 30)), Mid(arrPidList(i), 71, 1), _
+                    Trim(Mid(arrPidList(i), 129, 2)), Trim(Mid(arrPidList(i), 132, 2)), Trim(Mid(arrPidList(i), 135, 30)), Mid(arrPidList(i), 71, 1), _
                     Mid(arrPidList(i), 76, 1), "", strDirName, "", ErrMsg)
                 If Not Mid(arrPidList(i), 78, 3) = "TBM" Then
                     GPXWaypoint(funit, Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), Trim(Mid(arrPidList(i), 57, 13)), "", _
@@ -276,7 +276,7 @@ Module modOblaLor
                 GooglePlacePt(FNum, Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 7, 6), _
                     Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), _
                     Trim(Mid(arrPidList(i), 57, 13)), "", "", Mid(arrPidList(i), 28, 1), "", "Web", Mid(arrPidList(i), 7, 6), arrTemp, _
-                    Trim(Mid(arrPidList(i), 129, 2)), Trim(Mid(arrPidList(i), 116, 2)), Trim(Mid(arrPidList(i), 135, 30)), Mid(arrPidList(i), 71, 1), _
+                    Trim(Mid(arrPidList(i), 129, 2)), Trim(Mid(arrPidList(i), 132, 2)), Trim(Mid(arrPidList(i), 135, 30)), Mid(arrPidList(i), 71, 1), _
                     Mid(arrPidList(i), 76, 1), "", strDirName, "", ErrMsg)
                 If Not Mid(arrPidList(i), 78, 3) = "TBM" Then
                     GPXWaypoint(funit, Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), Trim(Mid(arrPidList(i), 57, 13)), "", _

@@ -228,6 +228,28 @@ Public Class MainMenuTests
         Assert.DoesNotContain("TT1007", strText)
     End Sub
 
+    ''' <summary>
+    ''' The map files of a mark list (the -Pids.txt lines of Get marks) with a horizontal, a vertical-only
+    ''' and an unknown mark: each placemark shows its own setting.
+    ''' </summary>
+    <Fact>
+    Public Sub GEFiles_EveryKindOfMarkShowsItsSetting()
+        Dim ErrMsg As String = ""
+        Dim Line = Function(p As String, o As String, lat As String, lon As String, d As String, mt As String, sc As String) _
+            "|....|" & p & "|....|......|" & o & "|...........|N" & lat & "|W" & lon & "|....|G|" & d.PadRight(50) & "|" & mt & "|" & sc & "|" & d.PadRight(50) & "|"
+        Dim arrList() As String = {Line("TT1001", "5..", "420530.12345", "0723510.12128", "SMITH", "DD", "7 "),
+                                   Line("TT1005", "..1", "420525.00000", "0723445.00000", "K 12", "DB", "40"),
+                                   Line("TT1006", "...", "420600.00000", "0723530.00000", "OLD MILL", "DD", "9 ")}
+        Dim strKml As String = Path.Combine(tmp, "list-GE.kml")
+        CreateGEFiles(arrList, tmp & "\", strKml, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Dim arrPlace() As String = Split(File.ReadAllText(strKml), "<Placemark>").Skip(1).ToArray
+        Assert.Equal(3, arrPlace.Length)
+        Assert.Contains("Setting: 7<br>", arrPlace.Single(Function(s) s.Contains("<name>SMITH</name>")))
+        Assert.Contains("Setting: 40<br>", arrPlace.Single(Function(s) s.Contains("<name>K 12</name>")))
+        Assert.Contains("Setting: 9<br>", arrPlace.Single(Function(s) s.Contains("<name>OLD MILL</name>")))
+    End Sub
+
     ''' <summary>The open plot shows the kind asked for, recoveries (TT1001 alone) or datasheets, either way round.</summary>
     <Fact>
     Public Sub PlotDatasheetsAndRecoveries_ShowTheKindChosenInTheOpenPlot()
