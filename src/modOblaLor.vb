@@ -259,7 +259,7 @@ Module modOblaLor
                     Mid(arrPidList(i), 76, 1), "", strDirName, "", ErrMsg)
                 If Not Mid(arrPidList(i), 78, 3) = "TBM" Then
                     GPXWaypoint(funit, Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), Trim(Mid(arrPidList(i), 57, 13)), "", _
-                        Mid(arrPidList(i), 7, 6), Trim(Mid(arrPidList(i), 78, 50)), Trim(Mid(arrPidList(i), 78)), Mid(arrPidList(i), 26, 1), Mid(arrPidList(i), 28, 1))
+                        Mid(arrPidList(i), 7, 6), Trim(Mid(arrPidList(i), 78, 50)), Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 26, 1), Mid(arrPidList(i), 28, 1))
                 End If
 
             End If
@@ -280,7 +280,7 @@ Module modOblaLor
                     Mid(arrPidList(i), 76, 1), "", strDirName, "", ErrMsg)
                 If Not Mid(arrPidList(i), 78, 3) = "TBM" Then
                     GPXWaypoint(funit, Mid(arrPidList(i), 42, 1), Trim(Mid(arrPidList(i), 43, 12)), Mid(arrPidList(i), 56, 1), Trim(Mid(arrPidList(i), 57, 13)), "", _
-                        Mid(arrPidList(i), 7, 6), Trim(Mid(arrPidList(i), 78, 50)), Trim(Mid(arrPidList(i), 78)), Mid(arrPidList(i), 26, 1), Mid(arrPidList(i), 28, 1))
+                        Mid(arrPidList(i), 7, 6), Trim(Mid(arrPidList(i), 78, 50)), Trim(Mid(arrPidList(i), 78, 50)), Mid(arrPidList(i), 26, 1), Mid(arrPidList(i), 28, 1))
                 End If
             End If
             frmMain.Pb.Value = i + LineNum

@@ -230,7 +230,7 @@ Public Class MainMenuTests
 
     ''' <summary>
     ''' The map files of a mark list (the -Pids.txt lines of Get marks) with a horizontal, a vertical-only
-    ''' and an unknown mark: each placemark shows its own setting.
+    ''' and an unknown mark: each placemark shows its own setting, and each waypoint comment the name alone.
     ''' </summary>
     <Fact>
     Public Sub GEFiles_EveryKindOfMarkShowsItsSetting()
@@ -248,6 +248,7 @@ Public Class MainMenuTests
         Assert.Contains("Setting: 7<br>", arrPlace.Single(Function(s) s.Contains("<name>SMITH</name>")))
         Assert.Contains("Setting: 40<br>", arrPlace.Single(Function(s) s.Contains("<name>K 12</name>")))
         Assert.Contains("Setting: 9<br>", arrPlace.Single(Function(s) s.Contains("<name>OLD MILL</name>")))
+        Assert.DoesNotContain("|", File.ReadAllText(Path.Combine(tmp, "list-GE.gpx")))
     End Sub
 
     ''' <summary>The open plot shows the kind asked for, recoveries (TT1001 alone) or datasheets, either way round.</summary>
