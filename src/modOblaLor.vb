@@ -687,7 +687,7 @@ ErrorHandler:
         frmMain.Pb.Visible = True
         frmMain.sbStatusBar.Items(0).Text = "Checking NGS IDB"
 
-        str4 = LCase(Left(strFPFName, Len(strFPFName) - 4)) & ".dis"
+        str4 = Left(strFPFName, Len(strFPFName) - 4) & ".dis"
         GetIDBDataForAll(arrTemp, arrIDBData, gblTimeOut, ErrMsg)
         If ErrMsg <> "" Then Exit Sub
 
@@ -822,7 +822,7 @@ ErrorHandler:
         On Error GoTo ErrorHandler
         ReDim arrTemp1(0)
 
-        DisFileName = LCase(Left(strMTFName, Len(strMTFName) - 4)) & ".dis"
+        DisFileName = Left(strMTFName, Len(strMTFName) - 4) & ".dis"
 
         FTA(strMTFName, arrTemp, NewMarkType, ErrMsg)
         If Not ErrMsg = "" Then Exit Sub

@@ -381,6 +381,17 @@ Public Class SubmitMenuTests
         Assert.Equal({"TT1005|900105|XYZ"}, File.ReadAllLines(strFile))
     End Sub
 
+    ''' <summary>Check FPR on a file in a folder named with capitals: the report and the .dis file are written beside it.</summary>
+    <Fact>
+    Public Sub InHouseCheckFPR_ReportsBesideTheFile()
+        Dim strFile As String = Path.Combine(tmp, "FPRFile.txt")
+        File.WriteAllLines(strFile, {"TT1001|900101|F"})
+        Dim Viewer As frmEdit = RunInHouseCheck(frm.mnuChkFPR, strFile)
+        Assert.Equal(Path.Combine(tmp, "FPRFile.rpt"), Viewer.EditFileName)
+        Viewer.Close()
+        Assert.True(File.Exists(Path.Combine(tmp, "FPRFile.dis")))
+    End Sub
+
     ''' <summary>
     ''' Runs an in-house check from its menu item as a user would: strFile is typed in the open dialog, a question
     ''' is answered No and a message (the check failed) is closed the same way. Returns the report's viewer.
