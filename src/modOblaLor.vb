@@ -871,6 +871,7 @@ ErrorHandler:
                 str00 = arrTempId(0)                        'PID
 
                 If UBound(arrTempId) = 1 Then           'if count is 1.
+                    str4 = ""                           'no UID
                     str1 = arrTempId(1)                 'MTF
                 ElseIf UBound(arrTempId) = 2 Then
                     str4 = arrTempId(1)                 'UID

@@ -381,6 +381,21 @@ Public Class SubmitMenuTests
         Assert.Equal({"TT1005|900105|XYZ"}, File.ReadAllLines(strFile))
     End Sub
 
+    ''' <summary>
+    ''' Check mark types with a file of PID and mark type alone (no UID): each line is checked against its
+    ''' own mark, so both discrepancies are kept.
+    ''' </summary>
+    <Fact>
+    Public Sub InHouseCheckMarkTypes_TwoFieldLinesKeepEachDiscrepancy()
+        Dim strFile As String = Path.Combine(tmp, "MTFile.txt")
+        File.WriteAllLines(strFile, {"TT1001|DR", "TT1005|DD"})
+        Dim Viewer As frmEdit = RunInHouseCheck(frm.mnuChkMarkType, strFile)
+        Assert.Equal(Path.Combine(tmp, "MTFile.rpt"), Viewer.EditFileName)
+        Assert.DoesNotContain("UID does not match", Viewer.txtEdit.Text)
+        Viewer.Close()
+        Assert.Equal({"TT1001|DR", "TT1005|DD"}, File.ReadAllLines(strFile))
+    End Sub
+
     ''' <summary>Check FPR on a file in a folder named with capitals: the report and the .dis file are written beside it.</summary>
     <Fact>
     Public Sub InHouseCheckFPR_ReportsBesideTheFile()
