@@ -853,9 +853,9 @@ L0:     ErrMsg = Err.Description
                 ' Accepted forms are "|....|" followed by the PID in characters 7 to 12, a PID
                 ' with leading spaces, or a PID in the first 6 characters.
                 If Trim(arrPids(i + m)) <> ("") Then
-                    If Microsoft.VisualBasic.Left(arrPids(i), 6) = "|....|" Then
+                    If Microsoft.VisualBasic.Left(arrPids(i + m), 6) = "|....|" Then
                         strGETReq = strGETReq & Mid(arrPids(i + m), 7, 6) & "+"
-                    ElseIf Microsoft.VisualBasic.Left(arrPids(i), 1) = " " Then
+                    ElseIf Microsoft.VisualBasic.Left(arrPids(i + m), 1) = " " Then
                         strGETReq = strGETReq & Microsoft.VisualBasic.Left(LTrim(arrPids(i + m)), 6) & "+"   'Trim the space off and add the PID
                     Else
                         strGETReq = strGETReq & Microsoft.VisualBasic.Left(arrPids(i + m), 6) & "+"   'Just add the PID
@@ -2388,7 +2388,7 @@ FoundTroubleExit:
             strGETReq = "http://www.ngs.noaa.gov/cgi-bin/ds_mark.prl?PidBox="
             strPidList = ""
             For j = 0 To 99                                              'Cycle through the next 100 array positions
-                If arrPidList(j) <> "" Then
+                If arrPidList(j + k) <> "" Then
                     strPidList = strPidList & arrPidList(j + k) & ","
                 End If
                 If j + k = UBound(arrPidList) Then Exit For

@@ -49,6 +49,29 @@ Public Class WebTests
         Assert.Equal({"OLD MILL", "X"}, {arrData(2), arrData(13)})
     End Sub
 
+    ''' <summary>
+    ''' Past the first block of 100 PIDs, each entry is read for itself: its form (here " PID" after
+    ''' plain PIDs) and whether it is blank (here blank in the first block, a PID in the second).
+    ''' </summary>
+    <Fact>
+    Public Sub GetIDBDataForAll_AndGetIntDsdata1_ReadEachPidPastTheFirstBlock()
+        Dim arrPids(101) As String, arrRows(0) As String, ErrMsg As String = ""
+        For i As Integer = 0 To 99
+            arrPids(i) = "TT1001"
+        Next
+        arrPids(100) = " TT1005" : arrPids(101) = " TT1006"
+        modIntData.GetIDBDataForAll(arrPids, arrRows, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal({"TT1005", "TT1006"}, {Split(arrRows(100), "|")(4), Split(arrRows(101), "|")(4)})
+
+        Dim strData As String = "", strVer As String = ""
+        arrPids(0) = "" : arrPids(100) = "TT1005" : arrPids(101) = "TT1006"
+        modIntData.GetIntDsdata1(arrPids, strData, strVer, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Contains(" TT1005  PID         -  TT1005", strData)
+        Assert.Contains(" TT1006  PID         -  TT1006", strData)
+    End Sub
+
     <Fact>
     Public Sub GetNeighbor_ListsMarksWithinRadiusNearestFirst()
         Dim arrNbrs(0) As String, ErrMsg As String = ""
