@@ -1539,6 +1539,7 @@ FoundTroubleExit:
         ErrMsg = ""
 
         GetIDBData(strChildPid, arrPIDData, gblTimeOut, ErrMsg)
+        If ErrMsg <> "" Then Exit Sub
         strChildDesignation = Trim(arrPIDData(2))
         strLat = Mid(arrPIDData(31), 2)
         strLon = Mid(arrPIDData(32), 2)

@@ -87,6 +87,21 @@ Public Class WebTests
         Assert.Equal(0.021, km(1), 3)
     End Sub
 
+    ''' <summary>GetParent finds a reference mark's parent, and reports an IDB request that fails (no server).</summary>
+    <Fact>
+    Public Sub GetParent_FindsTheParent_OrReportsAFailedRequest()
+        Dim strParent As String = "", ErrMsg As String = ""
+        modIntData.GetParent("TT1002", strParent, 30, ErrMsg)
+        Assert.Equal({"TT1001", ""}, {strParent, ErrMsg})
+        Try
+            System.Net.WebRequest.DefaultWebProxy = New System.Net.WebProxy("http://127.0.0.1:1")      'nothing listens there
+            modIntData.GetParent("TT1002", strParent, 30, ErrMsg)
+        Finally
+            srv.UseAsProxy()
+        End Try
+        Assert.NotEqual("", ErrMsg)
+    End Sub
+
     <Fact>
     Public Sub HHFromBoxScore_ReproducesEachReferenceMarkPosition()
         Dim strHH As String = "", ErrMsg As String = ""
