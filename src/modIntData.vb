@@ -1380,7 +1380,7 @@ FoundTroubleExit:
         If ErrMsg <> "" Then Exit Sub
         Debug.Print(strResult)
         arrResults = Split(strResult, vbLf)                                                   'Split on vbLf, the server returns no vbCr
-        If UBound(arrResults) < 13 Then                                                                   'If NGS returns fewer than 14 lines then leave
+        If UBound(arrResults) < 14 Then                                                                   'If NGS returns fewer than 15 lines then leave
             ErrMsg = ("No data returned")
             Exit Sub
         End If
