@@ -1166,12 +1166,14 @@ FoundTroubleExit:
         If ErrMsg <> "" Then
             Exit Sub
         Else
-            ' When this marker is missing, str88Elev keeps the value passed in and no error is
+            ' When this marker is missing, str88Elev keeps the value passed in and ErrMsg is
             ' set.
             j = (InStr(strResult, ("<H3>Converted to NAVD 88 height:")))
             If j > 0 Then
                 str88Elev = Trim(Mid(strResult, j + 35, 8))
                 str88Elev = modCalcs.Fmt2(str88Elev, i)
+            Else
+                ErrMsg = ("No data returned")
             End If
         End If
     End Sub
