@@ -965,6 +965,7 @@ FoundTroubleExit:
     ''' Picks one row by code and datum, in this order: A with 88 or the listed regional datums;
     ''' then P, H and R with 88; then A, H and S with 29; then H/G1, B/LT and O/LT. Columns used are
     ''' 1 height, 2 code and 4 datum. A 29 height is converted to 88 with Vertcon2788 when possible.
+    ''' When no row fits, arrVData is fourteen empty slots.
     ''' </summary>
     Public Sub GetVData(ByRef strPID As String, ByRef arrVData() As String, _
     intTimeOut As Integer, ByRef ErrMsg As String)
@@ -999,7 +1000,7 @@ FoundTroubleExit:
         strResult = Replace(strResult, "</TD></TR>", "")
         strResult = Replace(strResult, vbCr, "")
         arrElev = Split(strResult, vbLf)
-        ' Fourteen empty slots keep the checks on indexes 0 and 4 valid when no row has a "|".
+        ' Fourteen empty slots keep the check on index 4 valid when no row has a "|".
         ReDim arrVData(13)
         For i = LBound(arrElev) To UBound(arrElev)
             strResults = Replace(arrElev(i), "</TD><TD>", "|")
@@ -1017,8 +1018,8 @@ FoundTroubleExit:
             End If
         Next
 
-        ' Each fallback pass runs only while arrVData(0) is still empty.
-        If arrVData(0) = "" Then
+        ' A pass that finds no row ends with i past the last row; each fallback pass runs only then.
+        If i > UBound(arrElev) Then
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1029,7 +1030,7 @@ FoundTroubleExit:
             Next
         End If
 
-        If arrVData(0) = "" Then                                        'If no ADJUSTED elev found look for HT of MON
+        If i > UBound(arrElev) Then                                     'If no ADJUSTED elev found look for HT of MON
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1039,7 +1040,7 @@ FoundTroubleExit:
                 End If
             Next
         End If
-        If arrVData(0) = "" Then                                        'If no ADJUSTED elev found look for HT of REF
+        If i > UBound(arrElev) Then                                     'If no ADJUSTED elev found look for HT of REF
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1049,7 +1050,7 @@ FoundTroubleExit:
                 End If
             Next
         End If
-        If arrVData(0) = "" Then                                       'If no ADJUSTED or MON or REF elev found
+        If i > UBound(arrElev) Then                                    'If no ADJUSTED or MON or REF elev found
             For i = LBound(arrElev) To UBound(arrElev)                 'look for ORIGINAL elev in navd 29
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1059,7 +1060,7 @@ FoundTroubleExit:
                 End If
             Next
         End If
-        If arrVData(0) = "" Then                                        'If no ORIGINAL29 or 88 elev look for HT of MON in 29
+        If i > UBound(arrElev) Then                                     'If no ORIGINAL29 or 88 elev look for HT of MON in 29
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1069,7 +1070,7 @@ FoundTroubleExit:
                 End If
             Next
         End If
-        If arrVData(0) = "" Then                                        'If no ORIGINAL29 or 88 elev look for H of Station in 29
+        If i > UBound(arrElev) Then                                     'If no ORIGINAL29 or 88 elev look for H of Station in 29
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1080,7 +1081,7 @@ FoundTroubleExit:
             Next
         End If
 
-        If arrVData(0) = "" Then                                        'If no ORIGINAL29 or 88 elev look for other 29 elevs
+        If i > UBound(arrElev) Then                                     'If no ORIGINAL29 or 88 elev look for other 29 elevs
             For i = LBound(arrElev) To UBound(arrElev)
                 strResults = Replace(arrElev(i), "</TD><TD>", "|")
                 strResults = modIntData.RemoveHtmlCodes(strResults)
@@ -1092,6 +1093,7 @@ FoundTroubleExit:
                 End If
             Next
         End If
+        If i > UBound(arrElev) Then ReDim arrVData(13) 'No pass found a row, so none is returned
 
         If arrVData(4) = "29" Then              'If nav29 elev then convert to navd88 and fill in
             strPosition = Trim(modWriteDesc.RemNull(modWriteDesc.Desc.Latitude))

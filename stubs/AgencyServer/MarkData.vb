@@ -4,7 +4,7 @@ Imports System.IO
 
 ''' <summary>
 ''' Holds the rows of marks.txt: MARK rows (one Dictionary per mark, keyed by column name), HIST rows
-''' (history per PID, oldest first) and PHOTO rows (with JPEG bytes drawn at start).
+''' (history per PID, oldest first), PHOTO rows (with JPEG bytes drawn at start) and ELEV rows (heights per PID).
 ''' </summary>
 Module MarkData
     Public Marks As New List(Of Dictionary(Of String, String))
@@ -13,6 +13,7 @@ Module MarkData
     Public PhotoBytes As New Dictionary(Of String, Byte())
     Public Agencies As New List(Of Dictionary(Of String, String))
     Public Codes As New List(Of Dictionary(Of String, String))
+    Public Elevs As New List(Of Dictionary(Of String, String))
 
     ''' <summary>Reads the data file; the first row of each table names its columns.</summary>
     Sub Load(strFile As String)
@@ -34,6 +35,7 @@ Module MarkData
                 Case "PHOTO" : Photos.Add(d) : PhotoBytes(d("IID")) = DrawPhoto(d)
                 Case "AGENCY" : Agencies.Add(d)
                 Case "CODE" : Codes.Add(d)
+                Case "ELEV" : Elevs.Add(d)
             End Select
         Next
         Hist.Sort(Function(a, b) String.CompareOrdinal(a("PID") & a("DATE"), b("PID") & b("DATE")))

@@ -61,6 +61,7 @@ Module WebAnswers
                     Case NGS & "/cgi-bin/get_contrib.prl" : strBody = ContribList()
                     Case NGS & "/cgi-bin/get_country.prl" : strBody = CountryList()
                     Case NGS & "/CORS-Proxy/retrieveMarkData/marks_by_county" : strBody = MarksByCounty(q)
+                    Case NGS & "/CORS-Proxy/retrieveMarkData/elev" : strBody = Elev(q)
                     Case NGS & "/cgi-bin/ds_pid_bb_list.prl" : strBody = PosList(q)
                     Case "www.google.com/" : strBody = "<html><body>OK</body></html>"
                     Case Else
@@ -377,6 +378,22 @@ Module WebAnswers
             sb.Append("</TR>" & vbLf)
         Next
         sb.Append("</TABLE></BODY></HTML>" & vbLf)
+        Return sb.ToString
+    End Function
+
+    ''' <summary>elev: one row per ELEV row of the mark, in the data's order, 5 cells; "null" for empty.</summary>
+    Private Function Elev(q As Dictionary(Of String, String)) As String
+        Dim m = FindMark(Arg(q, "pid"))
+        If m Is Nothing Then Return "ERROR: PID not found" & vbLf
+        Dim sb As New StringBuilder("<table border=1 cellpadding=5>" & vbLf & "<tr><td>PID</td><td>HEIGHT</td><td>CODE</td><td>UNITS</td><td>DATUM</td></tr>" & vbLf)
+        For Each e In Elevs.Where(Function(r) r("PID") = m("PID"))
+            sb.Append("<tr>")
+            For Each c As String In {"PID", "HEIGHT", "CODE", "UNITS", "DATUM"}
+                sb.Append("<td>" & If(e(c) = "", "null", e(c)) & "</td>")
+            Next
+            sb.Append("</tr>" & vbLf)
+        Next
+        sb.Append("</table>" & vbLf & "</body></html>" & vbLf)
         Return sb.ToString
     End Function
 

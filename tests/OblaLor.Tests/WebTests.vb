@@ -17,7 +17,7 @@ End Class
 ''' <summary>
 ''' The program's web routines (modIntData) against the stand-in of stubs/AgencyServer and its data
 ''' set (marks.txt: parent TT1001 SMITH, RM 1 TT1002, RM 2 TT1003, AZ MK TT1004, bench mark TT1005,
-''' destroyed TT1006, TT1007 beyond the neighbour radius).
+''' destroyed TT1006, TT1007 beyond the neighbour radius, TT3501 with a leveled 88 and an adjusted 29 height).
 ''' </summary>
 Public Class WebTests
     Implements IClassFixture(Of AgencyServerFixture)
@@ -70,6 +70,17 @@ Public Class WebTests
         Assert.Equal("", ErrMsg)
         Assert.Contains(" TT1005  PID         -  TT1005", strData)
         Assert.Contains(" TT1006  PID         -  TT1006", strData)
+    End Sub
+
+    ''' <summary>With no adjusted 88 height on the page, GetVData falls back to the leveled 88 one, not to the last row; with none at all it gives none.</summary>
+    <Fact>
+    Public Sub GetVData_TakesTheLeveled88HeightWhenNoneIsAdjusted()
+        Dim arrVData(0) As String, ErrMsg As String = ""
+        modIntData.GetVData("TT3501", arrVData, 30, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Equal({"TT3501", "162.31", "H", "88"}, {arrVData(0), arrVData(1), arrVData(2), arrVData(4)})
+        modIntData.GetVData("TT1002", arrVData, 30, ErrMsg)          'a page with no heights gives none
+        Assert.Equal("", arrVData(0) & arrVData(1) & arrVData(2))
     End Sub
 
     <Fact>
