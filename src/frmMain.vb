@@ -180,7 +180,8 @@ Friend Class frmMain
                     ErrMsg = "Station " & n & " was not found in " & DesFile
                     Exit For
                 End If
-                ExportDsdata(If(Trim(RemNull(Desc.Pid)) = "", Space(6), Desc.Pid), FNum, "")
+                ExportDsdata(If(Trim(RemNull(Desc.Pid)) = "", Space(6), Desc.Pid), FNum, ErrMsg)
+                If ErrMsg <> "" Then Exit For
             Next
         Finally
             FileClose(FNum)

@@ -115,6 +115,31 @@ Public Class MainMenuTests
         Assert.Contains(" TT1001;SPC MA M     -   871,826.663   110,146.843   MT  0.99996635   -0 43 46.5", strText)
     End Sub
 
+    ''' <summary>
+    ''' Hand-held recoveries of the stand-in's southern marks: TT3301 (American Samoa) gets its national grid address
+    ''' with the 10,000,000 m false northing; TT3302, at 85 30 S beyond the grid, stops the datasheets with the grid's error.
+    ''' </summary>
+    <Fact>
+    Public Sub SavedSouthernRecoveries_NationalGridAddressOrItsError()
+        Dim ErrMsg As String = "", blnPrev As Boolean
+        DesFile = Path.Combine(tmp, "DesFile.des")
+        ClearDescVariable()
+        WriteRecord(DesFile, 0, blnPrev, ErrMsg)
+        For n As Short = 1 To 2
+            ClearDescVariable()
+            GetMkData("TT330" & n, ErrMsg)
+            Assert.Equal("", ErrMsg)
+            Desc.SSNum = n.ToString("0000")
+            WriteRecord(DesFile, n, blnPrev, ErrMsg)
+        Next
+        Dim strOut As String = Path.Combine(tmp, "prelim.txt")
+        frm.ExportRecoveryDatasheets(New Short() {1}, strOut, ErrMsg)
+        Assert.Equal("", ErrMsg)
+        Assert.Contains(" TT3301_U.S. NATIONAL GRID SPATIAL ADDRESS: 2LNK3340621345(NAD 83)", File.ReadAllText(strOut))
+        frm.ExportRecoveryDatasheets(New Short() {1, 2}, strOut, ErrMsg)
+        Assert.Equal("Position outside the US National Grid!", ErrMsg)
+    End Sub
+
     <Fact>
     Public Sub SavedRecovery_IsListedAtOnceAndKeepsItsValuesWhenEdited()
         Dim f As frmRecovery = OblaLor.My.MyProject.Forms.frmRecovery
