@@ -362,7 +362,7 @@ ErrHandler:
 ErrHandler:
     FileClose()
     If Err.Number = 32755 Then Exit Sub 'if user selects cancel, don't give error message
-    MsgBox(Err.Description, MsgBoxStyle.Critical, "View Datasheet")
+    MsgBox(Err.Description & Msg, MsgBoxStyle.Critical, "View Datasheet")
   End Sub
   Public Sub mnuEdit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuEdit.Click
     '=====================================================================================================================
@@ -948,6 +948,7 @@ ErrHandler:
         ExportDsdata(Desc.Pid, TmpFile, ErrMsg)
       End If
       FileClose(TmpFile)
+      If ErrMsg <> "" Then GoTo ErrHandler
       frmMain.ViewFile(gblAppDataFolder & "temp.$$$", True, 0, "Preliminary Datasheet for " & Desc.Pid)
     ElseIf ClickedItem = "GPPC" Then
       With frmGPPC
