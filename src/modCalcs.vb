@@ -2273,8 +2273,8 @@ ErrHandler:
         sngVar1 = SE1 ^ 2 * (N1 - 1)
         sngVar2 = SE2 ^ 2 * (N2 - 1)
 
-        ' Pools two results: SE1 = SE2 = 1 with N1 = N2 = 5 gives sqrt(8 / 9) = 0.943.
-        Return Sqrt((sngVar1 + sngVar2) / (N1 + N2 - 1))
+        ' Pools two results: SE1 = SE2 = 1 with N1 = N2 = 5 gives sqrt(8 / 8) = 1.
+        Return Sqrt((sngVar1 + sngVar2) / (N1 + N2 - 2))
 
 ErrHandler:
         Return 0

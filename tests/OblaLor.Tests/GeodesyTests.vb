@@ -89,6 +89,13 @@ Public Class GeodesyTests
         Assert.Equal("18SUJ2656507580", USNG)
     End Sub
 
+    ''' <summary>SDev2 pools two standard deviations over N1 + N2 - 2 degrees of freedom.</summary>
+    <Fact>
+    Public Sub SDev2_PoolsOverBothGroupsDegreesOfFreedom()
+        Assert.Equal(1.0, SDev2(1.0!, 5S, 1.0!, 5S), 5)
+        Assert.Equal(Math.Sqrt(3), SDev2(1.0!, 3S, 2.0!, 5S), 5)      '(1 x 2 + 4 x 4) / 6
+    End Sub
+
     <Fact>
     Public Sub GetZonePar_UnknownZone_ReturnsEmptyWithoutError()
         Dim ZonePar As String = "left over"
