@@ -386,6 +386,8 @@ Friend Class frmMain
     End Sub
 
     Private Sub mnuGPPC_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuGPPC.Click
+        Dim ErrMsg As String = ""
+        ReIndex(DesFile, ErrMsg)                'the stations it gets and saves, as the plot's menu indexes them
         frmGPPC.Show()
     End Sub
 
