@@ -65,6 +65,7 @@ Friend Class frmGPPC
 			If DeciPt = 0 Or DeciPt = 8 Then
 				txtLongitude.Text = Strings.Left(LongString, 3) & "-" & Mid(LongString, 4, 2) & "-" & Mid(LongString, 6)
 			End If
+			If Desc.Hemi2 = "E" Then txtLongitude.Text = "-" & txtLongitude.Text
 			
 			txtElM.Text = Trim(Desc.OHt)
 			txtGeoid.Text = Trim(Desc.GHt)
@@ -134,7 +135,7 @@ cboSource_Err:
 		
 		LatString = Trim(txtLatitude.Text)
 		' Separators are stripped so the record stores DDMMSS.sss, the layout cboSource_Leave
-		' parses back.
+		' parses back. A leading minus (south, east) is kept as the hemisphere below.
 		LatString = Replace(LatString, "-", "") 'Strip out '-'
 		LatString = Replace(LatString, ",", "") 'Strip out ','
 		LatString = Replace(LatString, " ", "") 'Strip out ' '
@@ -163,8 +164,14 @@ cboSource_Err:
 		Desc.SSNum = SSNum2.ToString("0000")
 		
 		If Trim(DesignationStr) <> "" Then Desc.Designation = (DesignationStr)
-		If Trim(LatString) <> "" Then Desc.Latitude = (LatString)
-		If Trim(LongString) <> "" Then Desc.Longitude = (LongString)
+		If Trim(LatString) <> "" Then
+			Desc.Latitude = (LatString)
+			Desc.Hemi1 = If(Strings.Left(Trim(txtLatitude.Text), 1) = "-", "S", "N")
+		End If
+		If Trim(LongString) <> "" Then
+			Desc.Longitude = (LongString)
+			Desc.Hemi2 = If(Strings.Left(Trim(txtLongitude.Text), 1) = "-", "E", "W")
+		End If
 		If Trim(OHtStr) <> "" Then Desc.OHt = (OHtStr)
 		If Trim(GHtStr) <> "" Then Desc.GHt = (GHtStr)
 		If Trim(EHtStr) <> "" Then Desc.EHt = (EHtStr)
