@@ -89,8 +89,9 @@ Friend Class frmGPPC
 			If SPCZone <> "" Then
 				ZoneNumber = Fmt3(SPCZone, 5)
 				Call GetZonePar(ZoneNumber, tmpString, ZoneDesc)
-				' The combo shows only the first 10 characters of the zone description.
-				cboSPCZone.Text = Strings.Left(ZoneDesc, 10)
+				' The combo shows only the first 10 characters of the zone description, without the
+				' trailing blank, so the last four are the zone number ComputeData looks up.
+				cboSPCZone.Text = RTrim(Strings.Left(ZoneDesc, 10))
 			End If
 			Call ComputeData()
 		End If

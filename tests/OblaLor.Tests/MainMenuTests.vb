@@ -471,6 +471,50 @@ Public Class MainMenuTests
         f.Close()
     End Sub
 
+    ''' <summary>
+    ''' GP-PC from the menu with the index empty as at start: a save to station 1 keeps its record,
+    ''' station 1 loads with its plane coordinates, a southern, eastern station reloads with both signs.
+    ''' </summary>
+    <Fact>
+    Public Sub PlaneCoordinates_SaveAndGetStations()
+        Dim ErrNum As Short
+        Dim GetPos As MethodInfo = GetType(frmGPPC).GetMethod("cboSource_Leave", BindingFlags.NonPublic Or BindingFlags.Instance)
+        Dim Answer As New Timer With {.Interval = 200}
+        AddHandler Answer.Tick, Sub()
+                                    For Each fm As Form In Application.OpenForms.OfType(Of Form).Where(Function(m) m.Visible AndAlso m.Modal).ToArray
+                                        fm.DialogResult = DialogResult.OK   'Position saved to file!
+                                    Next
+                                End Sub
+        WriteTwoStationDes()
+        Array.Clear(RecordNumber, 0, RecordNumber.Length)
+        frm.mnuGPPC.PerformClick()
+        Dim f As frmGPPC = OblaLor.My.MyProject.Forms.frmGPPC
+        f.OptSPCMt.Checked = True
+        Answer.Start()
+        f.txtElM.Text = "25.0" : f.cboDestination.Text = "1"
+        f.cmdSave.PerformClick()
+        ReadRecord(DesFile, ErrNum, 1)
+        Assert.Equal("TT1001", Desc.Pid)
+        Assert.Equal("25.0", Trim(Desc.OHt))
+        f.txtStaName.Text = "SYDNEY" : f.txtLatitude.Text = "-33-51-54.5" : f.txtLongitude.Text = "-151-12-35.6"
+        f.cboDestination.Text = "3"
+        f.cmdSave.PerformClick()
+        Answer.Stop()
+        f.cboSPCZone.Text = "MD   1900"
+        f.cboSource.Text = "1"
+        GetPos.Invoke(f, {f.cboSource, EventArgs.Empty})
+        Assert.Equal("SMITH", f.txtStaName.Text)
+        Assert.Equal("42-05-30.12345", f.txtLatitude.Text)
+        Assert.Equal("MD   1900", f.cboSPCZone.Text)
+        Assert.Equal("500,336.516", f.txtNorth.Text)
+        f.cboSource.Text = "3"
+        GetPos.Invoke(f, {f.cboSource, EventArgs.Empty})
+        Assert.Equal("SYDNEY", f.txtStaName.Text)
+        Assert.Equal("-33-51-54.5", f.txtLatitude.Text)
+        Assert.Equal("-151-12-35.6", f.txtLongitude.Text)
+        f.Close()
+    End Sub
+
     ''' <summary>A .GPX file (upper-case extension) is converted beside itself and kept; every question is answered Yes.</summary>
     <Fact>
     Public Sub ConvertGPXToHH_UpperCaseExtension_KeepsTheInputFile()
