@@ -644,8 +644,9 @@ Partial Module modDsdata
             ' recomputes them for the rest. Characters 9 and 10 of UTMString hold the zone
             ' used in every UTM label below.
             ZoneList = 0
-            UTMConst(UTMString, Lng, ZoneList)
-            GPPCTM(UTMString, Lat, Lng, SPCSys, SPCSysE, CenMer, NCorrZ)
+            ' Lng carries no sign: an eastern longitude goes to the west-positive projection as negative.
+            UTMConst(UTMString, If([Desc].Hemi2 = "E", -Lng, Lng), ZoneList)
+            GPPCTM(UTMString, Lat, If([Desc].Hemi2 = "E", -Lng, Lng), SPCSys, SPCSysE, CenMer, NCorrZ)
             If [Desc].Hemi1 = "S" Then                                  'south point
                 ' This applies the 10,000,000 m southern-hemisphere false northing:
                 ' 1,234,567.890 becomes 8,765,432.110.
@@ -843,8 +844,8 @@ Partial Module modDsdata
             ' The UTM values are recomputed because the earlier computation ran only for
             ' adjusted positions.
             ZoneList = 0
-            UTMConst(UTMString, Lng, ZoneList)
-            GPPCTM(UTMString, Lat, Lng, SPCSys, SPCSysE, CenMer, NCorrZ)
+            UTMConst(UTMString, If([Desc].Hemi2 = "E", -Lng, Lng), ZoneList)
+            GPPCTM(UTMString, Lat, If([Desc].Hemi2 = "E", -Lng, Lng), SPCSys, SPCSysE, CenMer, NCorrZ)
             If [Desc].Hemi1 = "S" Then SPCSys = 10000000 - SPCSys
             ' The sixth argument grows from 1 to 10 to 100 as the stated accuracy worsens:
             ' HTech X is +/- 3 meters, W is +/- 10 meters, and all other methods are coarser.

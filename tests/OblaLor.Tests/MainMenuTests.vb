@@ -118,6 +118,7 @@ Public Class MainMenuTests
     ''' <summary>
     ''' Hand-held recoveries of the stand-in's southern marks: TT3301 (American Samoa) gets its national grid address
     ''' with the 10,000,000 m false northing; TT3302, at 85 30 S beyond the grid, stops the datasheets with the grid's error.
+    ''' A station on Guam (eastern longitude) gets the zone and easting east of Greenwich.
     ''' </summary>
     <Fact>
     Public Sub SavedSouthernRecoveries_NationalGridAddressOrItsError()
@@ -132,10 +133,15 @@ Public Class MainMenuTests
             Desc.SSNum = n.ToString("0000")
             WriteRecord(DesFile, n, blnPrev, ErrMsg)
         Next
+        ClearDescVariable()
+        Desc.SSNum = "0003" : Desc.Designation = "GUAM 1" : Desc.HDat = "83" : Desc.HTech = "X"
+        Desc.Hemi1 = "N" : Desc.Latitude = "132800.00000" : Desc.Hemi2 = "E" : Desc.Longitude = "1444500.00000"
+        WriteRecord(DesFile, 3, blnPrev, ErrMsg)
         Dim strOut As String = Path.Combine(tmp, "prelim.txt")
-        frm.ExportRecoveryDatasheets(New Short() {1}, strOut, ErrMsg)
+        frm.ExportRecoveryDatasheets(New Short() {1, 3}, strOut, ErrMsg)
         Assert.Equal("", ErrMsg)
         Assert.Contains(" TT3301_U.S. NATIONAL GRID SPATIAL ADDRESS: 2LNK3340621345(NAD 83)", File.ReadAllText(strOut))
+        Assert.Contains("_U.S. NATIONAL GRID SPATIAL ADDRESS: 55PBQ5641489857(NAD 83)", File.ReadAllText(strOut))
         frm.ExportRecoveryDatasheets(New Short() {1, 2}, strOut, ErrMsg)
         Assert.Equal("Position outside the US National Grid!", ErrMsg)
     End Sub
