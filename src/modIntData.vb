@@ -1168,9 +1168,10 @@ FoundTroubleExit:
         If ErrMsg <> "" Then
             Exit Sub
         Else
-            ' When this marker is missing, str88Elev keeps the value passed in and ErrMsg is
-            ' set.
-            j = (InStr(strResult, ("<H3>Converted to NAVD 88 height:")))
+            ' The height follows the marker and " &nbsp;", 35 characters on (the marker's line
+            ' does not start with <H3>). When the marker is missing, str88Elev keeps the value
+            ' passed in and ErrMsg is set.
+            j = (InStr(strResult, ("Converted to NAVD 88 height:")))
             If j > 0 Then
                 str88Elev = Trim(Mid(strResult, j + 35, 8))
                 str88Elev = modCalcs.Fmt2(str88Elev, i)

@@ -133,12 +133,10 @@ Public Class WebTests
     End Sub
 
     ''' <summary>
-    ''' GetIntData against a small proxy that answers the given bodies in turn (then empty ones): an empty
-    ''' first reply is asked for again with a new request, and empty replies on every try are an error.
+    ''' Starts a small proxy for this process that answers bodies in turn (then empty ones) and counts
+    ''' the requests in intAsked; the caller closes it and sets the stand-in back with srv.UseAsProxy.
     ''' </summary>
-    <Fact>
-    Public Sub GetIntData_RetriesAnEmptyReplyAnew_AndReportsWhenAllAreEmpty()
-        Dim bodies As New Queue(Of String), intAsked As Integer = 0
+    Private Function AnswerInTurn(bodies As Queue(Of String), intAsked As Integer()) As Net.HttpListener
         Dim tl As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         tl.Start()
         Dim intPort As Integer = CType(tl.LocalEndpoint, Net.IPEndPoint).Port
@@ -150,7 +148,7 @@ Public Class WebTests
                                           Try
                                               Do
                                                   Dim c As Net.HttpListenerContext = l.GetContext()
-                                                  intAsked += 1
+                                                  intAsked(0) += 1
                                                   Dim b() As Byte = Text.Encoding.ASCII.GetBytes(If(bodies.Count > 0, bodies.Dequeue(), ""))
                                                   c.Response.ContentLength64 = b.Length
                                                   c.Response.OutputStream.Write(b, 0, b.Length)
@@ -162,6 +160,17 @@ Public Class WebTests
         t.IsBackground = True
         t.Start()
         Net.WebRequest.DefaultWebProxy = New Net.WebProxy("http://127.0.0.1:" & intPort)
+        Return l
+    End Function
+
+    ''' <summary>
+    ''' GetIntData against a proxy that answers in turn: an empty first reply is asked for again with a
+    ''' new request, and empty replies on every try are an error.
+    ''' </summary>
+    <Fact>
+    Public Sub GetIntData_RetriesAnEmptyReplyAnew_AndReportsWhenAllAreEmpty()
+        Dim bodies As New Queue(Of String), intAsked(0) As Integer
+        Dim l As Net.HttpListener = AnswerInTurn(bodies, intAsked)
         Try
             Dim strURL As String = "http://www.ngs.noaa.gov/cgi-bin/ds_mark.prl?PidBox=TT1001", strRXD As String = "", ErrMsg As String = ""
             bodies.Enqueue("")
@@ -169,11 +178,31 @@ Public Class WebTests
             modIntData.GetIntData(strURL, strRXD, 10, 1, ErrMsg)
             Assert.Equal("", ErrMsg)
             Assert.Equal("TT1001 SMITH", strRXD)
-            Assert.Equal(2, intAsked)
+            Assert.Equal(2, intAsked(0))
 
             modIntData.GetIntData(strURL, strRXD, 10, 0, ErrMsg)
             Assert.Equal("", strRXD)
             Assert.StartsWith("No complete reply from the server!", ErrMsg)
+        Finally
+            srv.UseAsProxy()
+            l.Close()
+        End Try
+    End Sub
+
+    ''' <summary>Vertcon2788 reads the converted height from the reply's line that does not start with a tag, and reports a reply without it.</summary>
+    <Fact>
+    Public Sub Vertcon2788_ReadsTheConvertedHeight_OrReportsItsAbsence()
+        Dim bodies As New Queue(Of String), intAsked(0) As Integer
+        Dim l As Net.HttpListener = AnswerInTurn(bodies, intAsked)
+        Try
+            Dim str88 As String = "", ErrMsg As String = ""
+            bodies.Enqueue("<H2>VCPTOOL CONVERSION</H2>" & vbLf & "<H3>Orthometric height: 13.21 meters<BR>" & vbLf &
+                           "Converted to NAVD 88 height: &nbsp;13.34 meters<BR></H3>" & vbLf & "</Body></HTML>" & vbLf)
+            modIntData.Vertcon2788("420530", "0723510", "13.21", str88, ErrMsg)
+            Assert.Equal({"13.34", ""}, {str88, ErrMsg})
+            bodies.Enqueue("<H2>VCPTOOL CONVERSION</H2>" & vbLf & "</Body></HTML>" & vbLf)
+            modIntData.Vertcon2788("420530", "0723510", "13.21", str88, ErrMsg)
+            Assert.Equal("No data returned", ErrMsg)
         Finally
             srv.UseAsProxy()
             l.Close()
